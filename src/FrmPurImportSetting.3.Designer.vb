@@ -1,0 +1,52 @@
+Partial Class FrmPurImportSetting
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Public WithEvents txtsettingnme As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents CMS1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents InvNoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InvDateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BarCodePnoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ProductNameToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BatchNoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QuantityToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QtyFreeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MRPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaleRateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PurRateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TradeRateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InstRateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HSNCodeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TaxToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SDisToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DiscountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisPerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SchemeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExpDateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TotalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GrossToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ProdTaxToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ProdDiscToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FreightToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FooterRowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Public WithEvents lblPcode As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents txtPcode As System.Windows.Forms.TextBox
+End Class
