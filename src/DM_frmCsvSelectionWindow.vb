@@ -2,7 +2,6 @@ Imports System.Data.OleDb
 Public Class DM_frmCsvSelectionWindow
     Dim bit As Integer
     Dim p1, p2 As Point
-    Dim Form1 As New Form1
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Dim mdlbulk As New dm_ModCsvWindowSelection

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FrmImportMrp_17122016
+Partial Class FrmImportMrp
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -31,6 +31,8 @@ Partial Class FrmImportMrp_17122016
         Me.pb1 = New System.Windows.Forms.ProgressBar
         Me.BGW1 = New System.ComponentModel.BackgroundWorker
         Me.lblStatus = New System.Windows.Forms.Label
+        Me.chkbatch = New System.Windows.Forms.CheckBox
+        Me.chkwtbatch = New System.Windows.Forms.CheckBox
         CType(Me.DSMRP, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -108,12 +110,24 @@ Partial Class FrmImportMrp_17122016
         Me.lblStatus.Size = New System.Drawing.Size(0, 16)
         Me.lblStatus.TabIndex = 16
         '
+        'chkbatch, chkwtbatch
+        Me.chkbatch.AutoSize = True
+        Me.chkbatch.Location = New System.Drawing.Point(3, 41)
+        Me.chkbatch.Name = "chkbatch"
+        Me.chkbatch.Text = "Batch Wise"
+        Me.chkwtbatch.AutoSize = True
+        Me.chkwtbatch.Location = New System.Drawing.Point(3, 59)
+        Me.chkwtbatch.Name = "chkwtbatch"
+        Me.chkwtbatch.Text = "Without Batch"
+        '
         'FrmImportMrp
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(410, 123)
         Me.Controls.Add(Me.lblStatus)
+        Me.Controls.Add(Me.chkbatch)
+        Me.Controls.Add(Me.chkwtbatch)
         Me.Controls.Add(Me.pb1)
         Me.Controls.Add(Me.chkAccept)
         Me.Controls.Add(Me.Button3)
@@ -138,4 +152,6 @@ Partial Class FrmImportMrp_17122016
     Friend WithEvents pb1 As System.Windows.Forms.ProgressBar
     Friend WithEvents BGW1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents lblStatus As System.Windows.Forms.Label
+    Public WithEvents chkbatch As System.Windows.Forms.CheckBox
+    Public WithEvents chkwtbatch As System.Windows.Forms.CheckBox
 End Class

@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 
 
-Public Class FrmImportMrp_17122016
+Public Class FrmImportMrp
     Dim FlPATH As String = ""
     Dim obj As New clsImportPurJasper
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -262,6 +262,14 @@ Partial Public Class FrmPurImportSetting
             If CMS1.Items.Item(I).AccessibleName.Trim = "" Then CMS1.Items.Item(I).AccessibleName = CMS1.Items.Item(I).Text
         Next
     End Sub
+    ''' <summary>Lists the saved settings (name, supplier) in dg, the "List Of Setting" panel.</summary>
+    Private Sub LoadDataGried()
+        dg.Rows.Clear()
+        For Each r As DataRow In as_TableDataListInDataTable("select sname,pname from PurImportSetting order by sname", (New clsImportPurJasper).dmGetPmsUrConnection(False)).Rows
+            dg.Rows.Add(r("sname").ToString, r("pname").ToString)
+        Next
+    End Sub
+
     Private Sub txtsettingnme_GotFocus(sender As Object, e As EventArgs) Handles txtsettingnme.GotFocus
         On Error Resume Next
         txtsettingnme.SelectAll()

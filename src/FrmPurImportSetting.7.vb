@@ -62,6 +62,29 @@ Partial Public Class FrmPurImportSetting
         Exit Sub
     End Sub
 
+    Private Sub txtaddress_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtaddress.GotFocus
+        On Error Resume Next
+        Me.txtaddress.SelectAll()
+        txtaddress.BackColor = Color.Lime
+        lblDiscription.Text = " Enter Address's Column position located  in your Excel file e.i.  If Column(1) then Enter 1 or Column(2) then Enter 2."
+        If TNo <> 0 Then TNo = 0
+    End Sub
+
+    Private Sub txtaddress_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtaddress.KeyPress
+        On Error Resume Next
+        KeyF(e)
+        Dim Ch As Object = KeyValidateOnlyNumber(e)
+    End Sub
+
+    Private Sub txtaddress_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtaddress.LostFocus
+        On Error Resume Next
+        txtaddress.BackColor = Color.White
+    End Sub
+
+    Private Sub txtaddress_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtaddress.TextChanged
+        Exit Sub
+    End Sub
+
     Private Sub txttotal_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txttotal.GotFocus
         On Error Resume Next
         Me.txttotal.SelectAll()

@@ -113,7 +113,7 @@ Partial Public Class FrmPurImportSetting
             conndb.Close()
             ' Sorting is turned off on every column so rows stay in file order, which the row
             ' numbers and the heading row depend on.
-            For S1 = 0 To dgfile.ColumnCount.ToString - 1
+            For S1 As Integer = 0 To dgfile.ColumnCount.ToString - 1
                 dgfile.Columns(S1).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
             For R = 0 To dgfile.Rows.Count - 1
@@ -163,7 +163,7 @@ Partial Public Class FrmPurImportSetting
                 xdt.Rows.InsertAt(newrow, 0)
                 dgfile.DataSource = xdt
                 conndb.Close()
-                For S1 = 0 To dgfile.ColumnCount.ToString - 1
+                For S1 As Integer = 0 To dgfile.ColumnCount.ToString - 1
                     dgfile.Columns(S1).SortMode = DataGridViewColumnSortMode.NotSortable
                 Next
                 For R = 0 To dgfile.Rows.Count - 1
@@ -213,7 +213,7 @@ Partial Public Class FrmPurImportSetting
 
                 Next
                 dgfile.DataSource = dt
-                For S1 = 0 To dgfile.ColumnCount.ToString - 1
+                For S1 As Integer = 0 To dgfile.ColumnCount.ToString - 1
                     dgfile.Columns(S1).SortMode = DataGridViewColumnSortMode.NotSortable
                 Next
                 For R = 0 To dgfile.Rows.Count - 1

@@ -285,7 +285,7 @@ Public Class ImsPatch
         ' Every between clause rearranges cdt1/cdt2 text from dd/MM/yyyy into a #MM-dd-yyyy# Jet
         ' literal. For example, 05/04/2023 becomes #04-05-2023#. A date held in any other layout
         ' gives wrong bounds. Between includes both ends.
-        prdrs.Open("select product.* from product where pno1 in (select saledetail.pno1 from saledetail where invno in (select sale.invno from " & File & ".sale where invdate between #" & Mid(cdt1, 4, 2) & "-" & Mid(cdt1, 1, 2) & "-" & Mid(cdt1, 7, 4) & "# and #" & Mid(cdt2, 4, 2) & "-" & Mid(cdt2, 1, 2) & "-" & Mid(cdt2, 7, 4) & "#))", G_Con, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockPessimistic)
+        prdrs.Open("select product.* from product where pno1 in (select saledetail.pno1 from saledetail where invno in (select sale.invno from " & DbFile & ".sale where invdate between #" & Mid(cdt1, 4, 2) & "-" & Mid(cdt1, 1, 2) & "-" & Mid(cdt1, 7, 4) & "# and #" & Mid(cdt2, 4, 2) & "-" & Mid(cdt2, 1, 2) & "-" & Mid(cdt2, 7, 4) & "#))", G_Con, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockPessimistic)
 
 
         sqlstr = "select saledetail.* from saledetail where invno in (select sale.invno from sale where invdate between #" & Mid(cdt1, 4, 2) & "-" & Mid(cdt1, 1, 2) & "-" & Mid(cdt1, 7, 4) & "# and #" & Mid(cdt2, 4, 2) & "-" & Mid(cdt2, 1, 2) & "-" & Mid(cdt2, 7, 4) & "#)"

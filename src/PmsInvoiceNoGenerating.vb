@@ -190,6 +190,20 @@ reEntry:            RsvQry = "insert into xxx (Sno,[No],[Name],[CL],[Date],[Time
         RsvQry = Nothing
         dataTbl = Nothing
     End Function
+    ''' <summary>
+    ''' Marks a number claimed through JK_MissingStrSnoOnly as used in its pool (usingstatus 1 and
+    ''' an invdate), so it is never handed out again.
+    ''' </summary>
+    Public Sub JK_AcceptSale(ByVal invno As String, ByVal tableName As String, Optional ByVal jkWindowID As String = "")
+        Using conWt As New OleDbConnection(common.ConStrWt)
+            conWt.Open()
+            Dim cmd As New OleDbCommand("update " & tableName & " set usingstatus=1, invdate=? where invno=? and usingstatus=2 and [windowid]=?", conWt)
+            cmd.Parameters.AddWithValue("?", Now)
+            cmd.Parameters.AddWithValue("?", invno & "")
+            cmd.Parameters.AddWithValue("?", jkWindowID & "")
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
     Private Sub JK_GenerateListOfInvAuto(ByVal tableName As String, ByVal tblName As String, ByVal dateFld As String, ByVal csnoFld As String, ByVal seriesFld As String, Optional ByVal BillSeries As String = "")
         On Error Resume Next
         ' Errors are ignored here. The caller queries the pool again either way.

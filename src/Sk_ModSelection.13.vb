@@ -1,6 +1,6 @@
 Partial Module Sk_ModSelection
     'Product Selection Routine For Billing
-    Function Sk_ResetSelectionWndUnv_BillSeries(ByRef Shift, ByRef KeyCode, ByRef P_Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByRef BillCompSelect) As Object
+    Function Sk_ResetSelectionWndUnv_BillSeries(ByRef Shift As Object, ByRef KeyCode As Object, ByRef P_Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByRef BillCompSelect As Object) As Object
         On Error Resume Next
         Dim Ctrcount As Integer
         Dim R1 As Object
@@ -170,7 +170,7 @@ Partial Module Sk_ModSelection
             End If
         End If
     End Function
-    Function Sk_ResetSelectionWndUnv(ByRef Shift, ByRef KeyCode, ByRef P_Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid) As Object
+    Function Sk_ResetSelectionWndUnv(ByRef Shift As Object, ByRef KeyCode As Object, ByRef P_Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid) As Object
         On Error Resume Next
         Dim Ctrcount As Integer
         Dim R1 As Integer

@@ -4,7 +4,7 @@ Partial Module Sk_ModSelection
     ''' row's 0/1 mark and column 0 shows the picture and colour. Because of On Error Resume Next, a
     ''' failing step is skipped and the rest still run.
     ''' </summary>
-    Public Function SK_MultiSelection(ByRef P_Frm, ByRef KeyCode, ByRef P_Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid)
+    Public Function SK_MultiSelection(ByRef P_Frm As Object, ByRef KeyCode As Object, ByRef P_Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid)
         On Error Resume Next
         Dim rtrx As Integer, ccol
         rtrx = P_Tgt.Row : ccol = P_Tgt.Col
@@ -63,7 +63,7 @@ Partial Module Sk_ModSelection
     ''' Returns the trimmed P_Col values of the marked rows joined by commas, such as "12,15". If no
     ''' row is marked, it returns an empty string.
     ''' </summary>
-    Public Function Sk_MultiColSelStr(ByRef P_Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByRef P_Col) As Object
+    Public Function Sk_MultiColSelStr(ByRef P_Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByRef P_Col As Object) As Object
         On Error Resume Next
         Dim lc1 As Integer
         Dim lcbuffer As String = ""
@@ -124,7 +124,7 @@ Partial Module Sk_ModSelection
     ''' Sorts on P_Col once and then searches for P_Lbl.Text. ColData(P_Col) = 10 marks the column
     ''' as already sorted, so later keystrokes only search.
     ''' </summary>
-    Public Function SK_ResetgridtextMultiColWnd(ByRef Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByRef P_Lbl As Windows.Forms.Label, ByRef P_Col, ByRef P_Lbl2 As System.Windows.Forms.Label)
+    Public Function SK_ResetgridtextMultiColWnd(ByRef Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByRef P_Lbl As Windows.Forms.Label, ByRef P_Col As Object, ByRef P_Lbl2 As System.Windows.Forms.Label)
         On Error Resume Next
         Dim RW, CL, LC, LC1 As Integer, A, B, C As String, trow, tcol As Integer, tstr As String, PSortVal As Double
 
@@ -234,7 +234,7 @@ Partial Module Sk_ModSelection
     ''' Works like SK_ResetgridtextMultiColWnd, but for a grid whose data starts at row 0. Here the
     ''' search and the reset both begin at row 0.
     ''' </summary>
-    Public Function SK_ResetgridtextMultiColWnd_ListGrid(ByRef Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByRef P_Lbl As Windows.Forms.Label, ByRef P_Col, ByRef P_Lbl2 As System.Windows.Forms.Label)
+    Public Function SK_ResetgridtextMultiColWnd_ListGrid(ByRef Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByRef P_Lbl As Windows.Forms.Label, ByRef P_Col As Object, ByRef P_Lbl2 As System.Windows.Forms.Label)
         On Error Resume Next
         Dim RW, CL, LC, LC1 As Integer, A, B, C As String, trow, tcol As Integer, tstr, PSortStr As String
         Dim llCtrl As String = P_Lbl.Text
@@ -319,7 +319,7 @@ Partial Module Sk_ModSelection
     ''' Shows the summed stock for product P_No. Val turns P_No into a number before it goes into
     ''' the SQL text.
     ''' </summary>
-    Public Function Sk_ProdStockCurQtyForSelWndUnv2(ByRef P_Frm, ByRef P_No, ByRef P_Pk1, ByRef P_Pk2, ByRef P_Lbl1 As Windows.Forms.Label, ByRef P_Lbl2 As Windows.Forms.Label, ByRef P_Qtype As Integer)
+    Public Function Sk_ProdStockCurQtyForSelWndUnv2(ByRef P_Frm As Object, ByRef P_No As Object, ByRef P_Pk1 As Object, ByRef P_Pk2 As Object, ByRef P_Lbl1 As Windows.Forms.Label, ByRef P_Lbl2 As Windows.Forms.Label, ByRef P_Qtype As Integer)
         On Error Resume Next
         Dim lc1 = P_Frm
         Dim lcCurQty As String, lcNoOfBatch

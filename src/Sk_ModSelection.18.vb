@@ -2,7 +2,6 @@ Imports VB = Microsoft.VisualBasic
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Imports ADODB
 Partial Module Sk_ModSelection
-    Public Declare Function GetWindowRect Lib "user32" (ByVal hwnd As Integer, ByRef lpRect As RECT) As Integer
 
     ''' <summary>
     ''' F2 with Shift = 0 asks for criteria on the current column and filters the grid, returning

@@ -2,7 +2,6 @@ Imports Microsoft.VisualBasic.Compatibility.VB6
 
 Partial Module Sk_ModSelection
 
-    Public Declare Function GetWindowRect Lib "user32" (ByVal hwnd As Integer, ByRef lpRect As RECT) As Integer
 
     ''' <summary>
     ''' Shows the modal picker next to P_Nbox and returns the action code the form left in Text2 (0,
@@ -26,7 +25,7 @@ Partial Module Sk_ModSelection
         Dim fontvals() As String
         ' The setting has the form family;size;bold;italic;underline;strikethru. With fewer than
         ' six parts, the missing fields stay unset.
-        fontvals = Split(asFontSetting, ";")
+        fontvals = Split(Replace(asFontSetting, ",", ";"), ";")
         fontFamily = fontvals(0)
         FontSize = fontvals(1)
         FontBold = fontvals(2)

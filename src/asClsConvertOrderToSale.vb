@@ -374,10 +374,6 @@ Public Class asClsConvertOrderToSale
 
                     AmtupdCredit1 = CreditFrom1 - salenetAmount
                     AmtupdDebit1 = AmtupdDebit1 - salenetAmount
-                    asQuery = "Update party set credit=" & AmtupdCredit1.ToString & " where pcode=" & tblorderno.Rows(zz).Item("pcode")
-                    asRunInsertUpdateQuery(asQuery, asCon)
-                    asQuery = "Update party set debit=" & AmtupdDebit1.ToString & " where pcode=1"
-                    asRunInsertUpdateQuery(asQuery, asCon)
 
                     asQuery = "insert into moneydetail(mno,acctype,pcode,cramount,mdate,padjustment,paid)values('" & masterAvailable & "','Cr'," & tblorderno.Rows(zz).Item("pcode") & "," & salenetAmount & ",#" & Format(Now.Date, "MM/dd/yyyy") & "#," & salenetAmount & "," & salenetAmount & ")"
                     asRunInsertUpdateQuery(asQuery, asCon)
@@ -410,9 +406,9 @@ Public Class asClsConvertOrderToSale
                 End If
 
                 Dim appOrderNo As String = ""
-                appOrderNo = IIf(IsDBNull(tblorderno.Rows(0).Item("apporderno")), "", tblorderno.Rows(0).Item("apporderno"))
+                appOrderNo = IIf(IsDBNull(tblorderno.Rows(zz).Item("apporderno")), "", tblorderno.Rows(zz).Item("apporderno"))
                 asQuery = ""
-                asQuery = "INSERT INTO " & srcTable & " (INVNO,SERIESNAME,CSNO,INVDATE,INVTIME,PCODE,GROSS, NOITEM,PAID,TOTAL,REMARKS,INVOICETYPE,PRODWISETAX,PRODWISEDISCOUNT,ADDRESS1, ROUNDEDOFF,SALESPERSONNO,ORDERNO)VALUES('" & TableSno & "','" & SaleCash & "'," & issuedate & ",#" & Format(Now.Date, "MM/dd/yyyy") & "#,#" & Format(Now, "hh:mm tt") & "#," & tblorderno.Rows(zz).Item("pcode") & "," & salenetAmount & "," & nitem.ToString & "," & paidAmt & "," & salegrandtot & ",'CONVERTED FROM APP ORDER -" & appOrderNo & "'," & cashcreditstatus & "," & saletaxtot & "," & salediscount & ",''," & saleRoundOff & "," & tblorderno.Rows(zz).Item("SALESPERSONNO") & "," & tblorderno.Rows(0).Item("SNO") & ")"
+                asQuery = "INSERT INTO " & srcTable & " (INVNO,SERIESNAME,CSNO,INVDATE,INVTIME,PCODE,GROSS, NOITEM,PAID,TOTAL,REMARKS,INVOICETYPE,PRODWISETAX,PRODWISEDISCOUNT,ADDRESS1, ROUNDEDOFF,SALESPERSONNO,ORDERNO)VALUES('" & TableSno & "','" & SaleCash & "'," & issuedate & ",#" & Format(Now.Date, "MM/dd/yyyy") & "#,#" & Format(Now, "hh:mm tt") & "#," & tblorderno.Rows(zz).Item("pcode") & "," & salenetAmount & "," & nitem.ToString & "," & paidAmt & "," & salegrandtot & ",'CONVERTED FROM APP ORDER -" & appOrderNo & "'," & cashcreditstatus & "," & saletaxtot & "," & salediscount & ",''," & saleRoundOff & "," & tblorderno.Rows(zz).Item("SALESPERSONNO") & "," & tblorderno.Rows(zz).Item("SNO") & ")"
                 asRunInsertUpdateQuery(asQuery, asCon)
                 asQuery = ""
 
@@ -643,7 +639,7 @@ PROC_PARENT:
         End If
 
         Dim igFun As New PmsInvoiceNoGenerating
-        Dim asfun = igFun.JK_MissingStrSnoOnly("invlist", Now, "invdate", InvoiceSeriesName, "invno", "sale", "seriesname", "1111112", "sale", "csno")
+        Dim asfun = igFun.JK_MissingStrSnoOnly("invnoList", Now, "invdate", InvoiceSeriesName, "invno", "sale", "seriesname", "1111112", "sale", "csno")
         Dim newInvoiceCurrent As String = ""
         If InvoiceSeriesName <> "" Then
             Dim pcount As Integer
@@ -862,7 +858,7 @@ PROC_PARENT:
                                                     disamt = ds.Rows(0).Item("disamt")
 
                                                 Else
-                                                    asQue = "select discount.* from " & common.File & ".discount where partycode=0 and companycode=0 and prodcode=0 and (LEN(LTRIM(RTRIM(groupname)))=0 or Groupname=Null) And Statecode =0 And FromAmt=0 And ToAmt=0 "
+                                                    asQue = "select discount.* from " & common.DbFile & ".discount where partycode=0 and companycode=0 and prodcode=0 and (LEN(LTRIM(RTRIM(groupname)))=0 or Groupname=Null) And Statecode =0 And FromAmt=0 And ToAmt=0 "
 
                                                     ds.Dispose()
                                                     ds.Clear()
@@ -895,10 +891,10 @@ rrr:
         Dim ldict As New Specialized.ListDictionary
         ldict.Add("less", lessby)
         ldict.Add("dis", Dis)
-        ldict.Add("Dis1", Dis1)
+        ldict.Add("dis1", Dis1)
         ldict.Add("dis2", Dis2)
         ldict.Add("dis3", Dis3)
-        ldict.Add("RsDis", rsdis)
+        ldict.Add("rsdis", rsdis)
         ldict.Add("disamt", disamt)
         Return ldict
     End Function
@@ -1518,7 +1514,7 @@ rrr:
             lookOn = "Mrp"
             sourceId = 0
             sourceId = Product
-            asQuery = "select stock." & LTrim(RTrim(lookOn)) & " as BillMy from " & common.File & ".stock where (pno1=" & LTrim(RTrim(Str(sourceId))) & " and batchno=?)"
+            asQuery = "select stock." & LTrim(RTrim(lookOn)) & " as BillMy from " & common.DbFile & ".stock where (pno1=" & LTrim(RTrim(Str(sourceId))) & " and batchno=?)"
             DTInfo = New DataTable
             asAdapter = New OleDbDataAdapter(asQuery, asCon)
             asAdapter.SelectCommand.Parameters.AddWithValue("?", LTrim(RTrim(batch)))

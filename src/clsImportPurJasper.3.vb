@@ -1,7 +1,6 @@
 Imports System
 Imports System.Data.OleDb
 Imports Microsoft.VisualBasic
-Imports System.Convert
 Imports System.Data.SqlClient
 Partial Public Class clsImportPurJasper
 
@@ -10,7 +9,7 @@ Partial Public Class clsImportPurJasper
     ''' holding a status text, the purchase serial and the invoice number, in that order. CSV and
     ''' text files share one grid layout, and Excel files use another.
     ''' </summary>
-    Public Function dmImporPurchaseFrom_JasperFile_G16042019(ByVal flLocation As String, ByVal compcode As Long, Optional ByVal csvfile As Boolean = False, Optional ByVal excelFile As Boolean = False, Optional ByVal txtFile As Boolean = False) As ArrayList
+    Public Function dmImporPurchaseFrom_JasperFile(ByVal flLocation As String, ByVal compcode As Long, Optional ByVal csvfile As Boolean = False, Optional ByVal excelFile As Boolean = False, Optional ByVal txtFile As Boolean = False) As ArrayList
         ' Any runtime error skips only the failing statement, so a failed conversion or insert
         ' does not stop the import and the later steps still run.
         On Error Resume Next

@@ -111,6 +111,7 @@ Partial Public Class clsInvoiceIE
                 ' CR-only split: with CRLF endings each later line starts with an LF.
                 tmpString = fullStr.Split(New String() {vbCr}, StringSplitOptions.None)
                 For i = 0 To tmpString.Length - 1
+                    If tmpString(i).Trim = "" Then Continue For
                     result = tmpString(i).Split(New String() {"|"}, StringSplitOptions.None)
                     If result.Length <> 42 Then
                         InvalidFile = True
@@ -151,6 +152,7 @@ Partial Public Class clsInvoiceIE
             End If
             tmpString = fullStr.Split(New String() {vbCr}, StringSplitOptions.None)
             For i = 0 To tmpString.Length - 1
+                If tmpString(i).Trim = "" Then Continue For
                 result = tmpString(i).Split(New String() {"|"}, StringSplitOptions.None)
                 If result.Length <> 42 Then
                     InvalidFile = True

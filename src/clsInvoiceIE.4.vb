@@ -202,7 +202,7 @@ Partial Public Class clsInvoiceIE
                         ' Stock receives billed plus free quantity at the net rate per billed
                         ' unit. ecos, MRP1 and ipr are reset to 0 just before the call and are
                         ' read after it for the sale, trade and institution rates.
-                        JK_AddtoStock(pno, row.Item("Batch"), row.Item("MRP"), row.Item("Rate"), Val(Val(netr) / Val(row.Item("Quantity"))), row.Item("Quantity") + Val(row.Item("FreeQuantity")), row.Item("BaseSchemeFreeQuantity") & "+" & row.Item("BaseSchemeFreeQuantity"), row.Item("Discount"), expd, G_Con, ipr, MRP1, ecos)
+                        JK_AddtoStock(pno, row.Item("Batch"), row.Item("MRP"), row.Item("Rate"), Val(Val(netr) / Val(row.Item("Quantity"))), row.Item("Quantity") + Val(row.Item("FreeQuantity")), row.Item("BaseSchemeQuantity") & "+" & row.Item("BaseSchemeFreeQuantity"), row.Item("Discount"), expd, G_Con, ipr, MRP1, ecos)
 
                         ' A DBNull from the stock call is stored as 0.
                         rsinn.Fields("salerate").Value = Val(IIf(IsDBNull(ecos), 0, ecos))
@@ -298,7 +298,7 @@ Partial Public Class clsInvoiceIE
                             OtherAdj = OtherAdj + netr
 
                             If LTrim(RTrim(parnt)) = "F" Then
-                                JK_SubtracttoStock(pno, row.Item("Batch"), row.Item("MRP"), row.Item("Rate"), Val(Val(netr) / Val(row.Item("Quantity"))), row.Item("Quantity") + Val(row.Item("FreeQuantity")), row.Item("BaseSchemeFreeQuantity") & "+" & row.Item("BaseSchemeFreeQuantity"), row.Item("Discount"), expd, G_Con, ipr, MRP1, ecos)
+                                JK_SubtracttoStock(pno, row.Item("Batch"), row.Item("MRP"), row.Item("Rate"), Val(Val(netr) / Val(row.Item("Quantity"))), row.Item("Quantity") + Val(row.Item("FreeQuantity")), row.Item("BaseSchemeQuantity") & "+" & row.Item("BaseSchemeFreeQuantity"), row.Item("Discount"), expd, G_Con, ipr, MRP1, ecos)
                             End If
                             irow = irow + 1
 
@@ -364,7 +364,7 @@ Partial Public Class clsInvoiceIE
                             OtherAdj = OtherAdj + netr
 
                             If LTrim(RTrim(parnt)) = "F" Then
-                                JK_SubtracttoStock(pno, row.Item("Batch"), row.Item("MRP"), row.Item("Rate"), Val(Val(netr) / Val(row.Item("Quantity"))), row.Item("Quantity") + Val(row.Item("FreeQuantity")), row.Item("BaseSchemeFreeQuantity") & "+" & row.Item("BaseSchemeFreeQuantity"), row.Item("Discount"), row.Item("expiry"), G_Con, ipr, MRP1, ecos)
+                                JK_SubtracttoStock(pno, row.Item("Batch"), row.Item("MRP"), row.Item("Rate"), Val(Val(netr) / Val(row.Item("Quantity"))), row.Item("Quantity") + Val(row.Item("FreeQuantity")), row.Item("BaseSchemeQuantity") & "+" & row.Item("BaseSchemeFreeQuantity"), row.Item("Discount"), row.Item("expiry"), G_Con, ipr, MRP1, ecos)
                             End If
                             irow = irow + 1
 

@@ -54,6 +54,7 @@ Public Class clsOrderIE
 
                 rowArray = fileContaint.Split(vbCr)
                 For noRow = 0 To rowArray.Length - 1
+                    If rowArray(noRow).Trim = "" Then Continue For
                     columnArray = rowArray(noRow).Split("|")
                     If columnArray.Length <> 13 Then
                         notMatchValidFile = True
@@ -98,6 +99,7 @@ Public Class clsOrderIE
 
             rowArray = fileContaint.Split(vbCr)
             For noRow = 0 To rowArray.Length - 1
+                If rowArray(noRow).Trim = "" Then Continue For
                 columnArray = rowArray(noRow).Split("|")
                 If columnArray.Length <> 13 Then
                     notMatchValidFile = True
@@ -445,7 +447,7 @@ Public Class clsOrderIE
                 For k As Integer = 0 To dt.Rows.Count - 1
                     sender = dt.Rows(k).Item(12)
                     Dim ProductCode As Long
-                    ProductCode = dt.Rows(k).Item(3)
+                    ProductCode = dt.Rows(k).Item("BuyerProductCode")
                     'check SupplierID
                     If objMap.dmVerifyPartner(sender) = False Then
                         MessageBox.Show("File sender not found,Please Map.")
@@ -456,7 +458,7 @@ Public Class clsOrderIE
                     If objMap.dmVerifySenderProduct(sender, ProductCode) = False Then
                         newDt = dres1.NewRow
                         newDt(0) = dt.Rows(k).Item(6)
-                        newDt(1) = dt.Rows(k).Item(3)
+                        newDt(1) = dt.Rows(k).Item("BuyerProductCode")
                         dres1.Rows.Add(newDt)
                     End If
                 Next

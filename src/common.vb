@@ -37,7 +37,9 @@ Module common
     Public strLic As String = ""
     Public urlStr As String = ""
     Public exeType As String = ""
-    Public File As String
+    Public DbFile As String
+    Public D_Pwd As String = ""
+    Public LoginOperator As String = ""
     Public File11 As String
     Public ConStrUR As String = String.Empty
     Public ConStrWt As String = String.Empty
@@ -45,6 +47,7 @@ Module common
 #End Region
     Public Sub Main()
         Call dm_Load()
+        Application.Run(frmMain)
     End Sub
     Public Sub dm_Load()
         On Error Resume Next

@@ -223,9 +223,9 @@ Public Class dm_ModCsvWindowSelection
         If _Self = False Then
             For i = 0 To dt.Rows.Count - 1
                 ' Relies on the column order built by dmPrepareOrderDatatableFromFile: 12 is the
-                ' sender id, 3 the product code and 6 the product name.
+                ' sender id and 6 the product name.
                 partnerSenderId = dt.Rows(i).Item(12)
-                prdcode = dt.Rows(i).Item(3)
+                prdcode = dt.Rows(i).Item("BuyerProductCode")
 
                 If _IE.dmVerifyPartner(partnerSenderId) = False Then
                     MessageBox.Show("File sender not found,Please Map.")
@@ -241,7 +241,7 @@ Public Class dm_ModCsvWindowSelection
 
                     Dim row As DataRow = dtPrd.NewRow()
                     row(0) = dt.Rows(i).Item(6)
-                    row(1) = dt.Rows(i).Item(3)
+                    row(1) = dt.Rows(i).Item("BuyerProductCode")
                     dtPrd.Rows.Add(row)
                 End If
 
@@ -308,7 +308,7 @@ Public Class dm_ModCsvWindowSelection
                 If _Self = False Then
                     For j = 0 To dt.Rows.Count - 1
                         partnerSenderId = dt.Rows(j).Item(12)
-                        prdcode = dt.Rows(j).Item(3)
+                        prdcode = dt.Rows(j).Item("BuyerProductCode")
 
                         ' An unknown sender here does not end the loop. The partner window opens
                         ' modally and checking goes on.
@@ -321,7 +321,7 @@ Public Class dm_ModCsvWindowSelection
 
                             Dim row As DataRow = dtPrd.NewRow()
                             row(0) = dt.Rows(j).Item(6)
-                            row(1) = dt.Rows(j).Item(3)
+                            row(1) = dt.Rows(j).Item("BuyerProductCode")
                             dtPrd.Rows.Add(row)
                         End If
 

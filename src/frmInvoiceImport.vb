@@ -198,11 +198,11 @@ Public Class frmInvoiceImport
         drNEw("CompName") = dt.Rows(0)("CompName")
         totalItems = CType(dt.Compute("Count(BillNumber)", "Reason = ' ' And BillNumber ='" & dt.Rows(0)("BillNumber") & "'"), Integer)
         drNEw("TotalItem") = totalItems
-        totalQty = CType(dt.Compute("Sum(quantity)", "Reason = ' ' And BillNumber ='" & dt.Rows(0)("BillNumber") & "'"), Integer)
-        totalAmount = CType(dt.Compute("Sum(Amount)", "Reason = ' ' And BillNumber ='" & dt.Rows(0)("BillNumber") & "'"), Double)
+        totalQty = Val(dt.Compute("Sum(quantity)", "Reason = ' ' And BillNumber ='" & dt.Rows(0)("BillNumber") & "'").ToString)
+        totalAmount = Val(dt.Compute("Sum(Amount)", "Reason = ' ' And BillNumber ='" & dt.Rows(0)("BillNumber") & "'").ToString)
         ' Rounded to three places, so amounts 10.1234 and 5.5 give 15.623.
         drNEw("TotalAmount") = (Math.Round(IIf(Not IsDBNull(totalAmount), totalAmount, 0), 3))
-        totalDiscount = CType(dt.Compute("Sum(discountamount)", "Reason = ' ' And BillNumber ='" & dt.Rows(0)("BillNumber") & "'"), Double)
+        totalDiscount = Val(dt.Compute("Sum(discountamount)", "Reason = ' ' And BillNumber ='" & dt.Rows(0)("BillNumber") & "'").ToString)
         drNEw("TotalDiscount") = (Math.Round(IIf(Not IsDBNull(totalDiscount), totalDiscount, 0), 3))
         dtPurchase.Rows.Add(drNEw)
 

@@ -5,6 +5,10 @@ Imports Microsoft.VisualBasic.Compatibility
 
 Partial Public Class frmNewOrderAPp
     Inherits System.Windows.Forms.Form
+    Dim objAppMgt As New clsAppMgtSqLite
+    Dim adp As New OleDb.OleDbDataAdapter
+    Dim flPathGlobal As String
+    Dim dsPrd As New DataSet
 
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents PictureBox11 As System.Windows.Forms.PictureBox
@@ -557,4 +561,7 @@ Partial Public Class frmNewOrderAPp
         objAppMgt.dmCreateDbFileforUpload(dt, "GROUP.db", strSql, False, False)
     End Function
 
+    Private Function dmCheckFileCreationPath(ByVal _LCON As OleDb.OleDbConnection) As String
+        Return frmOrderAppMaster.dmCheckFileCreationPath(_LCON)
+    End Function
 End Class

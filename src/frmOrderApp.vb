@@ -244,7 +244,7 @@ Public Class frmOrderApp
                 End Try
                 '==================================================================
                 If IO.File.Exists(strFilePath & "\PMS-IE\App\Download\processed\" & DG.Rows(i).Cells("fl").Value) Then IO.File.Delete(strFilePath & "\PMS-IE\App\Download\processed\" & DG.Rows(i).Cells("fl").Value)
-                IO.File.Move(strFilePath & "\PMS-IE\App\Download\" & DG.Rows(i).Cells("fl").Value, strFilePath & "\PMS-IE\App\Download\processed\" & DG.Rows(i).Cells("fl").Value)
+                If IO.File.Exists(strFilePath & "\PMS-IE\App\Download\" & DG.Rows(i).Cells("fl").Value) Then IO.File.Move(strFilePath & "\PMS-IE\App\Download\" & DG.Rows(i).Cells("fl").Value, strFilePath & "\PMS-IE\App\Download\processed\" & DG.Rows(i).Cells("fl").Value)
                 '==================================================================
             Next
             If isDone Then

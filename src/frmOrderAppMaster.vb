@@ -587,7 +587,7 @@ Public Class frmOrderAppMaster
     ''' Returns the configured XML folder from the first matching parameter2 row. It returns "" when
     ''' no row matches or the query fails, and callers then fall back to Application.StartupPath.
     ''' </summary>
-    Private Function dmCheckFileCreationPath(ByVal _LCON As OleDb.OleDbConnection) As String
+    Friend Function dmCheckFileCreationPath(ByVal _LCON As OleDb.OleDbConnection) As String
 
         Dim strQurey As String = ""
         Dim DtTable As New DataTable

@@ -1,4 +1,4 @@
-Public Class smsMain
+Public Class frmSMS
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         frmSyncWnd.Show()

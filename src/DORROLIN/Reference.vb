@@ -11,6 +11,37 @@ Imports System.Xml.Serialization
 
 Namespace DORROLIN
     
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="pmsWebServiceSoap", [Namespace]:="http://tempuri.org/")>  _
+    Partial Public Class pmsWebService
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        Public Sub New()
+            MyBase.New
+            Me.Url = Global.PMS_IE.My.MySettings.Default.PMS_IE_DORROLIN_pmsWebService
+        End Sub
+        
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/asWSCheckServices", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function asWSCheckServices(ByVal ServiceNo As Integer, ByVal LicNo As String, ByVal Param As String, ByVal IsUpdate As Boolean) As String
+            Dim results() As Object = Me.Invoke("asWSCheckServices", New Object() {ServiceNo, LicNo, Param, IsUpdate})
+            Return CType(results(0),String)
+        End Function
+        
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/asReturnValues", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function asReturnValues(ByVal LicNo As String, ByVal ValType As Integer, ByVal ValNo As Integer) As String
+            Dim results() As Object = Me.Invoke("asReturnValues", New Object() {LicNo, ValType, ValNo})
+            Return CType(results(0),String)
+        End Function
+        
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/dmUploadXMLFileToWeb", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function dmUploadXMLFileToWeb(ByVal FileName As String, <System.Xml.Serialization.XmlElementAttribute(DataType:="base64Binary")> ByVal fileByte() As Byte, ByVal LicNo As String) As String
+            Dim results() As Object = Me.Invoke("dmUploadXMLFileToWeb", New Object() {FileName, fileByte, LicNo})
+            Return CType(results(0),String)
+        End Function
+    End Class
+    
     '''<remarks/>
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0"),  _

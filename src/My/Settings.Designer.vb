@@ -42,7 +42,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://test.ordersync.example/pms/pmswebservice.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8085/pms/pmswebservice.asmx")>  _
         Public ReadOnly Property PMS_IE_pmsSync_pmsWebService() As String
             Get
                 Return CType(Me("PMS_IE_pmsSync_pmsWebService"),String)
@@ -52,7 +52,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://transport.example/pms/pmswebservice/tmswebsync.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8085/pms/pmswebservice/tmswebsync.asmx")>  _
         Public ReadOnly Property PMS_IE_tmsWebSync1_tmpWebSync() As String
             Get
                 Return CType(Me("PMS_IE_tmsWebSync1_tmpWebSync"),String)
@@ -62,10 +62,19 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://services.example/pmswebservice.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8085/pmswebservice.asmx")>  _
         Public ReadOnly Property PMS_IE_DORROLIN_pmsWebService() As String
             Get
                 Return CType(Me("PMS_IE_DORROLIN_pmsWebService"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1:8085")>  _
+        Public ReadOnly Property InternetCheckHost() As String
+            Get
+                Return CType(Me("InternetCheckHost"),String)
             End Get
         End Property
     End Class

@@ -1,0 +1,55 @@
+'The product list Sk_ProdSelectionWindow fills (columns as its query: 0 Pno1, 1 name, 6/7 taxes,
+'8/9 packs, 10-12 rates). Typing searches the current column; Enter leaves column 0 of the current
+'row in Text1 and 0 in Text2, Escape leaves 5 in Text2. Moving to a row shows its figures.
+Partial Friend Class SK_FrmProdSelection
+
+    Private Sub SK_FrmProdSelection_Shown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Shown
+        On Error Resume Next
+        MSHFlexGrid1.Focus()
+    End Sub
+
+    Private Sub MSHFlexGrid1_EnterCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid1.EnterCell
+        On Error Resume Next
+        Dim R As Integer = MSHFlexGrid1.Row
+        MSHFlexGrid1.CellBackColor = System.Drawing.ColorTranslator.FromOle(65280)
+        Pack1.Text = Val(MSHFlexGrid1.get_TextMatrix(R, 8))
+        Pack2.Text = Val(MSHFlexGrid1.get_TextMatrix(R, 9))
+        PRATE.Text = Val(MSHFlexGrid1.get_TextMatrix(R, 10))
+        SRATE.Text = Val(MSHFlexGrid1.get_TextMatrix(R, 11))
+        MRP.Text = Val(MSHFlexGrid1.get_TextMatrix(R, 12))
+        PTAX.Text = MSHFlexGrid1.get_TextMatrix(R, 6)
+        STAX.Text = MSHFlexGrid1.get_TextMatrix(R, 7)
+        Sk_ModSelection.Sk_ProdStockCurQtyForSelWnd(Val(MSHFlexGrid1.get_TextMatrix(R, 0)), Val(Pack1.Text), Val(Pack2.Text), Label11, Label3, Val(Label10.Text))
+    End Sub
+
+    Private Sub MSHFlexGrid1_LeaveCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid1.LeaveCell
+        On Error Resume Next
+        MSHFlexGrid1.CellBackColor = System.Drawing.SystemColors.Window
+    End Sub
+
+    Private Sub MSHFlexGrid1_KeyDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_KeyDownEvent) Handles MSHFlexGrid1.KeyDownEvent
+        If eventArgs.keyCode = 27 Then
+            Text2.Text = 5
+            Me.Hide()
+        End If
+    End Sub
+
+    Private Sub MSHFlexGrid1_KeyPressEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_KeyPressEvent) Handles MSHFlexGrid1.KeyPressEvent
+        On Error Resume Next
+        Select Case eventArgs.keyAscii
+            Case 13
+                Text1.Text = MSHFlexGrid1.get_TextMatrix(MSHFlexGrid1.Row, 0)
+                Text2.Text = 0
+                Me.Hide()
+                Exit Sub
+            Case 8
+                If Label1.Text = "" Then Exit Sub
+                Label1.Text = Label1.Text.Substring(0, Label1.Text.Length - 1)
+            Case 32 To 255
+                Label1.Text = UCase(Label1.Text & Chr(eventArgs.keyAscii))
+            Case Else
+                Exit Sub
+        End Select
+        Sk_ModSelection.SK_Resetgridtext(MSHFlexGrid1, Label1.Text, 0, 0)
+    End Sub
+End Class
