@@ -754,7 +754,7 @@ Partial Public Class clsImportPurJasper
                                 End If
 
                                 If Val(billInvnoPos) <> 0 Then
-                                    r("group") = UCase(Fields(Fix(Val(billInvnoPos - 1)))).Replace("-", "")
+                                    r("group") = ""
                                 Else
                                     r("group") = ""
                                 End If

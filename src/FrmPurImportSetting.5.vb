@@ -169,7 +169,6 @@ Partial Public Class FrmPurImportSetting
             txtdiscount.Text = dt.Rows(0)("disPos")
             txtScheme.Text = dt.Rows(0)("schemePos")
             txtFooter.Text = dt.Rows(0)("footerPos")
-            txtProdDisc.Text = dt.Rows(0)("disPerPos")
             txtFreight.Text = dt.Rows(0)("freightPos")
             txtCashdisc.Text = dt.Rows(0)("cashDisPos")
             txtExcise.Text = dt.Rows(0)("excisePos")

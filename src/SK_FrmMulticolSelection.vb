@@ -19,7 +19,7 @@ Partial Friend Class SK_FrmMulticolSelection
         Text1.Text = Trim(MSHFlexGrid1.get_TextMatrix(MSHFlexGrid1.Row, Val(Label9.Text)))
         Text2.Text = Action
         Label12.Text = KeyStr
-        Me.Hide()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
     'With Check1 ticked, Label16 holds a query whose SP_CRVALUE is the current row's column Label16.Tag.
@@ -46,7 +46,7 @@ Partial Friend Class SK_FrmMulticolSelection
             Case 27
                 Text1.Text = ""
                 Text2.Text = 5
-                Me.Hide()
+                Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Exit Sub
             Case 113
                 'F2 filters on the current cell (Alt+F2 reloads); Label11 keeps sql[::]filter for the box's Tag.

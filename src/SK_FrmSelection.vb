@@ -21,7 +21,7 @@ Partial Friend Class SK_FrmSelection
     Private Sub MSHFlexGrid1_KeyDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_KeyDownEvent) Handles MSHFlexGrid1.KeyDownEvent
         If eventArgs.keyCode = 27 Then
             Text2.Text = 5
-            Me.Hide()
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If
     End Sub
 
@@ -31,7 +31,7 @@ Partial Friend Class SK_FrmSelection
             Case 13
                 Text1.Text = MSHFlexGrid1.get_TextMatrix(MSHFlexGrid1.Row, 0)
                 Text2.Text = 0
-                Me.Hide()
+                Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Exit Sub
             Case 8
                 If Label1.Text = "" Then Exit Sub

@@ -11,7 +11,7 @@ Partial Friend Class Sk_Frmcreteria
         If K = 27 Then Text1.Text = ""
         If K = 13 Or K = 27 Then
             eventArgs.Handled = True
-            Me.Hide()
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
         ElseIf Sk_ModSelection.KeyValidateCreteria1(K) = 0 Then
             eventArgs.Handled = True
         End If

@@ -66,7 +66,7 @@ Partial Public Class clsImportPurJasper
         ' with a blank product name are skipped.
         If csvfile = True Or txtFile = True Then
             With FrmPurchaseImport
-                For iCount = 3 To .dg.Rows.Count - 1
+                For iCount = 3 To .dg.Rows.Count - 2
                     If .dg.Rows(iCount).Cells("pname").Value.ToString.Trim = "" Then
                         Continue For
                     Else

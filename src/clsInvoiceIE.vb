@@ -563,6 +563,7 @@ Partial Public Class clsInvoiceIE
                     Else
                         CompanyName = ""
                     End If
+                    If Not IsDBNull(rs3.Fields("NetInvoiceAmount").Value) Then NetInvoiceAmount = rs3.Fields("NetInvoiceAmount").Value
 
                     If Not IsDBNull(rs3.Fields("taxname").Value) Then
                         Taxname = rs3.Fields("taxname").Value

@@ -180,7 +180,7 @@ Public Class clsLhmsSync
         ' Leaves out the UFile column.
         Dim Str As String = "SELECT  regno, Seriestype, rdate, rtime, refdr, name, Parenttype, ParentName, add1, add2, city, [state], country, phone1, phone2, phone3, mob, email, age, height, [weight], purpose, sex, pincode, dateofbirth, Occupation, Religion, AutoInc, Maritalstatus, Allergyfrom, AgeText, PatientType, Qualification, Validtill, DoctorNo, Que, ApproxTime, Cancel, Cdate, Ctime, CRefund, Rcharge, Reason, voucherno, UserName, QStatus FROM    newregistration"
         Dim da As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Str, con)
-        Dim dt As DataTable = New DataTable()
+        Dim dt As DataTable = New DataTable("table1")
         da.Fill(dt)
         Dim dv As DataView
         dv = New DataView()

@@ -129,16 +129,6 @@ Module common
 
                 If arr.Length = 2 Then exeType = arr(1) Else If arr.Length = 3 Then exeType = arr(2)
                 conImport.ConnectionString = connStr
-                If typeStr.Trim() <> "" Then
-                    If typeStr = "INV" Then
-                        Dim invPath As String = dmGetFileSetting("INVIMP", conImport)
-                        ObjModTransfer.DM_Fill_FileListInGrid(invPath, "INV", False)
-                    ElseIf typeStr = "ORD" Then
-                        Dim ordPath As String = dmGetFileSetting("ORDIMP", conImport)
-                        ObjModTransfer.DM_Fill_FileListInGrid(ordPath, "ORD", False)
-                    End If
-
-                End If
                 For idx As Integer = 0 To arr.Length - 1
                     Select Case arr(idx).ToUpper
                         Case "S"
@@ -189,6 +179,16 @@ Module common
 
             If Not Directory.Exists(Application.StartupPath + "\upload") Then
                 Directory.CreateDirectory(Application.StartupPath + "\upload")
+            End If
+            If typeStr.Trim() <> "" Then
+                If typeStr = "INV" Then
+                    Dim invPath As String = dmGetFileSetting("INVIMP", conImport)
+                    ObjModTransfer.DM_Fill_FileListInGrid(invPath, "INV", False)
+                ElseIf typeStr = "ORD" Then
+                    Dim ordPath As String = dmGetFileSetting("ORDIMP", conImport)
+                    ObjModTransfer.DM_Fill_FileListInGrid(ordPath, "ORD", False)
+                End If
+
             End If
             If openPurImport Then
                 frmPurchaseImport.txtParty.Text = partyname

@@ -8,7 +8,7 @@ Partial Class dmMulticolMultiSelection
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Enter Then
             e.Handled = True
             DG.EndEdit()
-            Me.Hide()
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
         ElseIf e.KeyCode = Keys.Space AndAlso DG.Focused AndAlso DG.CurrentRow IsNot Nothing Then
             e.Handled = True
             DG.CurrentRow.Cells(0).Value = Not CBool(If(DG.CurrentRow.Cells(0).Value, False))

@@ -48,7 +48,7 @@ Partial Class frmLhmsDashBoard
         Me.dgChart.AllowUserToAddRows = False
         Me.dgChart.AllowUserToDeleteRows = False
         Me.dgChart.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgChart.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.dgChart.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.dgChart.Location = New System.Drawing.Point(12, 30)
         Me.dgChart.Name = "dgChart"
         Me.dgChart.ReadOnly = True

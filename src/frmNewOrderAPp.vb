@@ -561,6 +561,31 @@ Partial Public Class frmNewOrderAPp
         objAppMgt.dmCreateDbFileforUpload(dt, "GROUP.db", strSql, False, False)
     End Function
 
+    ' Transaction: shows the transaction panel (entry list, dates, progress) over the master list.
+    Private Sub Label15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label15.Click
+        pnlTr.Visible = True
+    End Sub
+    ' District: lists the districts in the master grid, with no filter, as Group does in frmOrderAppMaster.
+    Private Sub Label16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label16.Click
+        pnlTr.Visible = False
+        dmEnableDisable(False)
+        DmBindDistrictWithFltr(common.con)
+    End Sub
+    ' Tax Plan: builds TAXPLAN.db for upload.
+    Private Sub Label17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label17.Click
+        dmExportTaxPlanDB()
+    End Sub
+    ' Counts the seconds beside ProgressBar1 while the timer runs.
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        lblpbTime.Text = Val(lblpbTime.Text) + 1 & " sec"
+    End Sub
+    ' The hidden F3 flag ticks or unticks every transaction row, as chkFlag does in frmOrderApp.
+    Private Sub chkF3Flag_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkF3Flag.CheckedChanged
+        For i As Integer = 0 To DG.Rows.Count - 1
+            DG.Rows(i).Cells(0).Value = chkF3Flag.Checked
+        Next
+    End Sub
+
     Private Function dmCheckFileCreationPath(ByVal _LCON As OleDb.OleDbConnection) As String
         Return frmOrderAppMaster.dmCheckFileCreationPath(_LCON)
     End Function

@@ -353,7 +353,7 @@ Public Class FrmPurchaseImport
                 With obj
                     ' Passes SelectedValue, the setting's sno, whereas Label5_Click passes the
                     ' setting name.
-                    .txtsettingnme.Text = ComboSetting.SelectedValue
+                    .txtsettingnme.Text = ComboSetting.Text
                 End With
             End If
         End If
@@ -398,7 +398,7 @@ Public Class FrmPurchaseImport
 
         ' Settings are looked up by name, so if two share a name only the first row's file type is
         ' used. Any type other than EXCELFILE or CSVFILE is treated as a text file.
-        Qry = "select fileType from PurImportSetting where sname ='" & Replace(ComboSetting.Text, "'", "''") & "'"
+        Qry = "select fileType,fileName from PurImportSetting where sname ='" & Replace(ComboSetting.Text, "'", "''") & "'"
         dtbl = common.as_TableDataListInDataTable(Qry, objcon)
 
         lblSettingType.Text = "Please Select Setting"

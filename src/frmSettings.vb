@@ -143,7 +143,7 @@ Public Class frmSettings
 
                     If Browse.ShowDialog() = DialogResult.OK Then
                         Location = Browse.SelectedPath
-                        DGV.Rows(e.RowIndex).Cells(2).Value = Location
+                        DGV.Rows(e.RowIndex).Cells(1).Value = Location
                     End If
                 End If
             End If
@@ -157,7 +157,7 @@ Public Class frmSettings
 
                     If Browse.ShowDialog() = DialogResult.OK Then
                         Location = Browse.FileName
-                        DGV.Rows(e.RowIndex).Cells(2).Value = Location
+                        DGV.Rows(e.RowIndex).Cells(1).Value = Location
                     End If
                 End If
             End If
@@ -208,8 +208,8 @@ Err:
 
             cmd = New OleDb.OleDbCommand(sqlstr, common.con)
             ' Concatenating with "" stores an empty string instead of a null for an empty cell.
-            cmd.Parameters.AddWithValue("@SettingName", "" & DGV.Rows(i).Cells(1).Value)
-            cmd.Parameters.AddWithValue("@Location", "" & DGV.Rows(i).Cells(2).Value)
+            cmd.Parameters.AddWithValue("@SettingName", "" & DGV.Rows(i).Cells(0).Value)
+            cmd.Parameters.AddWithValue("@Location", "" & DGV.Rows(i).Cells(1).Value)
             cmd.ExecuteNonQuery()
             i_Flg = True
         Next

@@ -26,19 +26,42 @@ Friend Module JetSql
         Return ConnValue(cs, "Data Source").Replace("\"c, "/"c)
     End Function
 
+    ' One SQLite connection per file, shared by every open wrapper on it (Access lets separate connections
+    ' write side by side; separate SQLite connections would wait on each other's transactions).
+    Private ReadOnly Pool As New Dictionary(Of String, SqliteConnection)(StringComparer.Ordinal)
+    Private ReadOnly Refs As New Dictionary(Of SqliteConnection, Integer)
+
     Public Function OpenDb(cs As String) As SqliteConnection
         If Not Registered Then
             Registered = True
-            For Each t In GetType(JetSql).Assembly.GetTypes()
-                If t.IsSubclassOf(GetType(SqliteFunction)) AndAlso t.Namespace = GetType(JetFn).Namespace AndAlso t.Name.StartsWith("JetFn") Then SqliteFunction.RegisterFunction(t)
+            For Each ft As Type In GetType(JetSql).Assembly.GetTypes()
+                If ft.IsSubclassOf(GetType(SqliteFunction)) AndAlso ft.Namespace = GetType(JetFn).Namespace AndAlso ft.Name.StartsWith("JetFn") Then SqliteFunction.RegisterFunction(ft)
             Next
         End If
         Dim path = FilePath(cs)
         If Not IO.File.Exists(path) Then Throw New Global.System.Data.OleDb.OleDbException("Could not find file '" & ConnValue(cs, "Data Source") & "'.")
-        Dim con As New SqliteConnection("Data Source=" & path & ";Version=3")
-        con.Open()
-        Return con
+        path = IO.Path.GetFullPath(path)
+        SyncLock Pool
+            Dim con As SqliteConnection = Nothing
+            If Not Pool.TryGetValue(path, con) Then
+                con = New SqliteConnection("Data Source=" & path & ";Version=3")
+                con.Open()
+                Pool(path) = con : Refs(con) = 0
+            End If
+            Refs(con) += 1
+            Return con
+        End SyncLock
     End Function
+
+    Public Sub CloseDb(con As SqliteConnection)
+        SyncLock Pool
+            Refs(con) -= 1
+            If Refs(con) > 0 Then Return
+            Refs.Remove(con)
+            For Each k In Pool.Where(Function(kv) kv.Value Is con).Select(Function(kv) kv.Key).ToList() : Pool.Remove(k) : Next
+        End SyncLock
+        con.Close() : con.Dispose()
+    End Sub
 
     ' Names of the date/time columns of every table of the file (the translator converts literals beside them).
     Public Function DateCols(con As SqliteConnection, Optional reload As Boolean = False) As HashSet(Of String)

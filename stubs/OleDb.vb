@@ -91,7 +91,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Sub Close()
             If Tx IsNot Nothing Then Tx.Rollback()
-            If Db IsNot Nothing Then Db.Close() : Db.Dispose() : Db = Nothing
+            If Db IsNot Nothing Then Global.JetEngine.JetSql.CloseDb(Db) : Db = Nothing
             Book = Nothing
             _state = ConnectionState.Closed
         End Sub
@@ -113,7 +113,7 @@ Namespace Global.System.Data.OleDb
         Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
             If _state <> ConnectionState.Open OrElse Db Is Nothing Then Throw New InvalidOperationException("The connection is not open.")
             If Tx IsNot Nothing Then Throw New InvalidOperationException("OleDbConnection does not support parallel transactions.")
-            Tx = New OleDbTransaction(Me, Db.BeginTransaction())
+            Tx = New OleDbTransaction(Me)
             Return Tx
         End Function
 
@@ -178,12 +178,11 @@ Namespace Global.System.Data.OleDb
                     Next
                     Throw New OleDbException("The Microsoft Access database engine could not find the object '" & name & "'.")
                 End If
-                Dim stx = If(Tx Is Nothing, Nothing, Tx.Inner)
                 If wantRows AndAlso Global.JetEngine.JetSql.IsSelect(sql) Then
                     affected = -1
-                    Return Global.JetEngine.JetSql.Query(Db, stx, sql, values)
+                    Return Global.JetEngine.JetSql.Query(Db, Nothing, sql, values)
                 End If
-                affected = Global.JetEngine.JetSql.Exec(Db, stx, sql, values)
+                affected = Global.JetEngine.JetSql.Exec(Db, Nothing, sql, values)
                 Return Nothing
             Catch ex As SqliteException
                 Throw New OleDbException(ex.Message, ex)
@@ -191,12 +190,21 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
+    ' A transaction is a SQLite savepoint on the file's shared connection.
     Public Class OleDbTransaction
         Inherits DbTransaction
+        Private Shared _seq As Integer
         Private ReadOnly _con As OleDbConnection
-        Friend Inner As SqliteTransaction
-        Friend Sub New(con As OleDbConnection, inner As SqliteTransaction)
-            _con = con : Me.Inner = inner
+        Private _name As String
+        Friend Sub New(con As OleDbConnection)
+            _con = con : _seq += 1 : _name = "oledbtx" & _seq
+            Sp("SAVEPOINT " & _name)
+        End Sub
+        Private Sub Sp(sql As String)
+            Using c = _con.Db.CreateCommand()
+                c.CommandText = sql
+                c.ExecuteNonQuery()
+            End Using
         End Sub
         Public Shadows ReadOnly Property Connection As OleDbConnection
             Get
@@ -214,19 +222,22 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
         Public Overrides Sub Commit()
-            If Inner Is Nothing Then Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
-            Inner.Commit() : Finish()
+            Finish("RELEASE " & _name)
         End Sub
         Public Overrides Sub Rollback()
-            If Inner Is Nothing Then Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
-            Inner.Rollback() : Finish()
+            Finish("ROLLBACK TO " & _name & "; RELEASE " & _name)
         End Sub
-        Private Sub Finish()
-            Inner.Dispose() : Inner = Nothing
+        Private Sub Finish(sql As String)
+            If _name Is Nothing Then Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
+            Try
+                Sp(sql)
+            Catch ex As SqliteException   ' already ended by an outer savepoint of another connection on the file
+            End Try
+            _name = Nothing
             If _con.Tx Is Me Then _con.Tx = Nothing
         End Sub
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing AndAlso Inner IsNot Nothing Then Rollback()
+            If disposing AndAlso _name IsNot Nothing Then Rollback()
             MyBase.Dispose(disposing)
         End Sub
     End Class

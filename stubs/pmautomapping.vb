@@ -12,6 +12,10 @@ Namespace Global.pmautomapping
             Return t.Trim().Trim("["c, "]"c).ToLower()
         End Function
 
+        Private Shared Function Norm(ByVal p As String) As String
+            Return p.Replace("\"c, Path.DirectorySeparatorChar)
+        End Function
+
         Private Shared Function Conn() As OleDbConnection
             Dim cs = Global.PMS_IE.common.con.ConnectionString
             If String.IsNullOrEmpty(cs) Then cs = Global.PMS_IE.common.ADOStrcnn
@@ -77,6 +81,7 @@ Namespace Global.pmautomapping
                         If c.DataType Is GetType(Date) Then c.DateTimeMode = DataSetDateTime.Unspecified
                     Next
                 Next
+                folder = Norm(folder)
                 Directory.CreateDirectory(folder)
                 Dim xml As New MemoryStream
                 ds.WriteXml(xml, XmlWriteMode.WriteSchema)
@@ -95,6 +100,7 @@ Namespace Global.pmautomapping
         ' Sends the file made by dmCreateCsvFileToUpload_WEB (<table>.zip beside the named file, else the named file) through the upload method; on "OK" the codes are recorded as uploaded.
         Public Function dmUploaCSVFILEToWeb(ByVal filePath As String, ByVal tableM As String, ByVal tableDe As String, ByVal pkField As String) As String
             Try
+                filePath = Norm(filePath)
                 Dim made = Path.Combine(Path.GetDirectoryName(filePath), Bare(tableM) & ".zip")
                 If File.Exists(made) Then filePath = made
                 If Not File.Exists(filePath) Then Return "NO FILE"

@@ -46,7 +46,7 @@ Module Server
             text = New XDocument(New XElement(Soap + "Envelope", New XAttribute(XNamespace.Xmlns + "soap", Soap.NamespaceName), New XElement(Soap + "Body", New XElement(Soap + "Fault",
                 New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message), New XElement("detail"))))).ToString()
         End Try
-        Console.WriteLine("{0} {1} {2} -> {3}", Now.ToString("HH:mm:ss"), ctx.Request.HttpMethod, ctx.Request.Url.PathAndQuery, status)
+        Console.WriteLine("{0} {1} {2} {3} -> {4}", Now.ToString("HH:mm:ss"), ctx.Request.HttpMethod, ctx.Request.Url.PathAndQuery, ctx.Request.Headers("SOAPAction"), status)
         Dim b = Encoding.UTF8.GetBytes(text)
         ctx.Response.StatusCode = status
         ctx.Response.ContentType = mime
