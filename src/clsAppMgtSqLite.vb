@@ -64,7 +64,7 @@ Public Class clsAppMgtSqLite
         End If
         Dim fInfo As New IO.FileInfo(FLPath)
         Dim alluploadws As New DORROLIN.pmsWebService
-        alluploadws.Url = "http://pms-service.example/pmswebservice.asmx"
+        alluploadws.Url = My.Settings.PMS_IE_DORROLIN_pmsWebService
         alluploadws.Timeout = System.Threading.Timeout.Infinite
         Try
 

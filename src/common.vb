@@ -375,7 +375,7 @@ Module common
 
     Public Function dmCheckInternet() As Boolean
         Try
-            Dim TcpClient1 As New System.Net.Sockets.TcpClient("www.google.com", 80)
+            Dim TcpClient1 As New System.Net.Sockets.TcpClient(Split(My.Settings.InternetCheckHost, ":")(0), CInt(Split(My.Settings.InternetCheckHost, ":")(1)))
             TcpClient1.Close()
             Return True
         Catch ex As Exception
