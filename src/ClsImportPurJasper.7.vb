@@ -110,13 +110,13 @@ Partial Public Class clsImportPurJasper
             billcashDisPos = BillPreviewTable.Rows(0)("cashDisPos")
             exciseDutyPos = BillPreviewTable.Rows(0)("excisePos")
             billdisPerPos = BillPreviewTable.Rows(0)("disPerPos")
-            billInvnoPos = BillPreviewTable.Rows(0)("invnoPos")
+            invno = BillPreviewTable.Rows(0)("invnoPos")
             freeQtyPos = BillPreviewTable.Rows(0)("freeQtyPos")
             expectPos = BillPreviewTable.Rows(0)("expDatePos")
             expDateFormat = BillPreviewTable.Rows(0)("expDateFormat")
             tradepos = BillPreviewTable.Rows(0)("tradeRatePos")
             instPos = BillPreviewTable.Rows(0)("instRatePos")
-            invdatePos = BillPreviewTable.Rows(0)("invDatePos")
+            invdate = BillPreviewTable.Rows(0)("invDatePos")
             invDateFormat = BillPreviewTable.Rows(0)("invDateFormat")
         End If
         ' prdNamePos may list up to three comma-separated column numbers, and the item name is
@@ -149,10 +149,9 @@ Partial Public Class clsImportPurJasper
             ' Only the first worksheet of the workbook is read.
             xlWorkSheet = xlWorkBook.Sheets(1)
 
-            ' Data rows start one row below the number held in barcodePos. A barcode in column 1
-            ' starts at row 2, and a barcode in column 3 starts at row 4. If the barcode column is
-            ' unmapped (0), reading starts at row 1.
-            StartRow = Fix(Val(barcodePos) + 1)
+            ' Data rows start one row below the heading row (headPos). With no heading row (0),
+            ' reading starts at row 1.
+            StartRow = Fix(Val(BillPreviewTable.Rows(0)("headPos")) + 1)
             With xlWorkSheet.UsedRange
 
                 ' Cells on UsedRange are addressed relative to the top-left cell of the used
@@ -733,7 +732,7 @@ Partial Public Class clsImportPurJasper
                         End If
                     End If
                     ' A footer line fills one row, and it reuses item columns. The footer text
-                    ' goes in pname, the invoice number in group, bill tax in batchno, bill
+                    ' goes in pname, group stays blank, bill tax in batchno, bill
                     ' discount in qty, freight in MRP, cash discount in SaleRate, and excise in
                     ' purRate. Code that reads the preview must use this mapping for the row whose
                     ' pno is "F".

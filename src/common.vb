@@ -170,6 +170,7 @@ Module common
             con = New OleDbConnection(connStr)
             con.Open()
             Dim dataBaseName As String = Path.GetFileName(con.DataSource)
+            DbFile = "[" & con.DataSource & "]"
 
             Try
                 sectorId = GetValue("sectorid", "company")

@@ -49,6 +49,7 @@ Partial Class frmPartnerList
         'Label1
         '
         Me.Label1.AutoSize = True
+        Me.Label1.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.Label1.Location = New System.Drawing.Point(12, 348)
         Me.Label1.Name = "Label1"
         Me.Label1.TabIndex = 1
@@ -65,6 +66,7 @@ Partial Class frmPartnerList
         'Label2
         '
         Me.Label2.AutoSize = True
+        Me.Label2.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.Label2.Location = New System.Drawing.Point(12, 376)
         Me.Label2.Name = "Label2"
         Me.Label2.TabIndex = 3
@@ -72,6 +74,7 @@ Partial Class frmPartnerList
         '
         'cmbParty
         '
+        Me.cmbParty.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.cmbParty.Location = New System.Drawing.Point(110, 373)
         Me.cmbParty.Name = "cmbParty"
         Me.cmbParty.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend

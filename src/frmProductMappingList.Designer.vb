@@ -89,6 +89,7 @@ Partial Class frmProductMappingList
         'Label2
         '
         Me.Label2.AutoSize = True
+        Me.Label2.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.Label2.Location = New System.Drawing.Point(12, 382)
         Me.Label2.Name = "Label2"
         Me.Label2.TabIndex = 5
@@ -105,6 +106,7 @@ Partial Class frmProductMappingList
         'Label3
         '
         Me.Label3.AutoSize = True
+        Me.Label3.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.Label3.Location = New System.Drawing.Point(420, 382)
         Me.Label3.Name = "Label3"
         Me.Label3.TabIndex = 7
@@ -121,6 +123,7 @@ Partial Class frmProductMappingList
         'Label4
         '
         Me.Label4.AutoSize = True
+        Me.Label4.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.Label4.Location = New System.Drawing.Point(12, 410)
         Me.Label4.Name = "Label4"
         Me.Label4.TabIndex = 9
@@ -128,6 +131,7 @@ Partial Class frmProductMappingList
         '
         'cmbProduct
         '
+        Me.cmbProduct.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.cmbProduct.Location = New System.Drawing.Point(110, 407)
         Me.cmbProduct.Name = "cmbProduct"
         Me.cmbProduct.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend

@@ -351,8 +351,6 @@ Public Class FrmPurchaseImport
         If ComboSetting.Items.Count > 0 Then
             If ComboSetting.SelectedIndex > 0 Then
                 With obj
-                    ' Passes SelectedValue, the setting's sno, whereas Label5_Click passes the
-                    ' setting name.
                     .txtsettingnme.Text = ComboSetting.Text
                 End With
             End If

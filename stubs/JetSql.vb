@@ -103,6 +103,8 @@ Friend Module JetSql
             fm.Add(f) : fm.Add(f & " H:mm:ss") : fm.Add(f & " H:mm") : fm.Add(f & " h:mm:ss tt") : fm.Add(f & " h:mm tt") : fm.Add(f & "THH:mm:ss")
         Next
         If Date.TryParseExact(s, fm.ToArray(), Inv, DateTimeStyles.AllowWhiteSpaces, d) Then Return True
+        ' A time alone is a time on Access's day zero.
+        If Date.TryParseExact(s, {"H:mm:ss", "H:mm", "h:mm:ss tt", "h:mm tt"}, Inv, DateTimeStyles.AllowWhiteSpaces, d) Then d = New Date(1899, 12, 30).Add(d.TimeOfDay) : Return True
         If monthFirst Then Return ParseLocalDate(s, d, False)
         Return False
     End Function
@@ -183,6 +185,8 @@ Friend Module JetSql
                 Dim j = sql.IndexOf("]"c, i)
                 If j < 0 Then j = n - 1
                 Dim name = sql.Substring(i + 1, j - i - 1)
+                ' [path of the database].table names a table of that database: here, the open one.
+                If j + 1 < n AndAlso sql(j + 1) = "."c AndAlso (name.Contains("\") OrElse name.Contains("/")) Then i = j + 2 : Continue While
                 o.Append(sql, i, j - i + 1) : i = j + 1
                 lastKind = "id" : lastWord = name
                 dState = If(dateCols.Contains(name), 1, 0) : Continue While

@@ -20,4 +20,19 @@ Public Class LhmsTests
         Assert.Equal("1", c.Rows(1)(1).ToString())
         Assert.Equal("R1", obj.newRegistration()(0)("regno"))
     End Sub
+
+    ' Issue 11: frmNewOrderAPp's District label and hidden F3 flag reach their handlers.
+    <Fact>
+    Public Sub NewOrderAppDistrictAndF3FlagAreJoined()
+        SampleDb.OpenMain()
+        Using f As New frmNewOrderAPp
+            f.Show()
+            f.DG.Rows.Add(False, "Sale")
+            f.chkF3Flag.Checked = True
+            Assert.Equal(True, f.DG.Rows(0).Cells(0).Value)
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Label16, {EventArgs.Empty})
+            Assert.Equal("District", f.GD.Columns(1).HeaderText)
+            Assert.Equal(3, f.GD.Rows.Count)
+        End Using
+    End Sub
 End Class

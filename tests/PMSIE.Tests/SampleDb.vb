@@ -1,5 +1,8 @@
 Imports System.IO
+Imports Xunit
 Imports Mono.Data.Sqlite
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Makes a fresh copy of a sample database from stubs/db and opens the program's connections on it.
 Public Module SampleDb
@@ -7,14 +10,10 @@ Public Module SampleDb
         Dim dir = Path.Combine(Path.GetTempPath(), "pmsie-tests", Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim file = Path.Combine(dir, name & ".accdb")
-        Dim root = AppDomain.CurrentDomain.BaseDirectory
-        While Not Directory.Exists(Path.Combine(root, "stubs"))
-            root = Path.GetDirectoryName(root)
-        End While
         Using c As New SqliteConnection("Data Source=" & file)
             c.Open()
             Using cmd = c.CreateCommand()
-                cmd.CommandText = System.IO.File.ReadAllText(Path.Combine(root, "stubs", "db", name & ".sql"))
+                cmd.CommandText = System.IO.File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "db", name & ".sql"))
                 cmd.ExecuteNonQuery()
             End Using
         End Using
