@@ -65,6 +65,7 @@ Partial Class frmPrdMapping
         'Label2
         '
         Me.Label2.AutoSize = True
+        Me.Label2.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.Label2.Location = New System.Drawing.Point(12, 392)
         Me.Label2.Name = "Label2"
         Me.Label2.TabIndex = 3
@@ -72,6 +73,7 @@ Partial Class frmPrdMapping
         '
         'cmbProduct
         '
+        Me.cmbProduct.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.cmbProduct.Location = New System.Drawing.Point(90, 389)
         Me.cmbProduct.Name = "cmbProduct"
         Me.cmbProduct.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
