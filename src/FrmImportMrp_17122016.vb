@@ -85,7 +85,7 @@ Public Class FrmImportMrp
         End If
     End Sub
     Private Sub FrmPurchaseImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        dmMainLoad()
+        FrmPurchaseImport.Show()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -160,9 +160,9 @@ Public Class clsMapping
     End Function
 
     ''' <summary>
-    ''' Reads only the first row of the grid's bound DataTable, which must have CompName,
-    ''' MRPInclusiveTax and VAT. The mapping form opens only when the tax name does not already
-    ''' validate.
+    ''' Reads the grid's bound DataTable, which must have CompName, MRPInclusiveTax, VAT and
+    ''' TaxName: the percent and MRP flag come from the first line carrying TaxNameTT. The mapping
+    ''' form opens only when the tax name does not already validate.
     ''' </summary>
     Sub dmCreateTax(ByVal DGVDetail As DataGridView, ByVal TaxNameTT As String)
         Dim _tname As String = ""
@@ -170,19 +170,20 @@ Public Class clsMapping
         Dim _dt As New DataTable
         Dim _iv As New clsInvoiceIE
         _dt = DGVDetail.DataSource
+        Dim _r As DataRow = _dt.Select("TaxName='" & Replace(TaxNameTT, "'", "''") & "'")(0)
         _tname = _iv.dmValidateTaxName(_dt.Rows(0)("CompName"), TaxNameTT)
         If _tname.Trim <> "" Then Exit Sub
         Dim dlgt As New DialogResult
         dlgt = MessageBox.Show("Tax Not Mapped,Please map.")
         Dim _frm As New frmVATMAP
         _frm.txtTaxName.Text = TaxNameTT
-        _frm.lblMrpInclusive.Text = IIf(_dt.Rows(0)("MRPInclusiveTax") = False, "NO", "YES")
+        _frm.lblMrpInclusive.Text = IIf(_r("MRPInclusiveTax") = False, "NO", "YES")
         _frm.lblTaxName.Text = TaxNameTT
-        _frm.lblPer.Text = _dt.Rows(0)("VAT")
+        _frm.lblPer.Text = _r("VAT")
         _frm.lblPname.Text = _dt.Rows(0)("CompName")
         ' Candidate plans must match both the VAT percent and the MRP-inclusive flag, and both
         ' values are concatenated into the SQL.
-        _filtr = "SELECT taxname, [percent],iif( InclusiveInMrp=true,'YES','NO') as [MRP Inclusive],TaxOnRate,iif(TaxOnFree=true,'YES','NO') as TaxOnFree FROM taxplan where applicablefor=2 and percent=" & _dt.Rows(0)("VAT") & " and InclusiveInMrp=" & _dt.Rows(0)("MRPInclusiveTax") & " order by percent"
+        _filtr = "SELECT taxname, [percent],iif( InclusiveInMrp=true,'YES','NO') as [MRP Inclusive],TaxOnRate,iif(TaxOnFree=true,'YES','NO') as TaxOnFree FROM taxplan where applicablefor=2 and percent=" & _r("VAT") & " and InclusiveInMrp=" & _r("MRPInclusiveTax") & " order by percent"
         _dt = as_TableDataListInDataTable(_filtr, con)
         _dt.Columns.Add("Tax On Rate", System.Type.GetType("System.String"))
         For ind = 0 To _dt.Rows.Count - 1

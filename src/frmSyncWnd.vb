@@ -287,7 +287,6 @@ Public Class frmSyncWnd
                 End While
                 reader.Close()
             End If
-            MsgBox(tme)
             Me.cmbAuto.Text = tme
 
         Catch ex As Exception
@@ -411,9 +410,8 @@ Public Class frmSyncWnd
 
     Private Sub bgwDFile_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwDFile.DoWork
         Try
-            ' Url is not set here, unlike in the upload worker, so the proxy keeps whatever
-            ' address it was created with.
             Dim obj1 As New tmsWebSync.tmpWebSync
+            obj1.Url = common.WSURL
 
             If chkDwBill.Checked Then
                 Dim Filemem As Byte() = obj1.dmDownloadCSVFILeToWnd("sale", "saledetail", "invno", common.licno)

@@ -27,13 +27,7 @@ Public Class pmsClsMultiUnit_UC
         If dt.Rows.Count = 0 Then Exit Sub
         Dim cn As OleDbConnection = common.con
         If cn.State <> ConnectionState.Open Then cn.Open()
-        Dim cmd As New OleDbCommand("select count(*) from multiunitdetail where 1=0", cn)
-        Try
-            cmd.ExecuteScalar()
-        Catch
-            cmd = New OleDbCommand("create table multiunitdetail (transtype integer, sno text(50), location text(50), direction integer, rowno integer, pno1 double, batchno text(50), unitsperpack double, quantity double, freequantity double, loosequantity double, units double, unitname text(50), looseunit text(50), remarks text(255))", cn)
-            cmd.ExecuteNonQuery()
-        End Try
+        Dim cmd As OleDbCommand
         If replace Then
             cmd = New OleDbCommand("delete from multiunitdetail where transtype=? and sno=?", cn)
             cmd.Parameters.AddWithValue("?", transType)

@@ -96,13 +96,13 @@ Public Class tmsMain
     End Sub
 
     Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
-        frmAllWorkM_SMS.MdiParent = Me
-        frmAllWorkM_SMS.Show()
+        frmAllWorkT_SMS.MdiParent = Me
+        frmAllWorkT_SMS.Show()
     End Sub
 
     Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
-        frmAllWorkT_SMS.MdiParent = Me
-        frmAllWorkT_SMS.Show()
+        frmAllWorkM_SMS.MdiParent = Me
+        frmAllWorkM_SMS.Show()
     End Sub
 
     Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
@@ -264,7 +264,7 @@ Public Class tmsMain
                     For i = 0 To lisOfLastSyncDt.Count - 1
                         SplitedDate = Split(lisOfLastSyncDt(i), "|")
                         If msg.Trim <> "" Then
-                            msg = msg & " and cdate=#" & SplitedDate(0) & "#"
+                            msg = msg & " or cdate=#" & SplitedDate(0) & "#"
                         Else
                             msg = " cdate=#" & SplitedDate(0) & "#"
                         End If

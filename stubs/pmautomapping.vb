@@ -12,8 +12,14 @@ Namespace Global.pmautomapping
             Return t.Trim().Trim("["c, "]"c).ToLower()
         End Function
 
+        ' Backslashes made local; as on Windows, a name that exists here in another case (PMS-IE for pms-ie) is taken as it is.
         Private Shared Function Norm(ByVal p As String) As String
-            Return p.Replace("\"c, Path.DirectorySeparatorChar)
+            p = p.Replace("\"c, Path.DirectorySeparatorChar)
+            Dim dir = Path.GetDirectoryName(p), name = Path.GetFileName(p)
+            If String.IsNullOrEmpty(dir) OrElse File.Exists(p) OrElse Directory.Exists(p) Then Return p
+            dir = Norm(dir)
+            If Directory.Exists(dir) Then name = If(Directory.GetFileSystemEntries(dir).Select(Function(x) Path.GetFileName(x)).FirstOrDefault(Function(x) String.Equals(x, name, StringComparison.OrdinalIgnoreCase)), name)
+            Return Path.Combine(dir, name)
         End Function
 
         Private Shared Function Conn() As OleDbConnection

@@ -157,6 +157,9 @@ INSERT INTO purchasedetail (sno,pno,pno1,qtybilled,total,netrate,purchaserate,sa
 CREATE TABLE PurReturnDetail (creditno TEXT COLLATE NOCASE, pno1 LONG, batchno TEXT COLLATE NOCASE, quantity DOUBLE DEFAULT 0, quantityfree DOUBLE DEFAULT 0, status TEXT COLLATE NOCASE,
  amount CURRENCY DEFAULT 0, taxamount CURRENCY DEFAULT 0, rate1 CURRENCY DEFAULT 0, rate2 CURRENCY DEFAULT 0, scheme TEXT COLLATE NOCASE DEFAULT '', expdate DATETIME,
  discount CURRENCY DEFAULT 0, discountper DOUBLE DEFAULT 0, taxtype TEXT COLLATE NOCASE, mrp CURRENCY DEFAULT 0, packing TEXT COLLATE NOCASE);
+-- Multi-unit quantities of a bill (pmsClsMultiUnit_UC); transtype 1101 sale, 1201 purchase; direction 1 out of stock, 2 in.
+CREATE TABLE multiunitdetail (transtype LONG, sno TEXT COLLATE NOCASE, location TEXT COLLATE NOCASE, direction LONG, rowno LONG, pno1 DOUBLE, batchno TEXT COLLATE NOCASE,
+ unitsperpack DOUBLE, quantity DOUBLE, freequantity DOUBLE, loosequantity DOUBLE, units DOUBLE, unitname TEXT COLLATE NOCASE, looseunit TEXT COLLATE NOCASE, remarks TEXT COLLATE NOCASE);
 CREATE TABLE prodstockopening (pno1 LONG, batchno TEXT COLLATE NOCASE, quantity DOUBLE DEFAULT 0, quantityfree DOUBLE DEFAULT 0, purchaserate CURRENCY DEFAULT 0);
 CREATE TABLE transferin (sno TEXT COLLATE NOCASE, sdate DATETIME, pcode LONG, invamt CURRENCY DEFAULT 0, total CURRENCY DEFAULT 0, exciseamt CURRENCY DEFAULT 0, kotamt CURRENCY DEFAULT 0, proddis CURRENCY DEFAULT 0, postinginaccount LONG DEFAULT 1);
 CREATE TABLE transferout (invno TEXT COLLATE NOCASE, invdate DATETIME, pcode LONG, gross CURRENCY DEFAULT 0, total CURRENCY DEFAULT 0, prodwisediscount CURRENCY DEFAULT 0, postinginaccount LONG DEFAULT 1);

@@ -1,0 +1,83 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Mono.Data.Sqlite
+
+' Issue 8: the web-sync windows of the TMS, SMS and HMS start-ups, against the stand-in server started here.
+Public Class SyncTests
+    Implements IDisposable
+    Private ReadOnly srv As Process, store As String = Path.Combine(Path.GetTempPath(), "pmsie-tests", Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Dim port = 18000 + New Random().Next(2000)
+        srv = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}""", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PMSIEServer.exe"), port, store)) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        srv.StandardOutput.ReadLine()
+        SampleDb.OpenMain()
+        common.WSURL = "http://127.0.0.1:" & port & "/pms/pmswebservice/tmswebsync.asmx"
+        common.licno = "T" & port
+        common.exeType = "TMS"
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        srv.Kill()
+    End Sub
+
+    Private Function Stored(ByVal table As String, ByVal col As String) As String
+        Using c As New SqliteConnection("Data Source=" & Path.Combine(store, "store.db")), cmd = c.CreateCommand()
+            c.Open()
+            cmd.CommandText = "select group_concat(" & col & ") from (select " & col & " from """ & table & """ where licno = @l order by 1)"
+            cmd.Parameters.AddWithValue("@l", common.licno)
+            Return cmd.ExecuteScalar() & ""
+        End Using
+    End Function
+
+    ' Runs act, pumping messages until the window's workers are done, while a timer answers each message box.
+    Private Shared Sub Answering(ByVal act As Action, ParamArray workers() As System.ComponentModel.BackgroundWorker)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                   If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close()
+                               Next
+                           End Sub
+        t.Start() : act()
+        Dim until = Now.AddSeconds(2)
+        While workers.Any(Function(w) w.IsBusy) OrElse Now < until
+            Application.DoEvents()
+        End While
+        t.Stop()
+    End Sub
+
+    <Fact>
+    Public Sub AllTransactionsWindowPutsEveryTmsTableIntoTheStore()
+        Using f As New frmAllWorkT
+            f.Show()
+            Answering(Sub() f.btnUpload.PerformClick())
+        End Using
+        Assert.Equal("S1,S2,S3|PN101,PN102|PN-D1,PN-D2|PN-G1,PN-G2|PN-L1,PN-L2|PN-P1,PN-P2",
+                     String.Join("|", {"sale.invno", "chalan.cno", "delivery.deliveryno", "gatepass.sno", "load.sno", "pod.sno"}.Select(Function(c) Stored(c.Split("."c)(0), c.Split("."c)(1)))))
+    End Sub
+
+    <Fact>
+    Public Sub SmsTransactionMenuOpensTheEntryUploadWindow()
+        Using m As New tmsMain With {.IsMdiContainer = True}
+            m.ToolStripMenuItem3.PerformClick()
+            Assert.Equal({"frmAllWorkT_SMS"}, m.MdiChildren.Select(Function(x) x.Name).ToArray())
+            m.MdiChildren(0).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SyncWindowCreatesUploadsAndDownloadsTheBills()
+        common.exeType = "HMS"
+        Using f As New frmSyncWnd
+            f.Show()
+            f.chkUpBill.Checked = True
+            f.chkDwBill.Checked = True
+            Answering(Sub() f.btnCreateFl.PerformClick(), f.bgwCFile)
+            Answering(Sub() f.btnUpload.PerformClick(), f.bgwUFile)
+            Assert.Equal("S1,S2,S3", Stored("sale", "invno"))
+            common.RunQuery("delete from sale where invno='S1'", common.con)
+            Answering(Sub() f.btnDownload.PerformClick(), f.bgwDFile)
+        End Using
+        Assert.Equal("1", common.GetValue("count(*)", "sale", "invno", "'S1'"))
+    End Sub
+End Class
