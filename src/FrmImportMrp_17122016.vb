@@ -13,6 +13,7 @@ Public Class FrmImportMrp
             Dim SQL As String = ""
             Dim mRateTable As New DataTable
             Dim F As New frmProductMapping
+            DSMRP = New clsImportPurJasper_17122016().dmPrepareTableFromExcelFile(TextBox1.Text, pb1)
 
             pb1.Visible = True
             lblStatus.Text = "Validating new products start..."

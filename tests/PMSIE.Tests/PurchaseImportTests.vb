@@ -65,4 +65,14 @@ Public Class PurchaseImportTests
         Assert.Equal("AMOXY 250 CAP|PMS|2", Imp.dmGetMostMatchedProductName("AMOXY 250 CAPSULES"))
         Assert.Equal("", Imp.dmGetMostMatchedProductName("NEWCOUGH SYRUP 100ML"))
     End Sub
+
+    <Fact>
+    Public Sub UpdateMrpTakesTheMrpSheetIntoProductAndStock()
+        SampleDb.OpenMain()
+        Dim f As New FrmImportMrp
+        f.TextBox1.Text = Data("mrp.xlsx")
+        f.Show()
+        f.Button1.PerformClick()
+        Assert.Equal("33.5|33.5", dmFormTable("select p.mrp, s.mrp from product p, stock s where p.pno1=4 and s.pno1=4 and s.batchno='.'").Rows(0).ItemArray.Select(Function(v) CDbl(v).ToString()).Aggregate(Function(a, b) a & "|" & b))
+    End Sub
 End Class
