@@ -199,6 +199,7 @@ Module common
                 tmsMain.MenuSMS.Visible = False
                 tmsMain.MenuTMS.Visible = False
                 tmsMain.MenuHMS.Visible = False
+                If exeType = "SMS" Or exeType = "HMS" Then dmValidateServices(exeType)
                 WSURL = urlStr + "/pms/pmswebservice/tmswebsync.asmx"
                 If exeType <> "" Then
                     Select Case exeType
