@@ -3,8 +3,15 @@
 ''' </summary>
 Public Class frmAllWork
 
+    ' The tables listed (see modAllWork); each upload window is this form with its own list.
+    Protected Overridable ReadOnly Property Kind As String
+        Get
+            Return "ALL"
+        End Get
+    End Property
+
     Private Sub frmAllWork_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dmAllWorkStart(Me, DataGridView1, chkAll, lblStatus, btnUpload, btnClose, "ALL")
+        dmAllWorkStart(Me, DataGridView1, chkAll, lblStatus, btnUpload, btnClose, Kind)
     End Sub
 End Class
 

@@ -3,7 +3,9 @@
 ''' </summary>
 Public Class frmAllWorkM
 
-    Private Sub frmAllWorkM_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dmAllWorkStart(Me, DataGridView1, chkAll, lblStatus, btnUpload, btnClose, "M")
-    End Sub
+    Protected Overrides ReadOnly Property Kind As String
+        Get
+            Return "M"
+        End Get
+    End Property
 End Class

@@ -3,7 +3,9 @@
 ''' </summary>
 Public Class frmAllWorkM_HMS
 
-    Private Sub frmAllWorkM_HMS_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dmAllWorkStart(Me, DataGridView1, chkAll, lblStatus, btnUpload, btnClose, "M_HMS")
-    End Sub
+    Protected Overrides ReadOnly Property Kind As String
+        Get
+            Return "M_HMS"
+        End Get
+    End Property
 End Class

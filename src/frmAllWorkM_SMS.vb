@@ -3,7 +3,9 @@
 ''' </summary>
 Public Class frmAllWorkM_SMS
 
-    Private Sub frmAllWorkM_SMS_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dmAllWorkStart(Me, DataGridView1, chkAll, lblStatus, btnUpload, btnClose, "M_SMS")
-    End Sub
+    Protected Overrides ReadOnly Property Kind As String
+        Get
+            Return "M_SMS"
+        End Get
+    End Property
 End Class

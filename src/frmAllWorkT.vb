@@ -3,7 +3,9 @@
 ''' </summary>
 Public Class frmAllWorkT
 
-    Private Sub frmAllWorkT_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dmAllWorkStart(Me, DataGridView1, chkAll, lblStatus, btnUpload, btnClose, "T")
-    End Sub
+    Protected Overrides ReadOnly Property Kind As String
+        Get
+            Return "T"
+        End Get
+    End Property
 End Class

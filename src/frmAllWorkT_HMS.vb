@@ -3,7 +3,9 @@
 ''' </summary>
 Public Class frmAllWorkT_HMS
 
-    Private Sub frmAllWorkT_HMS_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dmAllWorkStart(Me, DataGridView1, chkAll, lblStatus, btnUpload, btnClose, "T_HMS")
-    End Sub
+    Protected Overrides ReadOnly Property Kind As String
+        Get
+            Return "T_HMS"
+        End Get
+    End Property
 End Class

@@ -3,7 +3,9 @@
 ''' </summary>
 Public Class frmAllWorkT_SMS
 
-    Private Sub frmAllWorkT_SMS_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dmAllWorkStart(Me, DataGridView1, chkAll, lblStatus, btnUpload, btnClose, "T_SMS")
-    End Sub
+    Protected Overrides ReadOnly Property Kind As String
+        Get
+            Return "T_SMS"
+        End Get
+    End Property
 End Class
