@@ -50,8 +50,6 @@ Namespace Global.ADODB
         Public Property ConnectionString As String = ""
         Public Property CursorLocation As CursorLocationEnum = CursorLocationEnum.adUseServer
         Public Property CommandTimeout As Integer = 30
-        Public Property ConnectionTimeout As Integer = 15
-        Public Property Provider As String = "Microsoft.ACE.OLEDB.12.0"
 
         Public ReadOnly Property State As Integer
             Get
@@ -90,18 +88,6 @@ Namespace Global.ADODB
             Return rs
         End Function
 
-        Public Function BeginTrans() As Integer
-            Open_().BeginTransaction()
-            Return 1
-        End Function
-        Public Sub CommitTrans()
-            If Open_().Tx Is Nothing Then Throw New InvalidOperationException("No transaction is active.")
-            Con.Tx.Commit()
-        End Sub
-        Public Sub RollbackTrans()
-            If Open_().Tx Is Nothing Then Throw New InvalidOperationException("No transaction is active.")
-            Con.Tx.Rollback()
-        End Sub
     End Class
 
     Public Class Field
@@ -124,12 +110,6 @@ Namespace Global.ADODB
                 _rs.SetValue(_col, v)
             End Set
         End Property
-        Public ReadOnly Property OriginalValue As Object
-            Get
-                Dim r = _rs.CurrentRow()
-                Return If(r.HasVersion(DataRowVersion.Original), r(_col, DataRowVersion.Original), DBNull.Value)
-            End Get
-        End Property
         Public ReadOnly Property Type As DataTypeEnum
             Get
                 Select Case System.Type.GetTypeCode(_col.DataType)
@@ -145,18 +125,6 @@ Namespace Global.ADODB
                     Case TypeCode.String : Return DataTypeEnum.adVarWChar
                     Case Else : Return If(_col.DataType Is GetType(Byte()), DataTypeEnum.adLongVarBinary, DataTypeEnum.adVariant)
                 End Select
-            End Get
-        End Property
-        Public ReadOnly Property DefinedSize As Integer
-            Get
-                If _col.DataType Is GetType(String) Then Return If(_col.MaxLength > 0, _col.MaxLength, 255)
-                Return 4
-            End Get
-        End Property
-        Public ReadOnly Property ActualSize As Integer
-            Get
-                Dim v = Value
-                Return If(TypeOf v Is DBNull, 0, Convert.ToString(v).Length)
             End Get
         End Property
     End Class
@@ -234,7 +202,6 @@ Namespace Global.ADODB
         Public Property CommandText As String = ""
         Public Property CommandType As CommandTypeEnum = CommandTypeEnum.adCmdText
         Public Property CommandTimeout As Integer = 30
-        Public Property Prepared As Boolean
         Public ReadOnly Property Parameters As New Parameters
         Public Function CreateParameter(Optional Name As String = "", Optional Type As DataTypeEnum = DataTypeEnum.adEmpty, Optional Direction As ParameterDirectionEnum = ParameterDirectionEnum.adParamInput, Optional Size As Integer = 0, Optional Value As Object = Nothing) As Parameter
             Return New Parameter With {.Name = Name, .Type = Type, .Direction = Direction, .Size = Size, .Value = Value}
@@ -270,8 +237,6 @@ Namespace Global.ADODB
         Public Property LockType As LockTypeEnum = LockTypeEnum.adLockReadOnly
         Public Property CursorLocation As CursorLocationEnum = CursorLocationEnum.adUseServer
         Public Property Source As Object = ""
-        Public Property CacheSize As Integer = 1
-        Public Property MaxRecords As Integer
 
         Public Sub New()
             _fields = New Fields(Me)
@@ -340,11 +305,6 @@ Namespace Global.ADODB
             Table = Nothing : _rows.Clear() : _adding = Nothing
         End Sub
 
-        Public Sub Requery(Optional Options As Integer = -1)
-            Dim src = Source
-            Close()
-            Open(src, _con, CursorType, LockType)
-        End Sub
 
         ' Rows in view after Filter and Sort; the cursor goes to the first.
         Private Sub Rebuild()
@@ -407,16 +367,6 @@ Namespace Global.ADODB
                 Return _rows.Count
             End Get
         End Property
-        Public Property AbsolutePosition As Integer
-            Get
-                If _pos < 0 Then Return -2
-                If _pos >= _rows.Count Then Return -3
-                Return _pos + 1
-            End Get
-            Set(v As Integer)
-                Flush() : _pos = v - 1
-            End Set
-        End Property
 
         Public Sub MoveFirst()
             Flush() : _pos = 0
@@ -429,14 +379,6 @@ Namespace Global.ADODB
             Flush()
             If _pos >= _rows.Count Then Throw New InvalidOperationException("Either BOF or EOF is True, or the current record has been deleted. Requested operation requires a current record.")
             _pos += 1
-        End Sub
-        Public Sub MovePrevious()
-            Flush()
-            If _pos < 0 Then Throw New InvalidOperationException("Either BOF or EOF is True, or the current record has been deleted. Requested operation requires a current record.")
-            _pos -= 1
-        End Sub
-        Public Sub Move(NumRecords As Integer, Optional Start As Object = Nothing)
-            Flush() : _pos = Math.Max(-1, Math.Min(_rows.Count, _pos + NumRecords))
         End Sub
 
         Public Property Filter As Object
@@ -460,11 +402,6 @@ Namespace Global.ADODB
         End Property
 
         ' The rows in view (after Filter and Sort), e.g. for binding a grid.
-        Public Function ToDataTable() As DataTable
-            Dim dt = Table.Clone()
-            For Each r In _rows : dt.ImportRow(r) : Next
-            Return dt
-        End Function
 
         Public Function GetString(Optional StringFormat As StringFormatEnum = StringFormatEnum.adClipString, Optional NumRows As Integer = -1, Optional ColumnDelimeter As String = "", Optional RowDelimeter As String = "", Optional NullExpr As String = "") As String
             If ColumnDelimeter = "" Then ColumnDelimeter = vbTab

@@ -395,10 +395,6 @@ Namespace Global.AxMSHierarchicalFlexGridLib
             If _fixedRows > 0 Then set_TextMatrix(0, Index, Value)
         End Sub
 
-        Public Function get_RowHeight(ByVal Index As Integer) As Integer
-            Return CInt(RowPixels(Index) * TwipsPerPixel())
-        End Function
-
         ' In twips; 0 hides the row, -1 restores the default height.
         Public Sub set_RowHeight(ByVal Index As Integer, ByVal Value As Integer)
             RowList(Index).Height = Value : Changed()

@@ -685,30 +685,6 @@ Namespace Global.System.Data.OleDb
                 MyBase.SelectCommand = v
             End Set
         End Property
-        Public Shadows Property InsertCommand As OleDbCommand
-            Get
-                Return CType(MyBase.InsertCommand, OleDbCommand)
-            End Get
-            Set(v As OleDbCommand)
-                MyBase.InsertCommand = v
-            End Set
-        End Property
-        Public Shadows Property UpdateCommand As OleDbCommand
-            Get
-                Return CType(MyBase.UpdateCommand, OleDbCommand)
-            End Get
-            Set(v As OleDbCommand)
-                MyBase.UpdateCommand = v
-            End Set
-        End Property
-        Public Shadows Property DeleteCommand As OleDbCommand
-            Get
-                Return CType(MyBase.DeleteCommand, OleDbCommand)
-            End Get
-            Set(v As OleDbCommand)
-                MyBase.DeleteCommand = v
-            End Set
-        End Property
     End Class
 
     Public Class OleDbCommandBuilder
@@ -720,15 +696,6 @@ Namespace Global.System.Data.OleDb
             Me.New()
             DataAdapter = adapter
         End Sub
-        Public Shadows Function GetInsertCommand() As OleDbCommand
-            Return CType(MyBase.GetInsertCommand(), OleDbCommand)
-        End Function
-        Public Shadows Function GetUpdateCommand() As OleDbCommand
-            Return CType(MyBase.GetUpdateCommand(), OleDbCommand)
-        End Function
-        Public Shadows Function GetDeleteCommand() As OleDbCommand
-            Return CType(MyBase.GetDeleteCommand(), OleDbCommand)
-        End Function
         Protected Overrides Sub ApplyParameterInfo(parameter As DbParameter, row As DataRow, statementType As StatementType, whereClause As Boolean)
         End Sub
         Protected Overrides Function GetParameterName(parameterOrdinal As Integer) As String
