@@ -411,7 +411,7 @@ Partial Public Class clsImportPurJasper
 nexti:
         Next
 
-        AddRoundoff = Math.Round(untax, 0) - untax
+        AddRoundoff = Math.Round(AddBillAmt, 0) - AddBillAmt
         ' Gross is rounded to a whole amount. Math.Round rounds halves to even, so 1234.5 becomes
         ' 1234 and 1235.5 becomes 1236.
         AddBillAmt = Math.Round(AddBillAmt, 0)

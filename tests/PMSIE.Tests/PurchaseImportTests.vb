@@ -31,8 +31,8 @@ Public Class PurchaseImportTests
         Preview("PUR1 CSV", Data("pur1.csv"), False)
         Dim res = Imp.dmImporPurchaseFrom_JasperFile(Data("pur1.csv"), 201, True)
         Assert.Equal("OK|2|INV-7781", String.Join("|", res.ToArray()))
-        Dim p = dmFormTable("select invno,invdate,noitem from purchase where sno='2'").Rows(0)
-        Assert.Equal("INV-7781|15/03/2026|2", p(0) & "|" & Format(p(1), "dd/MM/yyyy") & "|" & p(2))
+        Dim p = dmFormTable("select invno,invdate,noitem,gross,roundedoff from purchase where sno='2'").Rows(0)
+        Assert.Equal("INV-7781|15/03/2026|2|431|-0.2", p(0) & "|" & Format(p(1), "dd/MM/yyyy") & "|" & p(2) & "|" & p(3) & "|" & p(4))
         Assert.Equal("1:PB001:11,5:NS001:5", String.Join(",", dmFormTable("select s.pno1,s.batchno,s.quantity from stock s inner join purchasedetail d on d.pno1=s.pno1 and d.batchno=s.batchno where d.sno='2' order by s.pno1").Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray))))
     End Sub
 
