@@ -88,6 +88,9 @@ Public Class FrmImportMrp
     Private Sub FrmPurchaseImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         FrmPurchaseImport.Show()
     End Sub
+    Private Sub FrmImportMrp_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Me.Activate()
+    End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim ofg As New OpenFileDialog

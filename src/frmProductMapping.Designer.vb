@@ -85,6 +85,7 @@ Partial Class frmProductMapping
         '
         'Label1
         '
+        Me.Label1.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.Label1.AutoSize = True
         Me.Label1.Location = New System.Drawing.Point(12, 446)
         Me.Label1.Name = "Label1"
@@ -93,6 +94,7 @@ Partial Class frmProductMapping
         '
         'cmbProduct
         '
+        Me.cmbProduct.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.cmbProduct.Location = New System.Drawing.Point(90, 443)
         Me.cmbProduct.Name = "cmbProduct"
         Me.cmbProduct.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
@@ -159,6 +161,7 @@ Partial Class frmProductMapping
         '
         'chkMrpUpdate
         '
+        Me.chkMrpUpdate.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
         Me.chkMrpUpdate.AutoSize = True
         Me.chkMrpUpdate.Location = New System.Drawing.Point(12, 485)
         Me.chkMrpUpdate.Name = "chkMrpUpdate"
