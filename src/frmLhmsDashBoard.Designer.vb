@@ -24,7 +24,6 @@ Partial Class frmLhmsDashBoard
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label
         Me.dgChart = New System.Windows.Forms.DataGridView
-        Me.btnTakeIn = New System.Windows.Forms.Button
         Me.btnRefresh = New System.Windows.Forms.Button
         Me.Label2 = New System.Windows.Forms.Label
         Me.dgQueue = New System.Windows.Forms.DataGridView
@@ -55,15 +54,6 @@ Partial Class frmLhmsDashBoard
         Me.dgChart.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgChart.Size = New System.Drawing.Size(300, 100)
         Me.dgChart.TabIndex = 1
-        '
-        'btnTakeIn
-        '
-        Me.btnTakeIn.Location = New System.Drawing.Point(330, 30)
-        Me.btnTakeIn.Name = "btnTakeIn"
-        Me.btnTakeIn.Size = New System.Drawing.Size(130, 27)
-        Me.btnTakeIn.TabIndex = 2
-        Me.btnTakeIn.Text = "Take In Bookings"
-        Me.btnTakeIn.UseVisualStyleBackColor = True
         '
         'btnRefresh
         '
@@ -123,7 +113,6 @@ Partial Class frmLhmsDashBoard
         Me.ClientSize = New System.Drawing.Size(900, 600)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.dgChart)
-        Me.Controls.Add(Me.btnTakeIn)
         Me.Controls.Add(Me.btnRefresh)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.dgQueue)
@@ -141,7 +130,6 @@ Partial Class frmLhmsDashBoard
     End Sub
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents dgChart As System.Windows.Forms.DataGridView
-    Friend WithEvents btnTakeIn As System.Windows.Forms.Button
     Friend WithEvents btnRefresh As System.Windows.Forms.Button
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents dgQueue As System.Windows.Forms.DataGridView

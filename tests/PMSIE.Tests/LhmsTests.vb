@@ -1,24 +1,21 @@
 Imports System.Windows.Forms
 
 Public Class LhmsTests
-    ' Takes the queue in through clsLhmsSync as frmLhmsDashBoard does; a timer closes the message box it shows.
+    ' The LHMS start's dashboard reads the counts, queue and registrations from the database; Refresh reloads them.
     <Fact>
-    Public Sub TakingBookingsInAddsThemWithNewSnosAndTheCountsChange()
+    Public Sub DashboardShowsTheQueueAndRefreshReloadsIt()
         SampleDb.OpenMain()
-        common.WSURL = "http://127.0.0.1:8085/pms/pmswebservice.asmx"
-        Dim obj As New clsLhmsSync
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub() If Application.OpenForms.Count > 0 Then Application.OpenForms(Application.OpenForms.Count - 1).Close()
-        t.Start()
-        obj.dmSavePatientBooking(obj.dmGetPatientBookingFromWeb("LIC01"))
-        t.Stop()
-        Dim q = obj.dmGetPatientBookingFromWeb("LIC01")
-        Assert.Equal("1,2,3,4", String.Join(",", q.Rows.Cast(Of DataRow).Select(Function(r) r("sno").ToString())))
-        Assert.Equal("ASHA PATIL", q.Rows(2)("pname"))
-        Dim c = obj.dmGetPatientQueeChart()
-        Assert.Equal("4", c.Rows(0)(1).ToString())
-        Assert.Equal("1", c.Rows(1)(1).ToString())
-        Assert.Equal("R1", obj.newRegistration()(0)("regno"))
+        Using f As New frmLhmsDashBoard
+            f.Show()
+            Assert.Equal("2", f.dgChart.Rows(0).Cells(1).Value.ToString())
+            Assert.Equal("1", f.dgChart.Rows(1).Cells(1).Value.ToString())
+            Assert.Equal("ASHA PATIL", f.dgQueue.Rows(0).Cells("pname").Value)
+            Assert.Equal("R1", f.dgReg.Rows(0).Cells("regno").Value)
+            dmFormExec("insert into opdpatientque (sno,pname) values (3,'RAVI JOSHI')")
+            f.btnRefresh.PerformClick()
+            Assert.Equal(3, f.dgQueue.Rows.Count)
+            Assert.Equal("3", f.dgChart.Rows(0).Cells(1).Value.ToString())
+        End Using
     End Sub
 
     ' Issue 11: frmNewOrderAPp's District label and hidden F3 flag reach their handlers.
