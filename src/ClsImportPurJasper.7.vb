@@ -287,19 +287,19 @@ Partial Public Class clsImportPurJasper
                         r("instRate") = Format(0, "0.00")
                     End If
                     If Val(sizePos) <> 0 Then
-                        r("Size") = Microsoft.VisualBasic.Left(.cells(RowCnt, Val(sizePos)).value.ToString.Trim.Replace("-", ""), 100)
+                        r("Size") = Microsoft.VisualBasic.Left(Convert.ToString(.cells(RowCnt, Val(sizePos)).value).Trim.Replace("-", ""), 100)
                     Else
                         r("Size") = ""
                     End If
 
                     If Val(colorPos) <> 0 Then
-                        r("Color") = Microsoft.VisualBasic.Left(.cells(RowCnt, Val(colorPos)).value.ToString.Trim.Replace("-", ""), 50)
+                        r("Color") = Microsoft.VisualBasic.Left(Convert.ToString(.cells(RowCnt, Val(colorPos)).value).Trim.Replace("-", ""), 50)
                     Else
                         r("Color") = ""
                     End If
 
                     If Val(hsnPos) <> 0 Then
-                        r("HSN_Code") = Microsoft.VisualBasic.Left(.cells(RowCnt, Val(hsnPos)).value.ToString.Replace("-", ""), 40)
+                        r("HSN_Code") = Microsoft.VisualBasic.Left(Convert.ToString(.cells(RowCnt, Val(hsnPos)).value).Replace("-", ""), 40)
                     Else
                         r("HSN_Code") = ""
                     End If
@@ -349,7 +349,7 @@ Partial Public Class clsImportPurJasper
                     End If
 
                     If Val(schemePos) <> 0 Then
-                        r("Scheme") = Microsoft.VisualBasic.Left(.cells(RowCnt, Val(schemePos)).value.Replace("-", "").ToString, 15).ToString
+                        r("Scheme") = Microsoft.VisualBasic.Left(Convert.ToString(.cells(RowCnt, Val(schemePos)).value).Replace("-", "").ToString, 15).ToString
                     Else
                         r("Scheme") = ""
                     End If
@@ -377,13 +377,15 @@ Partial Public Class clsImportPurJasper
                 ' footer rows.
                 FrmPurchaseImport.lblnoofrecords.Text = PreviewTable.Rows.Count
             End With
+            xlWorkBook.Close(False)
+            xlApp.Quit()
 
         Else
             If csvfile = True Then
                 tmp = ""
                 Dim invdatevar As Date
                 Dim invnovar As String
-                invdatevar = Format(Now, "dd/MM/yyyy")
+                invdatevar = Now.Date
                 ' ReadLines streams the file one line at a time. lines counts every line read,
                 ' blank ones included.
                 For Each tmp In System.IO.File.ReadLines(flLocation)
@@ -537,7 +539,7 @@ Partial Public Class clsImportPurJasper
                                 ElseIf expiryFields.Length = 2 Then
                                     name = UCase(Fields(Val(fld1 - 1)) & "-" & (Fields(Val(fld2 - 1))))
                                 Else
-                                    If expiryFields.Length = 3 Then
+                                    If expiryFields.Length >= 3 Then
                                         name = UCase(Fields(Val(fld1 - 1)) & "-" & (Fields(Val(fld2 - 1))) & "-" & (Fields(Val(fld3 - 1))))
                                     End If
 
@@ -839,7 +841,7 @@ Partial Public Class clsImportPurJasper
                     tmp = ""
                     Dim invdatevar As Date
                     Dim invnovar As String
-                    invdatevar = Format(Now, "dd/MM/yyyy")
+                    invdatevar = Now.Date
                     For Each tmp In System.IO.File.ReadLines(flLocation)
                         lines = lines + 1
                         tmp = tmp.Replace(vbNullChar, "")
@@ -955,7 +957,7 @@ Partial Public Class clsImportPurJasper
                                         name1 = UCase(Fields(Val(fld1 - 1)) & "-" & (Fields(Val(fld2 - 1))))
 
                                     Else
-                                        If expiryFields.Length = 3 Then
+                                        If expiryFields.Length >= 3 Then
                                             name1 = UCase(Fields(Val(fld1 - 1)) & "-" & (Fields(Val(fld2 - 1))) & "-" & (Fields(Val(fld3 - 1))))
                                         End If
                                     End If
