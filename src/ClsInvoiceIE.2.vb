@@ -52,11 +52,11 @@ Partial Public Class clsInvoiceIE
             ' The UNION takes its column names from the first SELECT, so the return branch's
             ' status column is read below as "Reason" even though it is aliased differently. Sale
             ' lines always carry a blank Reason and a Rate2 of '0'.
-            strSQL = "SELECT taxplan.taxname, party.pname as PARTY, sale.invno AS BillNumber, sale.invdate AS BillDate, sale.challanno AS ChallanNumber, sale.challandate AS ChallanDate, sale.duedate AS PaymentDueDate, sale.remarks AS Remarks, party.pcode AS BuyerID, product.pno AS UPC, product.pno1 AS SupplierProductCode, product.pname AS SupplierProductName, product.pack1 AS SupplierProductPack1, product.pack2 AS SupplierProductPack2, saledetail.pno1 AS BuyerProductCode, saledetail.mrp AS MRP, saledetail.batchno AS Batch, saledetail.quantity AS Quantity, saledetail.freequantity AS FreeQuantity, saledetail.rate AS Rate, saledetail.amount AS Amount, saledetail.discountper AS Discount, saledetail.discount AS DiscountAmount, saledetail.scheme AS AddlScheme, saledetail.discountrs AS AddlDiscount, saledetail.scheme AS BaseSchemeQuantity, saledetail.scheme AS BaseSchemeFreeQuantity, ' ' AS Reason, '0' AS Rate2, taxplan.TaxOnRate AS Taxonrate, taxplan.reimbursable AS Reimbursable, taxplan.taxsur AS Taxsur, taxplan.percent AS TaxplanPercent, stock.expdate AS Expiry, PCOM.pname AS CompanyName,sale.gross as NetInvoiceAmount " & _
+            strSQL = "SELECT taxplan.taxname, party.pname as PARTY, sale.invno AS BillNumber, sale.invdate AS BillDate, sale.challanno AS ChallanNumber, sale.challandate AS ChallanDate, sale.duedate AS PaymentDueDate, sale.remarks AS Remarks, party.pcode AS BuyerID, product.pno AS UPC, product.pno1 AS SupplierProductCode, product.pname AS SupplierProductName, product.pack1 AS SupplierProductPack1, product.pack2 AS SupplierProductPack2, saledetail.pno1 AS BuyerProductCode, saledetail.mrp AS MRP, saledetail.batchno AS Batch, saledetail.quantity AS Quantity, saledetail.freequantity AS FreeQuantity, saledetail.rate AS Rate, saledetail.amount AS Amount, saledetail.discountper AS Discount, saledetail.discount AS DiscountAmount, saledetail.scheme AS AddlScheme, saledetail.discountrs AS AddlDiscount, saledetail.scheme AS BaseSchemeQuantity, saledetail.scheme AS BaseSchemeFreeQuantity, ' ' AS Reason, '0' AS Rate2, taxplan.TaxOnRate AS Taxonrate, taxplan.reimbursable AS Reimbursable, taxplan.taxsur AS Taxsur, taxplan.percent AS TaxplanPercent, stock.expdate AS Expiry, PCOM.pname AS CompanyName,sale.gross as NetInvoiceAmount, saledetail.productpos AS LinePos " & _
                      "FROM (((((saledetail INNER JOIN sale ON saledetail.invno = sale.invno) INNER JOIN party ON sale.pcode = party.pcode) INNER JOIN product ON saledetail.pno1 = product.pno1) INNER JOIN taxplan ON saledetail.taxper = taxplan.taxname) INNER JOIN stock ON (saledetail.batchno = stock.batchno) AND (saledetail.pno1 = stock.pno1)) LEFT JOIN party AS PCOM ON product.company = PCOM.pcode " & _
                      "WHERE (((sale.invno)='" & Replace(invno, "'", "''") & "')) " & _
                      "UNION " & _
-                     "SELECT taxplan.taxname, party.pname as PARTY, sale.invno AS BillNumber, sale.invdate AS BillDate, sale.challanno AS ChallanNumber, sale.challandate AS ChallanDate, sale.duedate AS PaymentDueDate, sale.remarks AS Remarks, party.pcode AS BuyerID, product.pno AS UPC, product.pno1 AS SupplierProductCode, product.pname AS SupplierProductName, product.pack1 AS SupplierProductPack1, product.pack2 AS SupplierProductPack2, salesreturndetail.pno1 AS BuyerProductCode, salesreturndetail.mrp AS MRP, salesreturndetail.batchno AS Batch, salesreturndetail.quantity AS Quantity, salesreturndetail.quantityfree AS FreeQuantity, salesreturndetail.rate1 AS Rate, salesreturndetail.amount AS Amount, salesreturndetail.discountper AS Discount, salesreturndetail.discount AS DiscountAmount, salesreturndetail.scheme AS AddlScheme, '0' AS AddlDiscount, salesreturndetail.scheme AS BaseSchemeQuantity, salesreturndetail.scheme AS BaseSchemeFreeQuantity, salesreturndetail.status AS Reasion, salesreturndetail.rate2 AS Rate2, taxplan.TaxOnRate AS Taxonrate, taxplan.reimbursable AS Reimbursable, taxplan.taxsur AS Taxsur, taxplan.percent AS TaxplanPercent, salesreturndetail.expdate AS Expiry, PCOM.pname as CompanyName,sale.gross as NetInvoiceAmount " & _
+                     "SELECT taxplan.taxname, party.pname as PARTY, sale.invno AS BillNumber, sale.invdate AS BillDate, sale.challanno AS ChallanNumber, sale.challandate AS ChallanDate, sale.duedate AS PaymentDueDate, sale.remarks AS Remarks, party.pcode AS BuyerID, product.pno AS UPC, product.pno1 AS SupplierProductCode, product.pname AS SupplierProductName, product.pack1 AS SupplierProductPack1, product.pack2 AS SupplierProductPack2, salesreturndetail.pno1 AS BuyerProductCode, salesreturndetail.mrp AS MRP, salesreturndetail.batchno AS Batch, salesreturndetail.quantity AS Quantity, salesreturndetail.quantityfree AS FreeQuantity, salesreturndetail.rate1 AS Rate, salesreturndetail.amount AS Amount, salesreturndetail.discountper AS Discount, salesreturndetail.discount AS DiscountAmount, salesreturndetail.scheme AS AddlScheme, '0' AS AddlDiscount, salesreturndetail.scheme AS BaseSchemeQuantity, salesreturndetail.scheme AS BaseSchemeFreeQuantity, salesreturndetail.status AS Reasion, salesreturndetail.rate2 AS Rate2, taxplan.TaxOnRate AS Taxonrate, taxplan.reimbursable AS Reimbursable, taxplan.taxsur AS Taxsur, taxplan.percent AS TaxplanPercent, salesreturndetail.expdate AS Expiry, PCOM.pname as CompanyName,sale.gross as NetInvoiceAmount, 0 AS LinePos " & _
                      "FROM (((((salesreturndetail INNER JOIN sale ON salesreturndetail.creditno = sale.invno) INNER JOIN party ON sale.pcode = party.pcode) INNER JOIN product ON salesreturndetail.pno1 = product.pno1) INNER JOIN taxplan ON salesreturndetail.taxtype = taxplan.taxname) INNER JOIN stock ON (salesreturndetail.batchno = stock.batchno) AND (salesreturndetail.pno1 = stock.pno1)) LEFT JOIN party AS PCOM ON product.company = PCOM.pcode " & _
                      "WHERE (((sale.invno)='" & Replace(invno, "'", "''") & "'))"
 
@@ -487,12 +487,13 @@ Partial Public Class clsInvoiceIE
                     InvMstRecordSet.MoveNext()
 
                 Loop
-                ' Closed only when rows were returned.
-                InvMstRecordSet.Close()
             End If
+            InvMstRecordSet.Close()
         Catch ex As Exception
             ' Any failure while reading shows the message and returns before a file is written.
             MsgBox(ex.Message, MsgBoxStyle.Information, "")
+            If InvMstRecordSet.State = ADODB.ObjectStateEnum.adStateOpen Then InvMstRecordSet.Close()
+            If con.State = ConnectionState.Open Then con.Close()
             Exit Sub
 
         End Try
@@ -504,16 +505,16 @@ Partial Public Class clsInvoiceIE
         If ConvtType = "CSV" Then
 
 
-            My.Computer.FileSystem.WriteAllText(InvFilePath & "INV_" & invno & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(strPartyName, "/", ""), "\", ""), " ", "") & ".csv", strHeader, False)
+            My.Computer.FileSystem.WriteAllText(InvFilePath & "INV_" & Replace(Replace(invno, "/", ""), "\", "") & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(strPartyName, "/", ""), "\", ""), " ", "") & ".csv", strHeader, False)
 
         ElseIf ConvtType = "TXT" Then
 
-            My.Computer.FileSystem.WriteAllText(InvFilePath & "INV_" & invno & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(strPartyName, "/", ""), "\", ""), " ", "") & ".txt", strHeader, False)
+            My.Computer.FileSystem.WriteAllText(InvFilePath & "INV_" & Replace(Replace(invno, "/", ""), "\", "") & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(strPartyName, "/", ""), "\", ""), " ", "") & ".txt", strHeader, False)
 
 
         ElseIf ConvtType = "XML" Then
             ' WriteXml writes the DataTable using its own table and column names as element names.
-            DtFinal.WriteXml(InvFilePath & "INV_" & invno & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(strPartyName, "/", ""), "\", ""), " ", "") & ".xml")
+            DtFinal.WriteXml(InvFilePath & "INV_" & Replace(Replace(invno, "/", ""), "\", "") & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(strPartyName, "/", ""), "\", ""), " ", "") & ".xml")
 
 
 
