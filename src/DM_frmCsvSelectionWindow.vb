@@ -58,7 +58,7 @@ Public Class DM_frmCsvSelectionWindow
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
-        On Error Resume Next
+        On Error GoTo ErrHandler
         Dim mdlbulk As New dm_ModCsvWindowSelection()
 
         Dim Filename As String = ""
@@ -99,6 +99,9 @@ Public Class DM_frmCsvSelectionWindow
         End If
 
 
+        Exit Sub
+ErrHandler:
+        MsgBox(Err.Description, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Import")
     End Sub
 
     ''' <summary>
