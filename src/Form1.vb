@@ -121,11 +121,12 @@ Public Class Form1
                 Return
             End If
 
-        Catch
+        Catch ex As Exception
             ' Any failure stops the three sync timers until the program restarts. The internet and
             ' service checks keep running.
             StopAllTimers()
             e.Cancel = True
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -275,9 +276,10 @@ Public Class Form1
             Else
                 dmPushImagePath_Web()
             End If
-        Catch
+        Catch ex As Exception
             StopAllTimers()
             e.Cancel = True
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -288,7 +290,7 @@ Public Class Form1
         Dim dealerCode
         Dim fp As String = Path.Combine(Application.StartupPath, "upload")
         obj.dmCreateCsvFileToUpload_WEB(table, "", key, fp, "", "", False, False)
-        obj.dmUploaCSVFILEToWeb(Path.Combine(dealerCode, $"{table}.csv"), table, detail, key)
+        obj.dmUploaCSVFILEToWeb(Path.Combine(fp, $"{table}.csv"), table, detail, key)
         objWeb.dmPrepareDataFromCsvToExecuteOnWEB(key, table, detail, common.licno)
     End Sub
 
@@ -458,11 +460,12 @@ Public Class Form1
                     e.Cancel = True
                     Exit Sub
                 End If
-            Catch
+            Catch ex As Exception
                 Timer1.Stop()
                 tmrAuto.Stop()
                 tmrOrdApp.Stop()
                 e.Cancel = True
+                MessageBox.Show(ex.Message)
                 Exit Sub
             End Try
         End If
