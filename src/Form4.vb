@@ -8,7 +8,7 @@ Public Class Form4
         Dim cmdstr As String = ""
         Dim constr As String = ""
         Dim conn As New OleDbConnection
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         Dim cmd As New OleDbCommand
         Dim codeLen As Integer = 0
         Dim retValue As String = ""
@@ -17,6 +17,7 @@ Public Class Form4
         conn.ConnectionString = constr
         If constr = "" Then Return ""
 
+        Try
         conn.Open()
         cmdstr = "select len(code) as LN from branch where branchno=" & branchno
         cmd = New OleDbCommand(cmdstr, conn)
@@ -41,7 +42,10 @@ Public Class Form4
                 retValue = dr("res")
             End If
         End If
-        conn.Close()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            conn.Close()
+        End Try
         Return retValue
 
     End Function
