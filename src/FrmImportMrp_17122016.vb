@@ -56,31 +56,39 @@ Public Class FrmImportMrp
             pb1.Value = 0
             ' One step per row, so the increment in the loop ends exactly at Maximum.
             pb1.Maximum = mTable.Rows.Count
+            Dim mFailed As Boolean = False
 
             For Each R As DataRow In mTable.Rows
                 ' Only the stock row with batchno '.' gets the new mrp, rounded to 2 decimals.
                 ' Other batches keep theirs.
-                SQL = "update stock set mrp = " & Math.Round(R("mrp"), 2) & " where pno1 = (select pno1 from product where pno = ?) and batchno='.'"
+                SQL = "update stock set mrp = ? where pno1 = (select pno1 from product where pno = ?) and batchno='.'"
                 Dim c1 As OleDbCommand = New OleDbCommand(SQL, con)
+                c1.Parameters.AddWithValue("?", Math.Round(R("mrp"), 2))
                 c1.Parameters.AddWithValue("?", R("pno").ToString())
-                ' A failing update is ignored, so the loop goes on to the next product.
+                ' A failing update is noted, and the loop goes on to the next product.
                 Try
                     c1.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    mFailed = True
                 End Try
-                SQL = "update product set mrp = " & Math.Round(R("mrp"), 2) & " where pno = ?"
+                SQL = "update product set mrp = ? where pno = ?"
                 c1 = New OleDbCommand(SQL, con)
+                c1.Parameters.AddWithValue("?", Math.Round(R("mrp"), 2))
                 c1.Parameters.AddWithValue("?", R("pno").ToString())
                 Try
                     c1.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    mFailed = True
                 End Try
                 pb1.Value = pb1.Value + 1
                 Application.DoEvents()
             Next
-            lblStatus.Text = "Task Completed."
+            If mFailed Then
+                lblStatus.Text = "Task completed with errors. Some prices were not updated."
+                MessageBox.Show("Some prices could not be updated.")
+            Else
+                lblStatus.Text = "Task Completed."
+            End If
 
             pb1.Value = 0
         End If
