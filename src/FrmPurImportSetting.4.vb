@@ -148,7 +148,7 @@ Partial Public Class FrmPurImportSetting
 
 
             Else
-                vQuery = "update PurImportSetting set sname = @_sname,pcode = @_pcode,fileType = @_fileType,fileName = @_fileName,headPos = @_headPos,invnoPos = @_invnoPos,invDatePos = @_invDatePos,invDateFormat = @_invDateFormat,barcodePos = @_barcodePos,prdNamePos = @_prdNamePos,groupPos = @_groupPos,batchPos = @_batchPos,qtyPos = @_qtyPos,freeQtyPos = @_freeQtyPos,mrpPos = @_mrpPos,saleRatePos = @_saleRatePos,purRatePos = @_purRatePos,tradeRatePos = @_tradeRatePos,instRatePos = @_instRatePos,sizePos = @_sizePos,colorPos = @_colorPos,hsnPos = @_hsnPos,taxPos = @_taxPos,sdisPos = @_sdisPos,disPos = @_disPos,disPerPos = @_disPerPos,schemePos = @_schemePos,expDatePos = @_expDatePos,expDateFormat = @_expDateFormat,excisePos = @_excisePos,freightPos = @_freightPos,cashDisPos = @_cashDisPos,footerPos = @_footerPos,pname=@_pname where sname = @_sname"
+                vQuery = "update PurImportSetting set sname = @_sname,pcode = @_pcode,fileType = @_fileType,fileName = @_fileName,headPos = @_headPos,invnoPos = @_invnoPos,invDatePos = @_invDatePos,invDateFormat = @_invDateFormat,barcodePos = @_barcodePos,prdNamePos = @_prdNamePos,groupPos = @_groupPos,batchPos = @_batchPos,qtyPos = @_qtyPos,freeQtyPos = @_freeQtyPos,mrpPos = @_mrpPos,saleRatePos = @_saleRatePos,purRatePos = @_purRatePos,tradeRatePos = @_tradeRatePos,instRatePos = @_instRatePos,sizePos = @_sizePos,colorPos = @_colorPos,hsnPos = @_hsnPos,taxPos = @_taxPos,sdisPos = @_sdisPos,disPos = @_disPos,disPerPos = @_disPerPos,schemePos = @_schemePos,expDatePos = @_expDatePos,expDateFormat = @_expDateFormat,excisePos = @_excisePos,freightPos = @_freightPos,cashDisPos = @_cashDisPos,footerPos = @_footerPos,pname=@_pname where sname = @_wsname"
             End If
 
             cn = clsPurSet.dmGetPmsUrConnection(True)
@@ -195,6 +195,7 @@ Partial Public Class FrmPurImportSetting
             cmd.Parameters.Add("@_footerPos", OleDb.OleDbType.Integer).Value = Val(Me.txtFooter.Text)
             ' The supplier name is saved as typed in txtParty.
             cmd.Parameters.Add("@_pname", OleDb.OleDbType.VarChar).Value = Me.txtParty.Text
+            If btnaccept.Text <> "&Accept" Then cmd.Parameters.Add("@_wsname", OleDb.OleDbType.VarChar).Value = Me.txtsettingnme.Text
 
 
             Try
@@ -313,6 +314,7 @@ Partial Public Class FrmPurImportSetting
             vQry = "SELECT SNAME,PNAME FROM PURIMPORTSETTING ORDER BY SNAME"
             vfontString = "MS Sans Serif;10,0,0,0,1"
             vMsg = Sk_MultiColSelectionWindow(txtsettingnme, vQry, objcon, txtsettingnme, strView, vFormat, vSearch, 1, 0, Nothing, "SETTING SELECTION WINDOW", 1, 0, vQry, 1, txtsettingnme, "^d,^e,{f9},{f3},{f12},^w,%c", "", 0, "", 0, 0, False, vfontString)
+            objcon.Close()
         End If
     End Sub
 
@@ -352,7 +354,12 @@ Partial Public Class FrmPurImportSetting
             ' The name is concatenated into the SQL, so single quotes are doubled. For example,
             ' A'B becomes 'A''B'.
             vSupallerDelete = ("delete from  PurImportSetting where sname = '" & txtsettingnme.Text.Replace("'", "''") & "'")
+            Err.Clear()
             common.RunQuery(vSupallerDelete, conUr)
+            If Err.Number <> 0 Then
+                MessageBox.Show(Err.Description, "PMS", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
             ClearSettingFrm()
             btnaccept.Text = "&Accept"
         End If
