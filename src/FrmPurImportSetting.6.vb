@@ -45,7 +45,7 @@ Partial Public Class FrmPurImportSetting
                 ' / 0 / A:B::" becomes {"Excel", "0", "A:B::"}.
                 Dim strArr() As String = Split(str.Trim.Replace(" ", ""), "/")
                 Dim stockstr As String = Nothing
-                For count As Integer = 0 To strArr.Length
+                For count As Integer = 0 To strArr.Length - 1
                     If count = 0 Then
                         Dim reced As String = strArr(count)
                         combofiletype.Text = strArr(count)
@@ -71,7 +71,7 @@ Partial Public Class FrmPurImportSetting
                 ' ""}: txtpno gets "A", txtpname gets "B", and group and batch number get blank
                 ' text.
                 Dim strArrstock() As String = Split(stockstr.Trim.Replace(" ", ""), ":")
-                For count As Integer = 0 To strArrstock.Length
+                For count As Integer = 0 To strArrstock.Length - 1
                     If count = 0 Then
                         txtpno.Text = strArrstock(count)
                         ' A blank position leaves the menu item as ClearSettingFrmRead set it. A
@@ -370,7 +370,7 @@ Partial Public Class FrmPurImportSetting
             Dim stockstr As String = Nothing
             ' Same layout as in FrmReadParametersetting_G12042019: file type / heading /
             ' ":"-separated positions, with all spaces removed.
-            For count As Integer = 0 To strArr.Length
+            For count As Integer = 0 To strArr.Length - 1
                 If count = 0 Then
                     Dim reced As String = strArr(count)
                     combofiletype.Text = strArr(count)
@@ -393,7 +393,7 @@ Partial Public Class FrmPurImportSetting
             Dim strArrstock() As String = Split(stockstr.Trim.Replace(" ", ""), ":")
             ' Same index-to-field order as FrmReadParametersetting_G12042019. Changing an index in
             ' one method without the other makes the two read the same setting differently.
-            For count As Integer = 0 To strArrstock.Length
+            For count As Integer = 0 To strArrstock.Length - 1
                 If count = 0 Then
                     txtpno.Text = strArrstock(count)
 
