@@ -349,7 +349,8 @@ Partial Public Class FrmPurImportSetting
     Private Sub txtSdisc_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSdisc.TextChanged
         ' Only S.Disc and Scheme pass their value on to the grid heading. Val reads the leading
         ' digits, so "" gives 0 and "7" gives 7. CInt overflows above 2147483647 (for example
-        ' eleven nines), and with no On Error here that exception is not suppressed.
+        ' eleven nines), and On Error Resume Next then skips the call.
+        On Error Resume Next
         dmChangeGridHeadCaption(CInt(Val(txtSdisc.Text)), "S.Dis", txtSdisc, 0)
     End Sub
 
@@ -394,6 +395,7 @@ Partial Public Class FrmPurImportSetting
     Private Sub txtScheme_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtScheme.TextChanged
         ' This mirrors the S.Disc handler with the caption "Scheme"; an empty box passes position
         ' 0.
+        On Error Resume Next
         dmChangeGridHeadCaption(CInt(Val(txtScheme.Text)), "Scheme", txtScheme, 0)
     End Sub
 

@@ -259,6 +259,7 @@ Partial Public Class FrmPurImportSetting
 
 
     Private Sub txtDisPer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDisPer.TextChanged
+        On Error Resume Next
         ' Val stops at the first non-numeric character, so a merged list such as "2,5" passes 2
         ' and empty text passes 0.
         dmChangeGridHeadCaption(Val(txtDisPer.Text), "Dis%", txtDisPer, 1)
@@ -311,6 +312,7 @@ Partial Public Class FrmPurImportSetting
 
 
     Private Sub txtqtyfree_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtqtyfree.TextChanged
+        On Error Resume Next
         dmChangeGridHeadCaption(Val(txtqtyfree.Text), "Qty Free", txtqtyfree, 1)
     End Sub
 
@@ -379,6 +381,7 @@ Partial Public Class FrmPurImportSetting
     End Sub
 
     Private Sub ComboExp_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboExp.SelectedIndexChanged
+        On Error Resume Next
         ' Same guard as in txtExpdate_LostFocus: no caption change while settings are being
         ' loaded.
         If mIsReadingSetting Then
@@ -412,6 +415,7 @@ Partial Public Class FrmPurImportSetting
 
 
     Private Sub txttraderate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txttraderate.TextChanged
+        On Error Resume Next
         dmChangeGridHeadCaption(Val(txttraderate.Text), "Trade Rate", txttraderate, 1)
     End Sub
 
@@ -439,10 +443,12 @@ Partial Public Class FrmPurImportSetting
     End Sub
 
     Private Sub txtinstrate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinstrate.TextChanged
+        On Error Resume Next
         dmChangeGridHeadCaption(Val(txtinstrate.Text), "INST Rate", txtinstrate, 1)
     End Sub
 
     Private Sub txtdiscount_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdiscount.TextChanged
+        On Error Resume Next
         dmChangeGridHeadCaption(Val(txtdiscount.Text), "Discount", txtdiscount, 1)
     End Sub
 

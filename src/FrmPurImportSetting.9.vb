@@ -370,6 +370,7 @@ Partial Public Class FrmPurImportSetting
                     txtqtyfree.LostFocus, txtmrp.LostFocus, txtsalerate.LostFocus, txtprate.LostFocus, txttraderate.LostFocus, _
                     txtinstrate.LostFocus, txtsize.LostFocus, txtcolor.LostFocus, txthsncode.LostFocus, _
                     txttax.LostFocus, txtSdisc.LostFocus, txtdiscount.LostFocus, txtDisPer.LostFocus, txtScheme.LostFocus
+        On Error Resume Next
 
         If Me.mIsReadingSetting Then Exit Sub
         Dim txt As TextBox = TryCast(sender, TextBox)
