@@ -64,11 +64,13 @@ Partial Public Class FrmPurImportSetting
             dt = New DataTable
             SADP.Fill(dt)
             Dim newrow As DataRow
+            Dim heads(dt.Columns.Count - 1) As String
             newrow = dt.NewRow()
             For c As Integer = 0 To dt.Columns.Count - 1
                 ' Names of two characters or fewer are replaced by their 1-based position, e.g.
-                ' the fourth column becomes "4"; longer names are kept here and moved into the
-                ' reinserted first row below.
+                ' the fourth column becomes "4"; longer names are kept here. Every original name
+                ' except the provider's default "F" name is moved into the reinserted first row below.
+                heads(c) = dt.Columns(c).ColumnName
                 If dt.Columns(c).ColumnName.Length <= 2 Then
                     dt.Columns(c).ColumnName = c + 1
                 End If
@@ -87,14 +89,14 @@ Partial Public Class FrmPurImportSetting
             Next
             newrow = xdt.NewRow()
             For c As Integer = 0 To dt.Columns.Count - 1
-                If dt.Columns(c).ColumnName.Length > 2 Then
-                    newrow(c) = dt.Columns(c).ColumnName
-                    ' After this loop every column is named by its position, so an entry like "3"
-                    ' in a field box refers directly to grid column 3.
-                    xdt.Columns(c).ColumnName = c + 1
+                If heads(c) <> "F" & (c + 1) Then
+                    newrow(c) = heads(c)
                 Else
                     newrow(c) = ""
                 End If
+                ' After this loop every column is named by its position, so an entry like "3"
+                ' in a field box refers directly to grid column 3.
+                xdt.Columns(c).ColumnName = c + 1
 
             Next
             ' The provider took the sheet's first row as column names; putting it back as row 0
@@ -111,6 +113,7 @@ Partial Public Class FrmPurImportSetting
                 End If
             Next
             conndb.Close()
+            xlWorkBook.Close(False)
             ' Sorting is turned off on every column so rows stay in file order, which the row
             ' numbers and the heading row depend on.
             For S1 As Integer = 0 To dgfile.ColumnCount.ToString - 1
@@ -230,6 +233,7 @@ Partial Public Class FrmPurImportSetting
         Else
             MessageBox.Show("Your File Format is Incorrect. " & vbCrLf & vbCrLf & " Browse only Excel File or CSV File")
         End If
+        app.Quit()
     End Sub
 
 
