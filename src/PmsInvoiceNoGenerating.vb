@@ -57,6 +57,8 @@ Public Class PmsInvoiceNoGenerating
         Dim cnt As Integer
         Dim cntIns As Integer
         Dim cmdI2 As OleDbCommand
+        Dim refilled As Boolean = False
+        Dim retries As Integer = 0
         Try
             ' The pool table lives on conWt; the reservation and history tables live on conADO.
             ' They use separate transactions.
@@ -87,6 +89,8 @@ while1:     cmd1 = New OleDbCommand
                 ' up, so end the transaction, refill and start over.
                 If max.ToString.Trim = "" Then
                     tr.Commit()
+                    If refilled Then Return Nothing
+                    refilled = True
                     JK_GenerateListOfInvAuto(tableName, Tbl, Dfd, csnoFld, SeriesFd, SrcPreFix)
                     GoTo while1
                 Else
@@ -146,7 +150,7 @@ reEntry:            RsvQry = "insert into xxx (Sno,[No],[Name],[CL],[Date],[Time
                             Thread.Sleep(2000)
                             GoTo reEntry
                         Else
-                            Exit Try
+                            Throw
                         End If
                     End Try
                     ' The pool claim is committed only after the reservation row is in. Otherwise
@@ -162,14 +166,21 @@ reEntry:            RsvQry = "insert into xxx (Sno,[No],[Name],[CL],[Date],[Time
                     End If
                 End If
             Catch ex As Exception
-                ' Any other failure while claiming rolls back and the loop starts over. The digit
-                ' at the start of each log entry tells which handler wrote it.
+                ' Any other failure while claiming rolls back and the loop starts over, up to ten times;
+                ' then it is passed to the outer handler. The digit at the start of each log entry tells
+                ' which handler wrote it.
                 My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\OPERATION\ERRORLOG\JK_MISSINGSTRSNOONLY.txt", "2" & ex.Message, True)
                 tr.Rollback()
+                retries += 1
+                If retries > 10 Then Throw
+                Thread.Sleep(1000)
             End Try
             GoTo while1
         Catch ex As Exception
             My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\OPERATION\ERRORLOG\JK_MISSINGSTRSNOONLY.txt", "5" & ex.Message, True)
+        Finally
+            If conWt IsNot Nothing Then conWt.Close()
+            If conADO IsNot Nothing Then conADO.Close()
         End Try
         da = Nothing
         cmd = Nothing
@@ -255,7 +266,7 @@ reEntry:            RsvQry = "insert into xxx (Sno,[No],[Name],[CL],[Date],[Time
                         LastInvNoAndCountMaxInv(Count, 0) = rdr(0).ToString
                         LastInvNoAndCountMaxInv(Count, 1) = rdr(1).ToString
                     Else
-                        ReDim LastInvNoAndCountMaxInv(Count, 1)
+                        ReDim LastInvNoAndCountMaxInv(Count, 2)
                         If IsArray(value) Then
                             Array.Copy(value, LastInvNoAndCountMaxInv, value.Length)
                         End If
