@@ -58,6 +58,7 @@ Public Class SK_FrmDateDialog
                     If YearFrom > MaskedTextBox2.Text Then
                         ' Returning without hiding keeps the dialog open so the user can correct
                         ' the to-date.
+                        rs.Close()
                         Exit Sub
                     End If
                     If rs.Fields("yearto").Value < CDate(MaskedTextBox2.Text) Then
@@ -67,6 +68,7 @@ Public Class SK_FrmDateDialog
 
                     ' Hiding rather than closing leaves the entered dates on the form to be read
                     ' afterwards.
+                    rs.Close()
                     Me.Hide()
                 Else
                     MaskedTextBox2.Text = Sk_MaskDateConversion(MaskedTextBox2.Text)
@@ -74,6 +76,7 @@ Public Class SK_FrmDateDialog
                         rs.Close()
                         Exit Sub
                     End If
+                    rs.Close()
                     Me.Hide()
                 End If
             Else
@@ -317,7 +320,7 @@ Public Class SK_FrmDateDialog
 
         Dim isBlank As Boolean = IsMaskDateBlank(MaskedTextBox2)
         If isBlank = False Then
-            Dim isProper As Boolean = asCheckProperDate(MaskedTextBox1.Text.Trim, MaskedTextBox2.Text.Trim, 1)
+            Dim isProper As Boolean = asCheckProperDate(MaskedTextBox1.Text.Trim, MaskedTextBox2.Text.Trim, 2)
             If isProper = False Then
                 MaskedTextBox2.Focus()
                 MaskedTextBox2.SelectAll()
