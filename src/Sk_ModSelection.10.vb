@@ -98,8 +98,8 @@ Partial Module Sk_ModSelection
             ' count(*) always returns one row, so this runs whenever the query opens. G_PRSDCOUNT
             ' is handed back through P_Status at the end.
             If rsCnt.RecordCount > 0 Then
-                G_PRSDCOUNT = P_Frm.MSHFlexGrid1.Rows
-                GrCnt = P_Frm.MSHFlexGrid1.Rows
+                G_PRSDCOUNT = rsCnt.Fields("Tot").Value
+                GrCnt = rsCnt.Fields("Tot").Value
             End If
             rsCnt.Close()
             'Front-End to Vendor List showcount the Products in the Tempprtable
@@ -266,7 +266,7 @@ Partial Module Sk_ModSelection
 
             RwHt = RCT.Top * VB6.TwipsPerPixelY
             LftPs = RCT.Left_Renamed * VB6.TwipsPerPixelX
-            BtmPs = RCT.bottom * VB6.TwipsPerPixelX
+            BtmPs = RCT.bottom * VB6.TwipsPerPixelY
             RgtPs = RCT.Right * VB6.TwipsPerPixelX
             TotwdPix = VB6.PixelsToTwipsX(P_Frm.Width) + LftPs
             LctTp = VB6.PixelsToTwipsY(P_Frm.Height) + RwHt
@@ -293,8 +293,8 @@ Partial Module Sk_ModSelection
             P_Frm.EXCISE.Text = ""
             P_Frm.DISCOUNT.Text = ""
             P_Frm.PWEXCISE.Text = ""
-            P_Frm.PTAX.Text = P_Frm.MSHFlexGrid1.get_TextMatrix(RwNo, 6)
-            P_Frm.STAX.Text = P_Frm.MSHFlexGrid1.get_TextMatrix(RwNo, 7)
+            P_Frm.PTAX.Text = P_Frm.MSHFlexGrid1.get_TextMatrix(RwNo, 7)
+            P_Frm.STAX.Text = P_Frm.MSHFlexGrid1.get_TextMatrix(RwNo, 8)
             ' The find box starts with the code in column 0 of the current row.
             P_Frm.Text1.Text = Val(P_Frm.MSHFlexGrid1.get_TextMatrix(RwNo, 0))
             P_Frm.Label1.Text = ""
