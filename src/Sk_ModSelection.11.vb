@@ -237,7 +237,7 @@ Partial Module Sk_ModSelection
 
                 R_Inst = (Posrect.Top * TwipsPerPixelY)
                 C_Inst = (Posrect.Left_Renamed * TwipsPerPixelX)
-                L_Inst = (Posrect.bottom * TwipsPerPixelX)
+                L_Inst = (Posrect.bottom * TwipsPerPixelY)
                 B_Inst = (Posrect.Right * TwipsPerPixelX)
 
                 S_Col = PixelsToTwipsX(.Width) + C_Inst
@@ -302,7 +302,7 @@ Partial Module Sk_ModSelection
                     P_Fbox.TabStop = True
                     P_Tbox.Text = .Text1.Text
                     P_Nbox.Text = .MSHFlexGrid1.TextMatrix(E_row, 1)
-                    P_Fbox.SetFocus()
+                    P_Fbox.Focus()
                 End If
 
                 ' Tags are overwritten even when no quantity was entered, so the next call starts
