@@ -83,10 +83,10 @@ Partial Module Sk_ModSelection
             Else
                 TRS.Open("Select Count(Stock.Batchno) As Nbatch,0 As Mrp, 0 As SRate, 0 As PRate, '' As Scheme, 0 As Discount, 0 As Excise, 0 As PWexcise,Sum(Stock.Quantity) As Qty " & _
                         "From Stock Where Stock.Pno1 = " & Val(P_No) & "", G_Con, ADODB.CursorTypeEnum.adOpenStatic)
-                If TRS.Fields("Qty").Value <> "" Then
+                If Not IsDBNull(TRS.Fields("Qty").Value) Then
                     ' Whole totals show with no decimals, and fractional ones show up to four
                     ' places, so 2.5 shows as "2.5".
-                    If TRS.Fields("Qty").Value <> CShort(TRS.Fields("Qty").Value) Then
+                    If TRS.Fields("Qty").Value <> Fix(TRS.Fields("Qty").Value) Then
                         Sk_Qty = Format(TRS.Fields("Qty").Value, "########0.0###")
                     Else
                         Sk_Qty = Format(TRS.Fields("Qty").Value, "########0")
@@ -160,6 +160,7 @@ Partial Module Sk_ModSelection
         Else
             PartySeriesSelection = SeriesSelString
         End If
+        TRS.Close()
     End Function
     ''' <summary>
     ''' Returns 1 after filtering the product grid by the series' company numbers. Returns 0 and
@@ -190,5 +191,6 @@ Partial Module Sk_ModSelection
         Else
             ProDSeriesSelection = 0
         End If
+        TRS.Close()
     End Function
 End Module
