@@ -98,7 +98,7 @@ Partial Module Sk_ModSelection
             For LC = 0 To RW - 1
                 LC1 = Len(Trim(tx))
                 A = Tgt.TextMatrix(LC, CL)
-                B = tx
+                B = Trim(tx)
                 C = Left(A, LC1)
                 If UCase(B) = UCase(C) Then
                     Tgt.TopRow = LC
@@ -206,7 +206,7 @@ Partial Module Sk_ModSelection
             For LC = trow To RW - 1
                 LC1 = Len(Trim(llCtrl))
                 A = Tgt.TextMatrix(LC, CL)
-                B = llCtrl
+                B = Trim(llCtrl)
                 C = Left(A, LC1)
                 If UCase(B) = UCase(C) Then
                     Tgt.TopRow = LC
@@ -291,7 +291,7 @@ Partial Module Sk_ModSelection
             For LC = trow To RW - 1
                 LC1 = Len(Trim(llCtrl))
                 A = Tgt.TextMatrix(LC, CL)
-                B = llCtrl
+                B = Trim(llCtrl)
                 C = Left(A, LC1)
                 If UCase(B) = UCase(C) Then
                     Tgt.TopRow = LC
@@ -368,10 +368,10 @@ Partial Module Sk_ModSelection
 
         Else
             rs.Open("Select Sum(Stock.Quantity) As Qty From Stock Where Stock.Pno1 = (" & Val(P_No) & ")", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
-            If rs.Fields("Qty").Value <> "" Then
+            If Not IsDBNull(rs.Fields("Qty").Value) Then
                 ' A whole-number quantity is shown without decimals. Otherwise up to two decimals
                 ' are shown.
-                If rs.Fields("Qty").Value = CShort(rs.Fields("Qty").Value) Then
+                If rs.Fields("Qty").Value = Fix(rs.Fields("Qty").Value) Then
                     lcCurQty = Format(Val(rs.Fields("Qty").Value), "########0")
                 Else
                     lcCurQty = Format(Val(rs.Fields("Qty").Value), "########0.0#")
