@@ -120,7 +120,7 @@ Partial Module Sk_ModSelection
             For ctr = cr To R - 1
                 b = Microsoft.VisualBasic.Len(Trim(SearchString))
                 cadona2 = Tgt.get_TextMatrix(ctr, cNo)
-                cadena = text3
+                cadena = Trim(text3)
                 If (UCase(cadena) = UCase(Microsoft.VisualBasic.Left(cadona2, b))) Then
                     Tgt.TopRow = ctr
                     Tgt.Row = ctr
@@ -243,6 +243,7 @@ Partial Module Sk_ModSelection
                         P_Tgt.Recordset = RSQUERY
                         MultiColFields = 5
                     End If
+                    RSQUERY.Close()
                     For I = 0 To P_Tgt.Cols - 1
                         P_Tgt.set_TextMatrix(0, I, SFLD(I))
                         P_Tgt.set_ColWidth(I, ZZWIDTH(I))
@@ -306,7 +307,7 @@ Partial Module Sk_ModSelection
         GetWindowRect(P_Nbox.Handle.ToInt32, Boundbox)
         Low = Boundbox.Top * VB6.TwipsPerPixelY
         LefttT = Boundbox.Left_Renamed * VB6.TwipsPerPixelX
-        High = Boundbox.bottom * VB6.TwipsPerPixelX
+        High = Boundbox.bottom * VB6.TwipsPerPixelY
         RightT = Boundbox.Right * VB6.TwipsPerPixelX
         TOPPP = VB6.PixelsToTwipsX(SK_FrmSelection.Width) + LefttT
         BottomT = VB6.PixelsToTwipsY(SK_FrmSelection.Height) + Low
