@@ -112,15 +112,6 @@ Partial Module Sk_ModSelection
             M_Sql = "select count(*) as Tot from product"
 
             RsWProd.Open(M_Sql, asCon, ADODB.CursorTypeEnum.adOpenStatic)
-            If RsWProd.RecordCount > 0 Then
-
-                G_PRSDCOUNT = asShowForm.MSHFlexGrid1.Rows()
-
-                asStatus = G_PRSDCOUNT
-                TotRecord = asShowForm.MSHFlexGrid1.Rows()
-
-            End If
-
             RsWProd.Close()
 
             WRsProd.Open(asMainQuery, asCon, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
@@ -185,6 +176,13 @@ Partial Module Sk_ModSelection
             asShowForm.MSHFlexGrid1.Tag = asMainQuery
             asShowForm.Label1.Text = ""
 
+            If Not (WRsProd.BOF And WRsProd.EOF) Then
+                G_PRSDCOUNT = asShowForm.MSHFlexGrid1.Rows()
+
+                asStatus = G_PRSDCOUNT
+                TotRecord = asShowForm.MSHFlexGrid1.Rows()
+            End If
+
             asShowProductWindow = -1
         End If
 
@@ -207,7 +205,7 @@ Partial Module Sk_ModSelection
             GetWindowRect(asProductTextBox.Handle.ToInt32, RectData)
             slTopPos = RectData.Top * VB6.TwipsPerPixelY
             slLeftPos = RectData.Left_Renamed * VB6.TwipsPerPixelX
-            slBottomPos = RectData.bottom * VB6.TwipsPerPixelX
+            slBottomPos = RectData.bottom * VB6.TwipsPerPixelY
             slRightPos = RectData.Right * VB6.TwipsPerPixelX
             mlXValue = VB6.PixelsToTwipsX(asProductForm.Width) + slLeftPos
             mlYValue = VB6.PixelsToTwipsY(asProductForm.Height) + slTopPos
