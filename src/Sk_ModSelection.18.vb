@@ -13,7 +13,7 @@ Partial Module Sk_ModSelection
         ' silently, so the grid can be left partly set.
         On Error Resume Next
         Dim dt_Result As New Recordset
-        Dim aiCntr%
+        Dim aiCntr As String
         Dim asCrt As String
         Dim asWhere$
         Dim asOrder$
@@ -23,7 +23,7 @@ Partial Module Sk_ModSelection
         Dim asName As String
         Dim aiSqlIndx As Integer
         Dim asSql As String
-        Dim aiOrgRow%
+        Dim aiOrgRow As String
         Dim aiOrgCol%
         Dim aiTextLen%
         Dim asHead() As String, asWidth() As String, asAlign() As String
@@ -71,12 +71,12 @@ Partial Module Sk_ModSelection
                     asCrt = Replace(UCase(asCrt), "A.DPACK", " ltrim(rtrim(str(a.dpack))) ")
                     asCrt = Replace(UCase(asCrt), "A.PNO1", " ltrim(rtrim(str(a.pno1))) ")
                     If asCrt <> "" Then
-                        asOrder = Replace(asOrder, " order by", " where " & asCrt & " Order by")
+                        asOrder = Replace(asOrder, " order by", " where " & asCrt & " Order by", 1, -1, VB.CompareMethod.Text)
                     End If
                     dt_Result.Open(asOrder, G_Con, ADODB.CursorTypeEnum.adOpenDynamic)
                     If asCrt <> "" Then
-                        asName = Replace(Replace(asCrt, "a.", ""), "u.", "")
-                        asName = Replace(asName, "pack1", "packing")
+                        asName = Replace(Replace(asCrt, "a.", "", 1, -1, VB.CompareMethod.Text), "u.", "", 1, -1, VB.CompareMethod.Text)
+                        asName = Replace(asName, "pack1", "packing", 1, -1, VB.CompareMethod.Text)
                         dt_Result.Filter = asName
                     End If
                     ' The grid is rebound only when rows match; with no match it keeps its
@@ -378,6 +378,7 @@ Partial Module Sk_ModSelection
                 Loop
                 P_Tbox.Text = bstr
                 P_Nbox.Text = nstr
+                rs.Close()
                 SK_MultiStrvalidate = True
             Else
                 rs.Close()
