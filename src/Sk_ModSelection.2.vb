@@ -127,11 +127,11 @@ Partial Module Sk_ModSelection
         varChkHeight = SK_FrmMulticolSelection.Height + varTop
 
         '--- Left Coord
-        If varChkLeft > PixelsToTwipsX(Screen.PrimaryScreen.Bounds.Width) Then
+        If varChkLeft > Screen.PrimaryScreen.Bounds.Width Then
             varLeft = varTotalm - SK_FrmMulticolSelection.Width
         End If
         '--- Top Coord
-        If varChkHeight > PixelsToTwipsY(Screen.PrimaryScreen.Bounds.Height) Then
+        If varChkHeight > Screen.PrimaryScreen.Bounds.Height Then
             varTop = Vartotal - SK_FrmMulticolSelection.Height
         End If
         SK_FrmMulticolSelection.Top = varTop
@@ -301,7 +301,7 @@ Partial Module Sk_ModSelection
             If Val(FontItalic) = 1 Then
             Else
             End If
-            arFONT = New Font(fontFamily, FontSize, IIf(FontBold = 1, FontStyle.Bold, FontStyle.Regular), UseOld)
+            arFONT = New Font(fontFamily, FontSize, CType(IIf(FontBold = 1, FontStyle.Bold, FontStyle.Regular), FontStyle) Or CType(IIf(Val(FontItalic) = 1, FontStyle.Italic, FontStyle.Regular), FontStyle), GraphicsUnit.Point)
             Sk_MultiColSelection.MSHFlexGrid1.FontFixed = arFONT
             Sk_MultiColSelection.MSHFlexGrid1.Font = arFONT
         Else
@@ -317,7 +317,7 @@ Partial Module Sk_ModSelection
                 End If
 
 
-                arFONT = New Font(fontFamily, FontSize, IIf(FontBold = 1, FontStyle.Bold, FontStyle.Regular), UseOld)
+                arFONT = New Font(fontFamily, FontSize, CType(IIf(FontBold = 1, FontStyle.Bold, FontStyle.Regular), FontStyle) Or CType(IIf(Val(FontItalic) = 1, FontStyle.Italic, FontStyle.Regular), FontStyle), GraphicsUnit.Point)
                 Sk_MultiColSelection.MSHFlexGrid1.Font = arFONT
             Else
                 If Val(FontBold) = 1 Then
@@ -326,7 +326,7 @@ Partial Module Sk_ModSelection
                 If Val(FontItalic) = 1 Then
                 Else
                 End If
-                arFONT = New Font(fontFamily, FontSize, IIf(FontBold = 1, FontStyle.Bold, FontStyle.Regular), UseOld)
+                arFONT = New Font(fontFamily, FontSize, CType(IIf(FontBold = 1, FontStyle.Bold, FontStyle.Regular), FontStyle) Or CType(IIf(Val(FontItalic) = 1, FontStyle.Italic, FontStyle.Regular), FontStyle), GraphicsUnit.Point)
                 Sk_MultiColSelection.MSHFlexGrid1.FontFixed = arFONT
             End If
         End If
@@ -347,7 +347,7 @@ Partial Module Sk_ModSelection
             If (Val(Sk_MultiColSelection.Text2.Text) = "10" And (Len(Trim(Sk_MultiColSelection.Text1.Text)) > 0)) Then
                 P_Fbox.TabStop = True
                 P_Nbox.Text = Sk_MultiColSelection.Text1.Text
-                P_Fbox.SetFocus()
+                P_Fbox.Focus()
             Else
                 If (Val(Sk_MultiColSelection.Text2.Text) = "20" And (Len(Trim(Sk_MultiColSelection.Text1.Text)) > 0)) Then
                     P_Nbox.Text = Sk_MultiColSelection.Text1.Text
