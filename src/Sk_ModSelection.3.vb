@@ -10,7 +10,7 @@ Partial Module Sk_ModSelection
         On Error Resume Next
 
         Dim Counter As Integer
-        Dim Return_Value As Integer
+        Dim Return_Value As String
         Dim W_Colsplit As Object
         Dim W_Widthsplit As Object
         Dim W_alignsplit As Object
@@ -73,7 +73,7 @@ Partial Module Sk_ModSelection
 
             Num_Top = WI_Rect.Top * TwipsPerPixelY
             Num_Left = WI_Rect.Left_Renamed * TwipsPerPixelX
-            Num_Bottom = WI_Rect.bottom * TwipsPerPixelX
+            Num_Bottom = WI_Rect.bottom * TwipsPerPixelY
             Num_Right = WI_Rect.Right * TwipsPerPixelX
 
             Tst_Right = PixelsToTwipsX(My.Forms.SK_FrmMulticolSelection.Width) + Num_Left
@@ -224,7 +224,7 @@ Partial Module Sk_ModSelection
             ElseIf Val(.Text2.Text) = "10" And Len(Trim(.Text1.Text)) > 0 Then
                 P_Fbox.TabStop = True
                 P_Nbox.Text = .Text1.Text
-                P_Fbox.SetFocus()
+                P_Fbox.Focus()
             ElseIf Val(.Text2.Text) = "20" And Len(Trim(.Text1.Text)) > 0 Then
                 P_Nbox.Text = .Text1.Text
                 P_Nbox.Focus()
@@ -418,6 +418,7 @@ Partial Module Sk_ModSelection
                         P_Tgt.set_ColAlignmentFixed(Counter, Tmp_colAlign_arrFxd(Counter))
                         P_Tgt.set_ColData(Counter, 0)
                     Next
+                    Tmprs.Close()
                     ' An empty return tells the caller that no filter is active any more.
                     Sk_ResetSelectionWnd = ""
                     Dim Tmp_Col As Integer
