@@ -40,6 +40,7 @@ Partial Module Sk_ModSelection
             If Rs.EOF = False Then
                 P_Tgt.Recordset = Rs
             End If
+            Rs.Close()
 
             For I = 0 To P_Tgt.Cols - 1
                 P_Tgt.TextMatrix(0, I) = w_ColTxt(I)
