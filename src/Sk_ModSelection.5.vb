@@ -11,7 +11,7 @@ Partial Module Sk_ModSelection
 
         Dim FRM As Object
         Dim IntRw, IntCl As Integer
-        Dim Ero As Boolean
+        Dim Ero As Integer
         Dim XTop, XLeft As Double
         Dim XBottom, XRight As Double
         Dim CurLeftValWidth, CurTopValHeight As Double
@@ -32,7 +32,7 @@ Partial Module Sk_ModSelection
         GetWindowRect(CType(P_Nbox.Handle.ToInt32, Integer), Rct)
         XTop = Rct.Top * VB6.TwipsPerPixelY
         XLeft = Rct.Left_Renamed * VB6.TwipsPerPixelX
-        XBottom = Rct.bottom * VB6.TwipsPerPixelX
+        XBottom = Rct.bottom * VB6.TwipsPerPixelY
         XRight = Rct.Right * VB6.TwipsPerPixelX
         CurLeftValWidth = VB6.PixelsToTwipsX(CType(P_Frm, System.Object).Width) + XLeft
         CurTopValHeight = VB6.PixelsToTwipsY(CType(P_Frm, System.Object).Height) + XTop
@@ -65,7 +65,7 @@ Partial Module Sk_ModSelection
             If P_RecallData = 1 Or P_RecallData = 2 Then
                 SrNoOldRow = CType(P_Frm.MSHFlexGrid1, Object).Rows - 1
                 Apdo.Open(StrTag, (G_Con), CursorTypeEnum.adOpenStatic)
-                Ero = CBool(Apdo.RecordCount)
+                Ero = Apdo.RecordCount
                 Apdo.Close()
                 ' With 2 the grid is always rebuilt from the stored query.
                 If P_RecallData = 2 Or Val(Ero) <> Val(SrNoOldRow) Then
