@@ -9,7 +9,7 @@ Partial Module Sk_ModSelection
         Rs_Prds.Open("Select Sum(Quantity) As Qty From Stock Where Val(Pno1) = '" & Replace(CStr(P_No), "'", "''") & "'", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
         With Rs_Prds
             ' Only a positive total is formatted; zero or negative totals show as "0.00".
-            If .Fields("Qty").Value > 0 Then
+            If Not IsDBNull(.Fields("Qty").Value) AndAlso .Fields("Qty").Value > 0 Then
                 P_Qty = Format(.Fields("Qty").Value, "########0.00")
             Else
                 P_Qty = "0.00"
@@ -58,7 +58,7 @@ Partial Module Sk_ModSelection
         End If
 
         ' A passed recordset is bound as is; otherwise P_Sql is opened on P_Con.
-        If Not IsReference(recSet) Then
+        If recSet Is Nothing Then
             Rs_Tmp = New ADODB.Recordset
             Rs_Tmp.Open(P_Sql, P_Con, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockUnspecified)
         Else
