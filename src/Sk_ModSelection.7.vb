@@ -12,8 +12,8 @@ Partial Module Sk_ModSelection
     ''' when Text2 reads as zero.
     ''' </summary>
     Function Sk_ProdSelectionWindow(ByRef P_Nbox As Control, ByRef P_Tbox As TextBox, ByRef P_Con As ADODB.Connection, ByRef P_Sbox As Control, Optional ByRef P_Qtype As Integer = 0, Optional ByRef P_FocusCol As Integer = 0) As Object
-        ' Every failing step falls through to the next line, so a failed query leaves the grid
-        ' with its blank data row.
+        ' Most failing steps fall through to the next line. A failed product query closes the
+        ' picker without changing the boxes.
         On Error Resume Next
         Dim MyArr
         Dim ProdSelect As New SK_FrmProdSelection
@@ -42,11 +42,11 @@ Partial Module Sk_ModSelection
             RR = Pos.Right
             W = .Width + L
             H = .Height + T
-            If W > PixelsToTwipsX(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) Then
+            If W > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width Then
                 L = RR - .Width
             End If
 
-            If H > PixelsToTwipsY(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height) Then
+            If H > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height Then
                 T = RB - .Height
             End If
 
@@ -68,6 +68,7 @@ Partial Module Sk_ModSelection
                 .Label6.Text = Rs.Fields("ProdSelectiongrid").Value
             End If
             Rs.Close()
+            Err.Clear()
             ' Setting 2 loads only names starting with the first letter of the box text, or of the
             ' Tag when the box is empty. Any other value loads every product.
             If Val(.Label6.Text) = "2" Then
@@ -121,6 +122,11 @@ Partial Module Sk_ModSelection
                     .MSHFlexGrid1.Recordset = Rs
                 End If
                 Rs.Close()
+            End If
+            If Err.Number <> 0 Then
+                ProdSelect.Close()
+                ProdSelect = Nothing
+                Exit Function
             End If
 
             .MSHFlexGrid1.TextMatrix(0, 0) = "NO"
