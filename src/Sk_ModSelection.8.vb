@@ -16,7 +16,7 @@ Partial Module Sk_ModSelection
     Public Function Sk_ResetSelectionWindow(ByRef P_Txt)
         On Error Resume Next
         Dim K As String, L As String, N As Integer, SQ As String, i As Integer, P_Col As Integer
-        Dim SnapRset As ADODB.Recordset
+        Dim SnapRset As ADODB.Recordset = New ADODB.Recordset
         Dim SelWnd As Object
         With SelWnd
             ' Saved so the current column can be put back after the header setup below.
