@@ -16,9 +16,9 @@ Partial Module Sk_ModSelection
         On Error Resume Next
         Dim P_PackQty As Integer, p_NewStock As Double, P_Sname As String
         Dim P_Pk As Integer, P_Cur1 As String, P_Cur2 As String, P_Rcd As ADODB.Recordset, P_Form As Object
-        ' The price boxes below are set on this instance of the selection form. Only P_Lbl1 and
+        ' The price boxes below are set on the open selection form. Only P_Lbl1 and
         ' P_Lbl2 belong to the caller.
-        P_Form = New SK_FrmProdSelection
+        P_Form = P_Lbl1.FindForm()
         With P_Form
             P_Rcd = New ADODB.Recordset
             ' A positive P_Qtype reads strip and tablet quantities so stock can be shown as packs
@@ -27,12 +27,12 @@ Partial Module Sk_ModSelection
                 ' Single quotes in P_No are doubled so the product number stays inside the SQL
                 ' string literal.
                 P_Rcd.Open("Select Count(Stock.Batchno) As Nbatch,last(stock.mrp) As Mrp, last(stock.salerate) As SRate, last(stock.purchaserate) As PRate, last(stock.scheme) As Scheme, last(stock.discount) As Discount, last(stock.excise) As Excise, last(stock.PRATEWEXCISE) As PWexcise,Sum(Stock.QuantityStrip) As QtyS,Sum(Stock.QuantityTAb) As QtyT From Stock Where Val(Stock.Pno1) = '" & Replace(P_No & "", "'", "''") & "'", G_Con, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockUnspecified)
-                If P_Rcd.Fields("QtyS").Value <> "" Then
+                If Not IsDBNull(P_Rcd.Fields("QtyS").Value) Then
                     P_Cur2 = Format(P_Rcd.Fields("QtyS").Value, "########0")
                 Else
                     P_Cur2 = "0"
                 End If
-                If P_Rcd.Fields("QtyT").Value <> "" Then
+                If Not IsDBNull(P_Rcd.Fields("QtyT").Value) Then
                     P_Cur1 = Format(P_Rcd.Fields("QtyT").Value, "########0")
                 Else
                     P_Cur1 = "0"
@@ -96,7 +96,7 @@ Partial Module Sk_ModSelection
             Else
                 P_Rcd.Open("Select Count(Stock.Batchno) As Nbatch,last(stock.mrp) As Mrp, last(stock.salerate) As SRate, last(stock.purchaserate) As PRate, last(stock.scheme) As Scheme, last(stock.discount) As Discount, last(stock.excise) As Excise, last(stock.PRATEWEXCISE) As PWexcise,Sum(Stock.Quantity) As Qty From Stock Where Val(Stock.Pno1) = '" & Replace(P_No & "", "'", "''") & "'", G_Con, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockUnspecified)
 
-                If P_Rcd.Fields("Qty").Value <> "" Then
+                If Not IsDBNull(P_Rcd.Fields("Qty").Value) Then
                     P_Sname = Format(P_Rcd.Fields("Qty").Value, "########0")
                 Else
                     ' With no quantity this branch shows "0.00", not "0".
