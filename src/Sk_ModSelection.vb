@@ -56,7 +56,7 @@ Partial Module Sk_ModSelection
             For J = 1 To z - 1
                 y = Len(Trim(tx))
                 S = Tgt.get_TextMatrix(J, sght)
-                aColumn = tx
+                aColumn = Trim(tx)
                 Col = Left(S, y)
 
                 ' Prefix test, e.g. typing "AB" matches "ABBOTT" but not "CAB".
@@ -181,8 +181,8 @@ SHWO:
         GetWindowRect(P_Nbox.Handle.ToInt32(), RV)
 
         Topy = RV.Top * VB6.TwipsPerPixelY
-        Lefty = RV.Left * VB6.TwipsPerPixelX
-        Bottomy = RV.bottom * VB6.TwipsPerPixelX
+        Lefty = RV.Left_Renamed * VB6.TwipsPerPixelX
+        Bottomy = RV.bottom * VB6.TwipsPerPixelY
         Rightx = RV.Right * VB6.TwipsPerPixelX
 
         Rightpos = VB6.PixelsToTwipsX(My.Forms.SK_FrmSelection.Width) + Lefty
@@ -210,7 +210,9 @@ SHWO:
 
         t = New ADODB.Recordset
         ' A static cursor is used so RecordCount is a real count rather than -1.
+        Err.Clear()
         t.Open(P_Sql, P_Con, ADODB.CursorTypeEnum.adOpenStatic)
+        If Err.Number <> 0 Then Exit Function
         N = t.RecordCount
         If N > 0 Then
             Xfrm.MSHFlexGrid1.Recordset = t
@@ -281,7 +283,7 @@ SHWO:
 
         Topy = R.Top * VB6.TwipsPerPixelY
         Lefty = R.Left_Renamed * VB6.TwipsPerPixelX
-        Bottomy = R.bottom * VB6.TwipsPerPixelX
+        Bottomy = R.bottom * VB6.TwipsPerPixelY
         Rightx = R.Right * VB6.TwipsPerPixelX
 
         Rightpos = VB6.PixelsToTwipsX(My.Forms.SK_FrmSelection.Width) + Lefty
@@ -325,10 +327,10 @@ SHWO:
 
         Xfrm.MSHFlexGrid1.Row = 1
         Xfrm.MSHFlexGrid1.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
-        If Xfrm.MSHFlexGrid1.Rows > 18 Then
+        If Xfrm.MSHFlexGrid1.Rows > 13 Then
             Xfrm.Label2.Visible = True
             Xfrm.Label3.Visible = True
-            p = Xfrm.MSHFlexGrid1.Rows - 12
+            p = Xfrm.MSHFlexGrid1.Rows - 13
             Xfrm.Label3.Text = (p & " MORE RECORDS")
 
         End If
@@ -368,7 +370,7 @@ SHWO:
 
         Topy = R.Top * VB6.TwipsPerPixelY
         Lefty = R.Left_Renamed * VB6.TwipsPerPixelX
-        Bottomy = R.bottom * VB6.TwipsPerPixelX
+        Bottomy = R.bottom * VB6.TwipsPerPixelY
         Rightx = R.Right * VB6.TwipsPerPixelX
 
         Rightpos = VB6.PixelsToTwipsX(My.Forms.SK_FrmSelection.Width) + Lefty
@@ -410,7 +412,7 @@ SHWO:
                 Xfrm.MSHFlexGrid1.Rows = I + 1
                 Xfrm.MSHFlexGrid1.set_TextMatrix(I, 0, LTrim(RTrim(Frontpos)))
                 Frontpos = ""
-            Else
+            ElseIf I > Slashpos Then
                 I = Xfrm.MSHFlexGrid1.Rows
                 Xfrm.MSHFlexGrid1.Rows = I + 1
                 Xfrm.MSHFlexGrid1.set_TextMatrix(I, 0, LTrim(RTrim(Stx)))
@@ -441,7 +443,7 @@ SHWO:
             Xfrm.Label3.Text = (p & " MORE RECORDS")
         End If
 
-        Xfrm.MSHFlexGrid1.Row = 0
+        If LTrim(RTrim(My.Forms.SK_FrmSelection.Label1.Text)) = "" Then Xfrm.MSHFlexGrid1.Row = 1
         My.Forms.SK_FrmSelection.ShowDialog()
         P_Nbox.Text = Xfrm.Text1.Text
         If Val(Xfrm.Text2.Text) = 0 Then
