@@ -5,8 +5,8 @@ Public Class classAutoWork
     Public bgEjectDevice As New BackgroundWorker
     Sub dmStartEventWatcher()
         Try
-            bgInDevice.RunWorkerAsync()
-            bgEjectDevice.RunWorkerAsync()
+            If Not bgInDevice.IsBusy Then bgInDevice.RunWorkerAsync()
+            If Not bgEjectDevice.IsBusy Then bgEjectDevice.RunWorkerAsync()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -33,13 +33,16 @@ Public Class classAutoWork
         ' Do something while waiting for events
         MessageBox.Show("ok started")
         watcher.WaitForNextEvent()
+        watcher.Stop()
+        RemoveHandler watcher.EventArrived, AddressOf watcher_EventArrived
+        watcher.Dispose()
 
     End Sub
 
     Private Sub watcher_EventArrived(sender As Object, e As System.Management.EventArrivedEventArgs)
         ' Get the Event object and display it
         Dim eventObject As System.Management.ManagementBaseObject
-        eventObject = CType(e.NewEvent("TargetInstance"), System.Management.ManagementBaseObject)
+        eventObject = e.NewEvent
         Dim p As System.Management.PropertyDataCollection.PropertyDataEnumerator = eventObject.Properties.GetEnumerator()
         Do While p.MoveNext()
             MessageBox.Show(p.Current.Name)
@@ -59,6 +62,9 @@ Public Class classAutoWork
         ' Start listening for events
         watcher.Start()
         watcher.WaitForNextEvent()
+        watcher.Stop()
+        RemoveHandler watcher.EventArrived, AddressOf watcher_EventRemoved
+        watcher.Dispose()
     End Sub
     Private Sub watcher_EventRemoved(sender As Object, e As System.Management.EventArrivedEventArgs)
     End Sub
