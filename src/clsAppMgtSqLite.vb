@@ -36,9 +36,13 @@ Public Class clsAppMgtSqLite
                     trans.Commit()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
+                    msg = "ERROR:" & ex.Message
                 End Try
             End Using
             sqlcon1.Close()
+            If Not String.IsNullOrEmpty(msg) Then
+                Return msg
+            End If
             If Not isMultiTbl Then
                 dmZipDbFile(dbSourceFlName)
             ElseIf isFinal Then
@@ -88,6 +92,7 @@ Public Class clsAppMgtSqLite
             File.Move(FLPath, Application.StartupPath & "\PMS-IE\App\processed\" & flName)
             Return "OK"
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
             Return ""
         End Try
     End Function
