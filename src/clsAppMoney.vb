@@ -40,6 +40,7 @@ Public Class clsAppMoney
                         Try
                             dsxml = New DataSet
                             dsxml.ReadXml(dbFlPath, XmlReadMode.Auto)
+                            If dsxml.Tables.Count < 2 Then Throw New InvalidDataException("Receipt file does not contain the expected tables.")
                             dsxml.Tables(0).Columns.Add("flName")
                             If dsxmlFinal.Tables.Count = 0 Then
                                 dsxmlFinal.ReadXmlSchema(dbFlPath)
@@ -50,7 +51,7 @@ Public Class clsAppMoney
                             dsxmlFinal.Tables(0).Merge(dsxml.Tables(0))
                             dsxmlFinal.Tables(1).Merge(dsxml.Tables(1))
                         Catch ex As Exception
-
+                            MessageBox.Show(fi.Name & ": " & ex.Message)
                         End Try
                     End If
 
@@ -128,6 +129,7 @@ Public Class clsAppMoney
                 rAmount = Val(DGR.Cells("Column4").Value)
                 TPcode = Val(DGR.Cells("Column11").Value)
                 Tno = Val(DGR.Cells("Column12").Value)
+                PayThrough = ""
                 If DGR.Cells("Column5").Value.ToString.ToUpper = "CASH" Then
                     PayThrough = "C"
                 End If
@@ -143,6 +145,7 @@ Public Class clsAppMoney
                     IsSaved = True
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
+                    Continue For
                 End Try
                 SQL2 = "insert into [moneydetail] (mno,mno2,mdate,acctype,pcode,dramount,cramount) values ('" & mno & "'," & mno2 & ",#" & Format(ddate, "MM/dd/yyyy") & "#,'Dr'," & drPcode & "," & adjAmount & ",0)"
                 cmd = New OleDbCommand(SQL2, common.con)
@@ -196,14 +199,21 @@ Public Class clsAppMoney
         cmd.Parameters.AddWithValue("@fromno", fromno.ToString)
         cmd.Parameters.AddWithValue("@tono", tono.ToString)
         cmd.Parameters.AddWithValue("@amount", amount)
+        Dim tr As OleDbTransaction = Nothing
         Try
+            tr = common.con.BeginTransaction()
+            cmd.Transaction = tr
             cmd.ExecuteNonQuery()
             SQL = "update sale set paid = paid + ? where invno = ?"
             cmd = New OleDbCommand(SQL, common.con)
+            cmd.Transaction = tr
             cmd.Parameters.AddWithValue("@amount", amount)
             cmd.Parameters.AddWithValue("@invno", CStr(tono))
             cmd.ExecuteNonQuery()
+            tr.Commit()
         Catch ex As Exception
+            If tr IsNot Nothing Then tr.Rollback()
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
