@@ -265,6 +265,9 @@ Partial Public Class clsImportPurJasper
                 If BatchNo = "" Then
                     frmImportMrp.chkAccept.Checked = False
                     MessageBox.Show("Batch No. Not Found in Your Setting Please Set Batch No !!!")
+                    pworkBook.close()
+                    ExcelFile.Quit()
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelFile)
                     Exit Function
                 End If
             End If
@@ -299,6 +302,8 @@ Partial Public Class clsImportPurJasper
 
         pb.Update()
         pworkBook.close()
+        ExcelFile.Quit()
+        System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelFile)
         ds.Tables.Add(dtExct)
         ds.Tables.Add(dtnew)
 

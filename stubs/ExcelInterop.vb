@@ -5,6 +5,9 @@ Imports ExcelDataReader
 Namespace Global.Microsoft.Office.Interop.Excel
     Public Class Application
         Public ReadOnly Property Workbooks As New Workbooks()
+
+        Public Sub Quit()
+        End Sub
     End Class
 
     Public Class Workbooks
