@@ -214,9 +214,10 @@ Partial Public Class clsImportPurJasper
         tipdt = Now.Date
 
         If excelFile = True Then
+            Dim excelPro As Excel.Application = Nothing
+            Dim xlShip As Object = Nothing
             Try
-                Dim excelPro As New Excel.Application()
-                Dim xlShip As Object
+                excelPro = New Excel.Application()
                 Dim rngContents As Object
                 xlShip = excelPro.Workbooks.Open(flLocation)
                 ' Only the first worksheet of the workbook is read.
@@ -346,19 +347,19 @@ Partial Public Class clsImportPurJasper
                     If r_size <> "" Then
                         ' Size, color and HSN code are stored with every "-" removed, not just a
                         ' leading sign.
-                        dr("Size") = Left(CType(rngpo.cells(i, Val(r_size)), Excel.Range).Value.ToString.Trim.Replace("-", ""), 100)
+                        dr("Size") = Left(Convert.ToString(CType(rngpo.cells(i, Val(r_size)), Excel.Range).Value).Trim.Replace("-", ""), 100)
                     Else
                         dr("Size") = ""
                     End If
 
                     If r_color <> "" Then
-                        dr("Color") = Left(CType(rngpo.cells(i, Val(r_color)), Excel.Range).Value.ToString.Trim.Replace("-", ""), 50)
+                        dr("Color") = Left(Convert.ToString(CType(rngpo.cells(i, Val(r_color)), Excel.Range).Value).Trim.Replace("-", ""), 50)
                     Else
                         dr("Color") = ""
                     End If
 
                     If hsncode <> "" Then
-                        dr("HSN_Code") = Left(CType(rngpo.cells(i, Val(hsncode)), Excel.Range).Value.ToString.Replace("-", ""), 40)
+                        dr("HSN_Code") = Left(Convert.ToString(CType(rngpo.cells(i, Val(hsncode)), Excel.Range).Value).Replace("-", ""), 40)
                     Else
                         dr("HSN_Code") = ""
                     End If
@@ -396,7 +397,7 @@ Partial Public Class clsImportPurJasper
 
                     If scheme <> "" Then
                         ' The scheme text is cut to 15 characters after its dashes are removed.
-                        dr("Scheme") = Left(CType(rngpo.cells(i, Val(scheme)), Excel.Range).Value.Replace("-", ""), 15).ToString()
+                        dr("Scheme") = Left(Convert.ToString(CType(rngpo.cells(i, Val(scheme)), Excel.Range).Value).Replace("-", ""), 15).ToString()
                     Else
                         dr("Scheme") = ""
                     End If
@@ -421,6 +422,9 @@ Partial Public Class clsImportPurJasper
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+            Finally
+                If xlShip IsNot Nothing Then xlShip.Close(False)
+                If excelPro IsNot Nothing Then excelPro.Quit()
             End Try
             ' The Excel path adds no header, footer or separator rows, so every row in the table
             ' counts as a record.
@@ -429,7 +433,7 @@ Partial Public Class clsImportPurJasper
             Try
                 Dim plocation As String = ""
                 Dim pexdate As Date
-                Dim pcurdate As Date = Format(Now, "dd/MM/yyyy")
+                Dim pcurdate As Date = Now.Date
                 Dim ckr As String
 
                 For Each line As String In File.ReadLines(flLocation)
@@ -581,7 +585,7 @@ Partial Public Class clsImportPurJasper
                                     ckr = UCase(fields(Val(rowsno - 1)))
                                 ElseIf ckrows.Length = 2 Then
                                     ckr = UCase(fields(Val(rowsno - 1)) & "-" & fields(Val(prowsno - 1)))
-                                ElseIf ckrows.Length = 3 Then
+                                ElseIf ckrows.Length >= 3 Then
                                     ckr = UCase(fields(Val(rowsno - 1)) & "-" & fields(Val(prowsno - 1)) & "-" & fields(Val(erowsno - 1)))
                                 End If
                             Else
@@ -846,7 +850,7 @@ Partial Public Class clsImportPurJasper
             Try
                 Dim plocation As String = ""
                 Dim pexdate As Date
-                Dim pcurdate As Date = Format(Now, "dd/MM/yyyy")
+                Dim pcurdate As Date = Now.Date
                 Dim ckr As String
 
                 For Each line As String In File.ReadLines(flLocation)
@@ -967,7 +971,7 @@ Partial Public Class clsImportPurJasper
                                     ckr = UCase(fields(Val(rowsno - 1)))
                                 ElseIf ckrows.Length = 2 Then
                                     ckr = UCase(fields(Val(rowsno - 1)) & "-" & fields(Val(prowsno - 1)))
-                                ElseIf ckrows.Length = 3 Then
+                                ElseIf ckrows.Length >= 3 Then
                                     ckr = UCase(fields(Val(rowsno - 1)) & "-" & fields(Val(prowsno - 1)) & "-" & fields(Val(erowsno - 1)))
                                 End If
                             Else
