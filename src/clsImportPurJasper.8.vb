@@ -60,7 +60,7 @@ Partial Public Class clsImportPurJasper
                     If dtImportedTable.Rows.Count > 0 Then
                         ' A name already in the table is skipped, so the first row for each
                         ' product name wins.
-                        drExists = dtImportedTable.Select("pname='" & .dg.Rows(i).Cells("pname").Value & "'")
+                        drExists = dtImportedTable.Select("pname='" & Replace(.dg.Rows(i).Cells("pname").Value & "", "'", "''") & "'")
                         If drExists.Length > 0 Then
                             Continue For
                         End If
@@ -105,6 +105,7 @@ Partial Public Class clsImportPurJasper
         Dim dblMRP As Double = 0
         Dim lnNo As Integer = 0
         dtImportedTable = dmPrepareDatatableFromFile()
+        dtImportedTable.Columns.Add("pno1", GetType(Integer))
         If excelFile Then
             Dim xlapp As New Excel.Application
             Dim wb As Object = xlapp.Workbooks.Open(flLocation) 'wb is workbook
@@ -112,6 +113,7 @@ Partial Public Class clsImportPurJasper
             Dim xlrange As Object = xlsheet.UsedRange 'xlrange is range
             ' Reading starts at the first used row, so a header row in the sheet goes to the check
             ' like any other row.
+            Try
             For ctr As Int64 = 1 To xlrange.rows.count
                 Dim dr As DataRow = dtImportedTable.NewRow
                 If dmValidateNewProduct(xlrange.cells(ctr, 4).Value, 1, Nothing) = "NO" Then Continue For
@@ -130,6 +132,10 @@ Partial Public Class clsImportPurJasper
                 dtImportedTable.Rows.Add(dr)
             Next
             Return dtImportedTable
+            Finally
+                wb.Close(False)
+                xlapp.Quit()
+            End Try
         Else
             If csvType = False Then
                 For Each sderhline As String In System.IO.File.ReadLines(flLocation)
