@@ -99,8 +99,10 @@ Partial Public Class clsImportPurJasper
         drTemp = cmdTemp.ExecuteReader
         If drTemp.HasRows Then
             drTemp.Read()
+            drTemp.Close()
             Return groupName
         Else
+            drTemp.Close()
 
             ' The new group number is built straight into the SQL text. Only the name is passed as
             ' a parameter.
@@ -200,8 +202,10 @@ Partial Public Class clsImportPurJasper
         drTemp = cmdTemp.ExecuteReader
         ' Only the existence of a row is tested. The selected columns are not read here.
         If drTemp.HasRows Then
+            drTemp.Close()
             Return "NO"
         Else
+            drTemp.Close()
             If dt IsNot Nothing Then
                 If validateOn = 0 Then
                     dr = dt.Select("pname='" & productName.Replace("'", "''") & "'")
