@@ -46,6 +46,11 @@ Partial Public Class clsInvoiceIE
                     InvalidFile = True
                     Exit For
                 End If
+                If dt.Columns.Count = 0 Then
+                    For c As Integer = 0 To result.Length - 1
+                        dt.Columns.Add()
+                    Next
+                End If
                 dr = dt.NewRow
                 For k As Integer = 0 To result.Length - 1
                     dr(k) = result(k)
@@ -100,8 +105,9 @@ Partial Public Class clsInvoiceIE
                 ElseIf filter.ToUpper = ".CSV" Then
                     fullStr = System.IO.File.ReadAllText(ofd.FileName)
                 ElseIf filter.ToUpper = ".XML" Then
+                    Err.Clear()
                     dtDatatable.ReadXml(ofd.FileName)
-                    If dtDatatable.Columns.Count <> 42 Then
+                    If Err.Number <> 0 OrElse dtDatatable.Columns.Count <> 42 OrElse dtDatatable.Rows.Count = 0 Then
                         InvalidFile = True
                     Else
                         Return dtDatatable
@@ -142,8 +148,9 @@ Partial Public Class clsInvoiceIE
             ElseIf filter.ToUpper = ".CSV" Then
                 fullStr = System.IO.File.ReadAllText(autoPath)
             ElseIf filter.ToUpper = ".XML" Then
+                Err.Clear()
                 dtDatatable.ReadXml(autoPath)
-                If dtDatatable.Columns.Count <> 42 Then
+                If Err.Number <> 0 OrElse dtDatatable.Columns.Count <> 42 OrElse dtDatatable.Rows.Count = 0 Then
                     InvalidFile = True
                 Else
                     Return dtDatatable
