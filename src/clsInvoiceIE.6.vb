@@ -8,11 +8,10 @@ Partial Public Class clsInvoiceIE
 
     ''' <summary>
     ''' Adds P_Qty to the Stock row matching pno1 and batchno, or inserts a new row for that batch
-    ''' when none matches. Because of On Error Resume Next, a failed open or update is skipped and
-    ''' the caller gets no signal.
+    ''' when none matches. A failed open or update raises an error to the caller.
     ''' </summary>
     Function JK_AddtoStock(ByVal P_Pno As Object, ByVal P_Batchno As Object, ByVal P_Mrp As Object, ByVal P_Prate As Object, ByVal P_netrate As Object, ByVal P_Qty As Object, ByVal P_Scheme As Object, ByVal P_Dis As Object, ByVal P_ExpDate As Date?, ByVal Gconnection As ADODB.Connection, Optional ByRef P_Instrate As Object = 0, Optional ByRef P_Traderate As Object = 0, Optional ByRef P_Srate As Object = 0)
-        On Error Resume Next
+        On Error GoTo 0
         Dim RsStock As New ADODB.Recordset
 
         'check batch no and pno record in stock
@@ -119,7 +118,6 @@ Partial Public Class clsInvoiceIE
 
 
         If pmsTaxPlan Is Nothing Then
-            pmsTaxPlan.Clear()
             pmsTaxPlan = New DataTable
             pmsTaxPlan.TableName = "pmsTaxPlan"
             pmsTaxPlan = pmsFillDataTable("select * from taxplan", ADOStrcnn)
