@@ -39,8 +39,9 @@ Partial Public Class clsInvoiceIE
         End If
         sBody = ""
         ' Single quotes are doubled so the invoice number cannot end the quoted SQL literal. Both
-        ' queries use this value. The file name built at the end uses the raw invno.
+        ' queries use this value. The file name built at the end uses invno without "/" or "\".
         Dim safeInvno As String = Replace(invno, "'", "''")
+        Dim fileInvno As String = Replace(Replace(invno, "/", "", 1, -1, CompareMethod.Binary), "\", "", 1, -1, CompareMethod.Binary)
 
         Try
             Dim strSQL3 As String
@@ -56,7 +57,8 @@ Partial Public Class clsInvoiceIE
 
             ' The UNION adds returned items linked by creditno to this invoice number. Column
             ' names come from the first SELECT, so the second part's aliases do not rename
-            ' anything. Plain UNION drops rows that match in every column. Inner joins drop any
+            ' anything. UNION merges rows that match in every column, such as the rows of one tax plan's
+            ' components; LinePos keeps two equal item lines apart. Inner joins drop any
             ' item line with no stock row for its batch and product. The LEFT JOIN keeps products
             ' that have no company party.
             strSQL3 = "SELECT taxplan.taxname, party.pname as PARTY, party.bstno as GSTIN, party.address1 as [Address], party.city as City, party.statecode as StateCode," & _
@@ -68,7 +70,7 @@ Partial Public Class clsInvoiceIE
                       " saledetail.discount AS DiscountAmount, saledetail.scheme AS AddlScheme, saledetail.discountrs AS AddlDiscount, saledetail.scheme AS BaseSchemeQuantity," & _
                       " saledetail.scheme AS BaseSchemeFreeQuantity, ' ' AS Reason, '0' AS Rate2, taxplan.TaxOnRate AS Taxonrate, taxplan.reimbursable AS Reimbursable," & _
                       " taxplan.taxsur AS Taxsur, taxplan.percent AS TaxplanPercent, stock.expdate AS Expiry, PCOM.pname AS CompanyName," & _
-                      "sale.gross as NetInvoiceAmount" & _
+                      "sale.gross as NetInvoiceAmount, saledetail.productpos AS LinePos" & _
                       " FROM (((((saledetail INNER JOIN sale" & _
                       " ON saledetail.invno = sale.invno) INNER JOIN party" & _
                       " ON sale.pcode = party.pcode) INNER JOIN product" & _
@@ -87,7 +89,7 @@ Partial Public Class clsInvoiceIE
                       " '0' AS AddlDiscount, salesreturndetail.scheme AS BaseSchemeQuantity, salesreturndetail.scheme AS BaseSchemeFreeQuantity," & _
                       " salesreturndetail.status AS Reasion, salesreturndetail.rate2 AS Rate2, taxplan.TaxOnRate AS Taxonrate," & _
                       " taxplan.reimbursable AS Reimbursable, taxplan.taxsur AS Taxsur, taxplan.percent AS TaxplanPercent, salesreturndetail.expdate AS Expiry," & _
-                      " PCOM.pname as CompanyName,sale.gross as NetInvoiceAmount" & _
+                      " PCOM.pname as CompanyName,sale.gross as NetInvoiceAmount, 0 AS LinePos" & _
                       " FROM (((((salesreturndetail INNER JOIN sale" & _
                       " ON salesreturndetail.creditno = sale.invno) INNER JOIN party" & _
                       " ON sale.pcode = party.pcode) INNER JOIN product" & _
@@ -249,10 +251,8 @@ Partial Public Class clsInvoiceIE
                                 Else
                                     ProductUnitCost = 0
                                 End If
-                                If Not IsDBNull(rs3.Fields("orgrate").Value) Then
+                                If Not IsDBNull(rs3.Fields("orgrate").Value) AndAlso Val(rs3.Fields("orgrate").Value) > 0 Then
                                     ProductUnitCost = Val(rs3.Fields("orgrate").Value)
-                                Else
-                                    ProductUnitCost = 0
                                 End If
                             Case "B"
                                 InvoiceDetailStatus = "B"
@@ -261,10 +261,8 @@ Partial Public Class clsInvoiceIE
                                 Else
                                     ProductUnitCost = 0
                                 End If
-                                If Not IsDBNull(rs3.Fields("orgrate").Value) Then
+                                If Not IsDBNull(rs3.Fields("orgrate").Value) AndAlso Val(rs3.Fields("orgrate").Value) > 0 Then
                                     ProductUnitCost = Val(rs3.Fields("orgrate").Value)
-                                Else
-                                    ProductUnitCost = 0
                                 End If
                             Case "E"
                                 InvoiceDetailStatus = "E"
@@ -273,10 +271,8 @@ Partial Public Class clsInvoiceIE
                                 Else
                                     ProductUnitCost = 0
                                 End If
-                                If Not IsDBNull(rs3.Fields("orgrate").Value) Then
+                                If Not IsDBNull(rs3.Fields("orgrate").Value) AndAlso Val(rs3.Fields("orgrate").Value) > 0 Then
                                     ProductUnitCost = Val(rs3.Fields("orgrate").Value)
-                                Else
-                                    ProductUnitCost = 0
                                 End If
                             Case "P"
                                 InvoiceDetailStatus = "D"
@@ -290,10 +286,8 @@ Partial Public Class clsInvoiceIE
                                 Else
                                     ProductUnitCost = 0
                                 End If
-                                If Not IsDBNull(rs3.Fields("orgrate").Value) Then
+                                If Not IsDBNull(rs3.Fields("orgrate").Value) AndAlso Val(rs3.Fields("orgrate").Value) > 0 Then
                                     ProductUnitCost = Val(rs3.Fields("orgrate").Value)
-                                Else
-                                    ProductUnitCost = 0
                                 End If
                                 If Not IsDBNull(rs3.Fields("Rate2").Value) Then
                                     Rate2 = Val(rs3.Fields("Rate2").Value)
@@ -608,13 +602,13 @@ Partial Public Class clsInvoiceIE
                         dr(10) = salespack
                         dr(11) = Val(MRP)
                         dr(12) = BatchNumber
-                        ' The stored ddMMyyyy expiry is rebuilt as dd/MM/yyyy before CDate parses
-                        ' it. CDate reads it by the current culture's date order. A missing expiry
+                        ' The stored ddMMyyyy expiry is rebuilt as dd/MM/yyyy before it is parsed
+                        ' as day/month/year whatever the current culture. A missing expiry
                         ' gives an empty string, so the column gets DBNull.
                         Dim dstr As String = ExpDate.ToString.Trim
                         dstr = Mid(dstr, 1, 2) & "/" & Mid(dstr, 3, 2) & "/" & Mid(dstr, 5, 4)
                         If ExpDate.ToString.Trim <> "" Then
-                            dr(13) = CDate(dstr)
+                            dr(13) = DateTime.ParseExact(dstr, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                         Else
                             dr(13) = DBNull.Value
                         End If
@@ -696,8 +690,8 @@ Partial Public Class clsInvoiceIE
                     NetInvoiceAmount = Nothing
                     rs3.MoveNext()
                 Loop
-                rs3.Close()
             End If
+            rs3.Close()
 
 
             'sale rs3
@@ -758,6 +752,12 @@ Partial Public Class clsInvoiceIE
             ' Any error reports the message and invoice number, then returns before any file is
             ' written.
             MsgBox(ex.Message & vbNewLine & invno, MsgBoxStyle.Information, "")
+            If rs3.State = ADODB.ObjectStateEnum.adStateOpen Then
+                rs3.Close()
+            End If
+            If con.State = ConnectionState.Open Then
+                con.Close()
+            End If
             Exit Sub
         End Try
 
@@ -767,13 +767,13 @@ Partial Public Class clsInvoiceIE
             ' example, invoice "S100" for party "ABC / Pharma" gives
             ' INV_S100_<ddMMyy>_ABCPharma.csv. StrCMPname holds the party of the last row read, or
             ' is empty if no rows were found. An existing file is overwritten.
-            My.Computer.FileSystem.WriteAllText(strFilePath & "INV_" & invno & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(StrCMPname, "/", "", 1, -1, CompareMethod.Binary), "\", "", 1, -1, CompareMethod.Binary), " ", "", 1, -1, CompareMethod.Binary) & ".csv", sBody, False)
+            My.Computer.FileSystem.WriteAllText(strFilePath & "INV_" & fileInvno & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(StrCMPname, "/", "", 1, -1, CompareMethod.Binary), "\", "", 1, -1, CompareMethod.Binary), " ", "", 1, -1, CompareMethod.Binary) & ".csv", sBody, False)
         ElseIf ConvtType = "TXT" Then
-            My.Computer.FileSystem.WriteAllText(strFilePath & "INV_" & invno & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(StrCMPname, "/", "", 1, -1, CompareMethod.Binary), "\", "", 1, -1, CompareMethod.Binary), " ", "", 1, -1, CompareMethod.Binary) & ".txt", sBody, False)
+            My.Computer.FileSystem.WriteAllText(strFilePath & "INV_" & fileInvno & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(StrCMPname, "/", "", 1, -1, CompareMethod.Binary), "\", "", 1, -1, CompareMethod.Binary), " ", "", 1, -1, CompareMethod.Binary) & ".txt", sBody, False)
         ElseIf ConvtType = "XML" Then
             ' WriteXml writes only the rows added in XML mode. If no rows were found, the file
             ' holds just the empty table.
-            dt.WriteXml(strFilePath & "INV_" & invno & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(StrCMPname, "/", "", 1, -1, CompareMethod.Binary), "\", "", 1, -1, CompareMethod.Binary), " ", "", 1, -1, CompareMethod.Binary) & ".xml")
+            dt.WriteXml(strFilePath & "INV_" & fileInvno & "_" & Format(Now, "ddMMyy") & "_" & Replace(Replace(Replace(StrCMPname, "/", "", 1, -1, CompareMethod.Binary), "\", "", 1, -1, CompareMethod.Binary), " ", "", 1, -1, CompareMethod.Binary) & ".xml")
         End If
 
         If con.State = ConnectionState.Open Then
