@@ -115,7 +115,7 @@ Public Class clsLhmsSync
                 cmd.Parameters.AddWithValue("@remarks", dr("remarks").ToString())
                 cmd.ExecuteNonQuery()
                 ' Runs only after ExecuteNonQuery succeeds, so the list holds just the rows that
-                ' were saved, for example "4,7,9". The function itself always returns Nothing.
+                ' were saved, for example "4,7,9". The function returns this list.
                 If saveRecord = "" Then
                     saveRecord = dr("sno").ToString
                 Else
@@ -135,7 +135,7 @@ Public Class clsLhmsSync
             MessageBox.Show("Record Imported Successfully.")
         End If
 
-        Return Nothing
+        Return saveRecord
     End Function
 #End Region
 
