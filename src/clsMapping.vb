@@ -99,7 +99,7 @@ Public Class clsMapping
             ElseIf _fileType.ToUpper = ".XML" Then
             End If
 
-            Ar = fleLocation.Split(vbCrLf)
+            Ar = fleLocation.TrimEnd(ControlChars.Cr, ControlChars.Lf).Split(vbCrLf)
             Dim _len As Long
             Dim _jh As String = ""
             Dim _hh As Long
