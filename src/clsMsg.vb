@@ -63,9 +63,11 @@ Public Class clsMsg
         Next
 
         ' The history file is created here only on first use. An empty toOperator list leaves
-        ' _dsHistory with no tables, so the next line throws.
-        If File.Exists(Application.StartupPath & "\MsgHistory\MSGHISTORY.XML") = False Then
-            _dsHistory.Tables(0).Columns.Remove("sno")
+        ' _dsHistory with no tables, so nothing is written.
+        If _dsHistory.Tables.Count > 0 AndAlso File.Exists(Application.StartupPath & "\MsgHistory\MSGHISTORY.XML") = False Then
+            For Each _tbl As DataTable In _dsHistory.Tables
+                _tbl.Columns.Remove("sno")
+            Next
             _dsHistory.WriteXml(Application.StartupPath & "\MsgHistory\MSGHISTORY.XML")
         End If
     End Function
@@ -184,7 +186,7 @@ Public Class clsMsg
             ElseIf IN_OUT = 1 Then
                 dr = dtTemp.Select("type='1'")
             Else
-                dtTemp1 = dtTemp.Copy
+                dr = dtTemp.Select()
             End If
             ''''''getting rows by Datarow array so filling the value in table. 
             If dr IsNot Nothing Then
