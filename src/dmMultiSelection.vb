@@ -56,12 +56,14 @@ Module dmMultiSelection
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 ' A failed query returns "", the same as nothing ticked.
+                frmMulticolSel.Dispose()
                 Return ""
             End Try
             .FormBorderStyle = Windows.Forms.FormBorderStyle.None
             .ShowDialog()
             ' A checked chkEsc means cancel, so "esc" is returned whatever rows are ticked.
             If .chkEsc.Checked = True Then
+                frmMulticolSel.Dispose()
                 Return "esc"
             Else
                 If getValType = 0 Then
@@ -81,9 +83,9 @@ Module dmMultiSelection
                         If returnString <> "" Then
                             ' With ticked values A and B, getValType 1 gives 'A','B' and
                             ' getValType 0 gives A,B; any other getValType returns "".
-                            returnString = returnString & ",'" & .DG.Rows(i).Cells(retCol).Value & "'"
+                            returnString = returnString & ",'" & Convert.ToString(.DG.Rows(i).Cells(retCol).Value).Replace("'", "''") & "'"
                         Else
-                            returnString = "'" & .DG.Rows(i).Cells(retCol).Value & "'"
+                            returnString = "'" & Convert.ToString(.DG.Rows(i).Cells(retCol).Value).Replace("'", "''") & "'"
                         End If
                     Next i
                 End If
