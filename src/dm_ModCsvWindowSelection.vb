@@ -55,7 +55,7 @@ Public Class dm_ModCsvWindowSelection
 
             ' The total counts every file in the folder, including ones the filter below leaves
             ' out.
-            .lblnoofFile.Text = "Total files:- {" & di.GetFiles.Length & "} Selected files:- " & 1
+            .lblnoofFile.Text = "Total files:- {" & di.GetFiles.Length & "} Selected files:- " & 0
             Dim Fil As System.IO.FileInfo
 
             For Each Fil In aryFi
@@ -217,6 +217,7 @@ Public Class dm_ModCsvWindowSelection
 
 
 
+        dtPrd = New DataTable
         dtPrd.Columns.Add("Product Name", System.Type.GetType("System.String"))
         dtPrd.Columns.Add("Product Code", System.Type.GetType("System.String"))
 
@@ -253,9 +254,9 @@ Public Class dm_ModCsvWindowSelection
             Call dmOpenProductMapWindow(partnerSenderId, dtPrd)
         Else
             If _Self = True Then
-                _ordData.DM_Import_Orders(dtMap, True, False, "")
+                _ordData.DM_Import_Orders(dt, True, False, "")
             Else
-                _ordData.DM_Import_Orders(dtMap, False, False, "")
+                _ordData.DM_Import_Orders(dt, False, False, "")
             End If
         End If
 
@@ -296,12 +297,14 @@ Public Class dm_ModCsvWindowSelection
         End If
 
         If delimiters IsNot Nothing Then
+            Dim importFailed As Boolean = False
             For i = 0 To delimiters.Length - 1
 
                 dt = _ordData.dmPrepareOrderDatatableFromFile(delimiters(i), "")
 
                 Dim dtMap As New DataTable
 
+                dtPrd = New DataTable
                 dtPrd.Columns.Add("Product Name", System.Type.GetType("System.String"))
                 dtPrd.Columns.Add("Product Code", System.Type.GetType("System.String"))
 
@@ -337,10 +340,16 @@ Public Class dm_ModCsvWindowSelection
                 End If
 
 
+                Err.Clear()
                 If _Self = True Then
                     _ordData.DM_Import_Orders(dt, True, True, "")
                 Else
                     _ordData.DM_Import_Orders(dt, False, True, "")
+                End If
+
+                If Err.Number <> 0 Then
+                    importFailed = True
+                    Continue For
                 End If
 
                 Dim DestinationFolder As String
@@ -360,7 +369,11 @@ Public Class dm_ModCsvWindowSelection
             Next
 
             ' Shown once after every file has been handled.
-            MsgBox("Order Imported Successfully!")
+            If importFailed Then
+                MsgBox("Some order files could not be imported and were left in place.")
+            Else
+                MsgBox("Order Imported Successfully!")
+            End If
 
         End If
 
@@ -414,7 +427,7 @@ Public Class dm_ModCsvWindowSelection
         End With
 
         frm.dgvPrd.Columns(0).Width = 500
-        frm.dgvPrd.Columns(0).Width = 150
+        frm.dgvPrd.Columns(1).Width = 150
         frm.ShowDialog()
 
     End Sub
