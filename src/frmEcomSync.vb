@@ -218,6 +218,7 @@ Public Class frmEcomSync
         Dim path As String = ""
         If path = "" Then path = Application.StartupPath & "\upload"
         If prdImageTryAgain = True Then
+            prdImageTryAgain = False
             dmPushImagePath_Web()
         Else
             If chkCusField.Checked = True Then
@@ -305,6 +306,8 @@ Public Class frmEcomSync
         ' cstmCodeList replaces that query with a narrower one.
         If uploadcode = "" Then
             sql = "select pno1,ImgProductPath from product where ImgProductPath <> ''"
+        Else
+            sql = "select pno1,ImgProductPath from product where ImgProductPath <> '' and pno1 not in(" & uploadcode & ")"
         End If
         If cstmCodeList <> "" Then
             ' cstmCodeList is added as a SQL condition, not as a bare code list, so callers pass
@@ -574,7 +577,7 @@ Public Class frmEcomSync
                 sql = "select groupname as [Group],gno as code from [group] order by groupname"
                 gnoList = dmMultiSelection.dmOpenMultiSelection(sql, con, 2, 0, "GROUP LIST", "")
                 ' "esc" from the selection dialog cancels the run before the worker starts.
-                If gnoList = "esc" Then Exit Sub
+                If gnoList = "esc" Then lblPrg.Visible = False : Exit Sub
                 If gnoList <> "" Then
                     ' The dialog returns a comma list of codes. For example, "3,7" becomes "gno in
                     ' (3,7)".
@@ -608,7 +611,7 @@ Public Class frmEcomSync
                 End If
                 sql = "select product.pname as Product,groupname as [Group],party.pname as [Company],pno1 as code from product left outer join party on product.company=party.pcode " & uploadedCodeList & " order by product.pname"
                 pnoList = dmMultiSelection.dmOpenMultiSelection(sql, con, 4, 0, "PRODUCT LIST", "PRD")
-                If pnoList = "esc" Then Exit Sub
+                If pnoList = "esc" Then lblPrg.Visible = False : Exit Sub
                 If pnoList <> "" Then
                     pnoList = "pno1 in (" & pnoList & ")"
                 End If
@@ -637,7 +640,7 @@ Public Class frmEcomSync
                 Dim sql As String = ""
                 sql = "select placename as PLACE,placeno as code from Place order by placename"
                 PlcnoList = dmMultiSelection.dmOpenMultiSelection(sql, con, 2, 0, "PLACE LIST", "")
-                If PlcnoList = "esc" Then Exit Sub
+                If PlcnoList = "esc" Then lblPrg.Visible = False : Exit Sub
                 If PlcnoList <> "" Then
                     PlcnoList = "placeno in (" & PlcnoList & ")"
                 End If
@@ -766,7 +769,7 @@ Public Class frmEcomSync
                 dt.Rows.Add(r)
             Next
         End If
-        Return Nothing
+        Return dt
     End Function
 
     ''' <summary>
@@ -814,6 +817,8 @@ Public Class frmEcomSync
 
             End Try
         Next
+        ADOConn.Close()
+        ADOConn.Dispose()
         Return sts
     End Function
 
