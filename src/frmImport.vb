@@ -10,8 +10,8 @@ Public Class frmImport
         Dim strTDname As String
         ' Always passed empty from this form.
         Dim BILLNO As String = ""
-        ' Each branch passes the key column, header table and detail table. "Bill" or no selection
-        ' matches no branch, so the click does nothing.
+        ' Each branch passes the key column, header table and detail table. "Bill" shows a message
+        ' instead; no selection matches no branch, so the click does nothing.
         If cmbFlList.SelectedItem = "Challan" Then
             strPrimary = "cno"
             strTname = "chalan"
@@ -38,6 +38,8 @@ Public Class frmImport
             strTname = "pod"
             strTDname = "poddetail"
             obj.dmPrepareDataFromCsvToExecuteOnWND(strPrimary, strTname, strTDname, BILLNO)
+        ElseIf cmbFlList.SelectedItem = "Bill" Then
+            MessageBox.Show("Bill import is not available from this screen.", "Import", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
 End Class
