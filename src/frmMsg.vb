@@ -230,6 +230,7 @@ Public Class frmMsg
             ' The timestamp is appended to the copy only, so the table that DsHistory writes to
             ' XML keeps its original message text.
             dtNew = dt.Copy
+            dtNew.AcceptChanges()
             dtNew.Columns.Remove("operator")
             Dim st As String
             For i As Integer = 0 To dtNew.Rows.Count - 1
@@ -251,6 +252,11 @@ Public Class frmMsg
             Return dtNew
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Dim dtEmpty As New DataTable
+            dtEmpty.Columns.Add("message")
+            dtEmpty.Columns.Add("type")
+            dtEmpty.Columns.Add("SenderSno")
+            Return dtEmpty
         End Try
     End Function
 
