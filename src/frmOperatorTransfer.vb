@@ -23,8 +23,12 @@ Public Class frmOperatorTransfer
         Dim sqlLiteConn As New Finisar.SQLite.SQLiteConnection
         ' Reads the path from the text box rather than strFile, so a cancelled dialog keeps the
         ' previously chosen file.
+        If TextBox1.Text = "" Then
+            Exit Sub
+        End If
         sqlLiteConn.ConnectionString = "Data Source=" & TextBox1.Text & ";Version=3"
         sqlLiteConn.Open()
+        Try
 
         For intPcnt As Integer = 0 To DataGridView1.Rows.Count - 1
             Dim intCnt As Integer = 0
@@ -35,6 +39,7 @@ Public Class frmOperatorTransfer
             drV = cmdV.ExecuteReader
             drV.Read()
             intCnt = Val(drV("sno"))
+            drV.Close()
             If intCnt <= 0 Then
                 DataGridView1.Item(0, intPcnt).Value = False
                 DataGridView1.Item(3, intPcnt).Value = "Not Transfered Yet.Select to transfer."
@@ -43,7 +48,9 @@ Public Class frmOperatorTransfer
                 DataGridView1.Item(3, intPcnt).Value = "Already Transfered.Deselect to remove."
             End If
         Next
-        sqlLiteConn.Close()
+        Finally
+            sqlLiteConn.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -74,6 +81,9 @@ Public Class frmOperatorTransfer
         Dim sqlLiteConn As New Finisar.SQLite.SQLiteConnection
         sqlLiteConn.ConnectionString = "Data Source=" & TextBox1.Text & ";Version=3"
         sqlLiteConn.Open()
+        Try
+        Dim trnOperator As Finisar.SQLite.SQLiteTransaction = sqlLiteConn.BeginTransaction()
+        Try
 
         ' Deleting every operator row before inserting makes the import replace the whole table,
         ' so an operator left unticked is removed from the chosen file.
@@ -96,6 +106,11 @@ Public Class frmOperatorTransfer
                 End If
             End If
         Next
+        trnOperator.Commit()
+        Catch
+            trnOperator.Rollback()
+            Throw
+        End Try
         ' Rescans after the import so the ticks and Status text match what the file now holds.
         For intPcnt As Integer = 0 To DataGridView1.Rows.Count - 1
             Dim intCnt As Integer = 0
@@ -104,6 +119,7 @@ Public Class frmOperatorTransfer
             drV = cmdV.ExecuteReader
             drV.Read()
             intCnt = Val(drV("sno"))
+            drV.Close()
             If intCnt <= 0 Then
                 DataGridView1.Item(0, intPcnt).Value = False
                 DataGridView1.Item(3, intPcnt).Value = "Not Transfered Yet.Select to transfer."
@@ -112,7 +128,9 @@ Public Class frmOperatorTransfer
                 DataGridView1.Item(3, intPcnt).Value = "Already Transfered.Deselect to remove."
             End If
         Next
-        sqlLiteConn.Close()
+        Finally
+            sqlLiteConn.Close()
+        End Try
         MsgBox("Operator transfered successfully.")
     End Sub
     Private Sub LoadOperator()
