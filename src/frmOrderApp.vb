@@ -19,9 +19,9 @@ Public Class frmOrderApp
         Dim ds As New DataSet
         Dim dsG As New DataSet
         ds = obj.dmGetOrderInMdb()
-        ' The form closes only when neither table is present. Later steps use Tables(0) and
+        ' The form closes when either table is missing. Later steps use Tables(0) and
         ' Tables(1) by position.
-        If Not ds.Tables.Contains("orderin") And Not ds.Tables.Contains("orderindetail") Then
+        If Not ds.Tables.Contains("orderin") Or Not ds.Tables.Contains("orderindetail") Then
             MessageBox.Show("Order does not exist.")
             Me.Dispose()
             Exit Sub
@@ -151,6 +151,8 @@ Public Class frmOrderApp
                     newInv.JK_AcceptSale(sno, "orderininvnoList", "1111112")
                     isInvFound = False
                 End If
+                dr.Close()
+                If sno = 0 Then Throw New ApplicationException("No order number could be reserved for " & apporderno)
 
                 If isInvFound Then
                     ' A re-imported order keeps its sno, so its old lines are cleared first.
@@ -180,7 +182,7 @@ Public Class frmOrderApp
                            DGdetail.Rows(j).Cells(1).Value, DGdetail.Rows(j).Cells(2).Value, 0, saletax, 0, 0, 0, 0, 0, 0)
                     '===============================================
                     sql = "insert into orderindetail (sno,pno1,quantity,free,rate,amount,batchno,taxper,tax)  " & _
-                          "values (" & sno & ",?,?,?,?,?,?,?," & cgst & ")"
+                          "values (" & sno & ",?,?,?,?,?,?,?," & cgst.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
                     sNoAll += cgst
                     cmd = New OleDbCommand(sql, con)
                     cmd.Parameters.AddWithValue("@pno1", DGdetail.Rows(j).Cells(0).Value)
@@ -193,6 +195,7 @@ Public Class frmOrderApp
                     Try
                         cmd.ExecuteNonQuery()
                     Catch ex As Exception
+                        Throw
                     End Try
                 Next
                 ' Only newly inserted orders go into strOrdNo, e.g. "12,13". Updated orders are
@@ -201,20 +204,20 @@ Public Class frmOrderApp
                     ' The date is written as an Access literal in MM/dd/yyyy, so the machine's
                     ' locale cannot swap day and month.
                     sql = "insert into orderin (sno,[date],pcode,noofitem,total,salespersonno,apporderno,gross,refno,prodwisetax)  " & _
-                           "values (" & sno & ",#" & Format(CDate(DG.Rows(i).Cells("Column3").Value), "MM/dd/yyyy") & "#, ?," & _
+                           "values (" & sno & ",#" & CDate(DG.Rows(i).Cells("Column3").Value).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#, ?," & _
                            "?,?, ?" & _
                            ",?,?" & _
-                           ",?," & sNoAll & " )"
+                           ",?," & sNoAll.ToString(System.Globalization.CultureInfo.InvariantCulture) & " )"
                     If strOrdNo.Trim <> "" Then
                         strOrdNo += "," & sno
                     Else
                         strOrdNo = sno
                     End If
                 Else
-                    sql = "update orderin set [date]=#" & Format(CDate(DG.Rows(i).Cells("Column3").Value), "MM/dd/yyyy") & _
+                    sql = "update orderin set [date]=#" & CDate(DG.Rows(i).Cells("Column3").Value).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & _
                              "#, pcode=?" & _
                              ",noofitem=?,total = ?,gross = " & _
-                             "?,salespersonno=?,prodwisetax=" & sNoAll & " where sno =" & sno
+                             "?,salespersonno=?,prodwisetax=" & sNoAll.ToString(System.Globalization.CultureInfo.InvariantCulture) & " where sno =" & sno
                 End If
 
                 ' OLE DB binds parameters by position, not by name. The insert expects pcode,
@@ -240,7 +243,7 @@ Public Class frmOrderApp
                     ' numbers.
                     isDone = True
                 Catch ex As Exception
-
+                    Throw
                 End Try
                 '==================================================================
                 If IO.File.Exists(strFilePath & "\PMS-IE\App\Download\processed\" & DG.Rows(i).Cells("fl").Value) Then IO.File.Delete(strFilePath & "\PMS-IE\App\Download\processed\" & DG.Rows(i).Cells("fl").Value)
