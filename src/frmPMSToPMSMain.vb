@@ -117,6 +117,8 @@ Public Class frmPMSToPMSMain
                 Exit Sub
 
             End If
+            If G_Con.State = 1 Then G_Con.Close()
+            If con.State = ConnectionState.Open Then con.Close()
             G_Con = New ADODB.Connection
             G_Con.Open(VariablePath)
             ADOStrcnn = VariablePath
@@ -135,6 +137,8 @@ Public Class frmPMSToPMSMain
         End If
 
 
+        con.Close()
+        G_Con.Close()
         G_Con = New ADODB.Connection
         G_Con.Open(VariablePath)
         ADOStrcnn = VariablePath
