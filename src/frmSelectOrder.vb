@@ -24,7 +24,9 @@ Public Class frmSelectOrder
             Me.Close()
         End If
         If e.KeyCode = Windows.Forms.Keys.Enter Then
-            snoLBL.Text = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString
+            If DataGridView1.CurrentRow IsNot Nothing AndAlso TypeOf DataGridView1.CurrentRow.DataBoundItem Is DataRowView Then
+                snoLBL.Text = CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView)("serialno").ToString
+            End If
             Me.Close()
         End If
     End Sub
@@ -69,6 +71,7 @@ Public Class frmSelectOrder
 
         Dim conn As New SQLiteConnection()
         conn.ConnectionString = "Data Source=" & path & ";Version=3"
+        Try
         conn.Open()
 
         Dim q1 As String
@@ -85,12 +88,15 @@ Public Class frmSelectOrder
         DataGridView1.DataSource = dt1
         DataGridView1.Columns(0).Width = 20
         DataGridView1.Focus()
+        Finally
+            conn.Dispose()
+        End Try
     End Sub
 
 
     Private Sub DataGridView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDoubleClick
         If DataGridView1.CurrentRow IsNot Nothing AndAlso DataGridView1.CurrentRow.Index >= 0 Then
-            snoLBL.Text = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(0).Value.ToString
+            If TypeOf DataGridView1.CurrentRow.DataBoundItem Is DataRowView Then snoLBL.Text = CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView)("serialno").ToString
             Me.Close()
         End If
     End Sub
