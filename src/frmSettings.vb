@@ -53,6 +53,8 @@ Public Class frmSettings
             End If
         Next
 
+        dt.AcceptChanges()
+
         ' With three or fewer rows left, the four invoice and order rows are added ahead of the
         ' stored rows.
         If dt.Rows.Count > 0 Then
@@ -193,20 +195,22 @@ Err:
         Dim i_Flg As Boolean = False
 
         Dim cmd As New OleDb.OleDbCommand
+        Dim tr As OleDb.OleDbTransaction = Nothing
 
         sqlstr = "delete * from PMSIE_FILESETTING"
 
         ' The shared connection is opened only if closed and is closed again once the inserts are
         ' done.
         If common.con.State = ConnectionState.Closed Then common.con.Open()
+        tr = common.con.BeginTransaction()
 
-        cmd = New OleDb.OleDbCommand(sqlstr, common.con)
+        cmd = New OleDb.OleDbCommand(sqlstr, common.con, tr)
         cmd.ExecuteNonQuery()
 
         For i As Integer = 0 To DGV.Rows.Count - 1
             sqlstr = "insert into PMSIE_FILESETTING (SettingName,Location) values (?,?)"
 
-            cmd = New OleDb.OleDbCommand(sqlstr, common.con)
+            cmd = New OleDb.OleDbCommand(sqlstr, common.con, tr)
             ' Concatenating with "" stores an empty string instead of a null for an empty cell.
             cmd.Parameters.AddWithValue("@SettingName", "" & DGV.Rows(i).Cells(0).Value)
             cmd.Parameters.AddWithValue("@Location", "" & DGV.Rows(i).Cells(1).Value)
@@ -218,15 +222,15 @@ Err:
         If Not cmbInvType.SelectedItem.ToString.Trim() = "" Then
             sqlstr = "insert into PMSIE_FILESETTING (SettingName,Location) values ('InvoiceType',?)"
 
-            cmd = New OleDb.OleDbCommand(sqlstr, common.con)
+            cmd = New OleDb.OleDbCommand(sqlstr, common.con, tr)
             cmd.Parameters.AddWithValue("@Location", cmbInvType.SelectedItem.ToString())
             cmd.ExecuteNonQuery()
         End If
 
-        If Not cmbInvType.SelectedItem.ToString.Trim() = "" Then
+        If cmbOrdFileType.SelectedItem IsNot Nothing AndAlso Not cmbOrdFileType.SelectedItem.ToString.Trim() = "" Then
             sqlstr = "insert into PMSIE_FILESETTING (SettingName,Location) values ('OrderType',?)"
 
-            cmd = New OleDb.OleDbCommand(sqlstr, common.con)
+            cmd = New OleDb.OleDbCommand(sqlstr, common.con, tr)
             cmd.Parameters.AddWithValue("@Location", cmbOrdFileType.SelectedItem.ToString())
             cmd.ExecuteNonQuery()
         End If
@@ -234,23 +238,26 @@ Err:
         If chkSale.Checked = True Then
             sqlstr = "insert into PMSIE_FILESETTING (SettingName,Location) values ('InvoiceTypeFlag','True')"
 
-            cmd = New OleDb.OleDbCommand(sqlstr, common.con)
+            cmd = New OleDb.OleDbCommand(sqlstr, common.con, tr)
             cmd.ExecuteNonQuery()
         End If
 
         If chkOrd.Checked = True Then
             sqlstr = "insert into PMSIE_FILESETTING (SettingName,Location) values ('OrderTypeFlag','True')"
 
-            cmd = New OleDb.OleDbCommand(sqlstr, common.con)
+            cmd = New OleDb.OleDbCommand(sqlstr, common.con, tr)
             cmd.ExecuteNonQuery()
         End If
 
         If chkAutoCopy.Checked = True Then
             sqlstr = "insert into PMSIE_FILESETTING (SettingName,Location) values ('AutoCopyDbFile','True')"
 
-            cmd = New OleDb.OleDbCommand(sqlstr, common.con)
+            cmd = New OleDb.OleDbCommand(sqlstr, common.con, tr)
             cmd.ExecuteNonQuery()
         End If
+
+        tr.Commit()
+        tr = Nothing
 
         If common.con.State = ConnectionState.Open Then common.con.Close()
 
@@ -259,6 +266,10 @@ Err:
             MessageBox.Show("Setting Completed successfully.")
         End If
 Err:
+        If Microsoft.VisualBasic.Information.Err.Number <> 0 Then
+            If tr IsNot Nothing Then tr.Rollback()
+            MessageBox.Show(Microsoft.VisualBasic.Information.Err.Description)
+        End If
     End Sub
 
     ''' <summary>
