@@ -29,12 +29,15 @@ Public Class frmTmsSync
     Private Sub frmTmsSync_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ' Application.Exit closes the forms. The End that follows stops the process at once, so a
         ' running upload worker is cut off mid-step.
+        ni1.Visible = False
         Application.Exit()
         End
     End Sub
     Private Sub frmTmsSync_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         lblRegNo.Text = licno
+        ni1.Icon = Me.Icon
+        ni1.Visible = True
 
         Dim dt As New DataTable
         dt = dmReturnSyncSetting("SyncAutoUploadGap")
@@ -467,6 +470,7 @@ Public Class frmTmsSync
         End If
 
         Dim dummyDate As Date
+        Dim backDays As Integer = UptoDays
         Dim rVal, rValW As String
         Dim LastVal As New List(Of String)
         Dim brCode As String
@@ -486,15 +490,18 @@ Public Class frmTmsSync
         If dt.Rows.Count > 0 Then
             For cnt As Integer = 0 To dt.Rows.Count - 1
                 brCode = dt.Rows(cnt)("code")
+                UptoDays = backDays
                 While UptoDays >= 0
                     dummyDate = Now.AddDays(-UptoDays)
-                    rVal = obj.dmGetLastRecord_WND("chalan", "cno", "cdate", Format(dummyDate, "MM/dd/yyyy"), dt.Rows(cnt)("branchno"), "", True)
+                    rVal = obj.dmGetLastRecord_WND(tableName, pkFld, dtFld, Format(dummyDate, "MM/dd/yyyy"), dt.Rows(cnt)("branchno"), "", isChln)
                     Try
                         ' The web call gets the date as yyyy/MM/dd, while the local call and the
                         ' returned entry use MM/dd/yyyy.
                         rValW = objWS.dmGetLastUploadedRecord(tableName, pkFld, dtFld, Format(dummyDate, "yyyy/MM/dd"), dt.Rows(cnt)("branchno"), licno, isChln)
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
+                        UptoDays = UptoDays - 1
+                        Continue While
                     End Try
                     UptoDays = UptoDays - 1
                     ' "0" means no record on that side. With branch code "B" and last number "12",
@@ -530,7 +537,7 @@ Public Class frmTmsSync
 
             ' A tick that arrives while a run is still going is dropped, not queued, so runs never
             ' overlap.
-            If bgwUFile.IsBusy <> True Then
+            If bgwUFile.IsBusy <> True AndAlso BgwIndUpl.IsBusy <> True Then
                 bgwUFile.RunWorkerAsync()
             End If
 
@@ -896,7 +903,7 @@ Public Class frmTmsSync
         Dim Qry As String
         Dim dt As New DataTable
         Dim uplGap As Integer
-        Dim gapVal As Integer
+        Dim gapVal As String
         Dim comm As New OleDb.OleDbCommand
         Dim gapunt As String = ""
         Dim isSaved As Boolean = False
@@ -906,9 +913,9 @@ Public Class frmTmsSync
         Else
             uplGap = 0
         End If
-        ' gapVal is an Integer, so a typed fraction is rounded before saving. For example, "2.5"
-        ' is stored as 2.
-        gapVal = Val(txtGap.Text)
+        ' gapVal keeps a typed fraction, written with a decimal point. For example, "2.5"
+        ' is stored as 2.5.
+        gapVal = Val(txtGap.Text).ToString(System.Globalization.CultureInfo.InvariantCulture)
         If rdHour.Checked = True Then
             gapunt = "H"
         Else
@@ -1031,7 +1038,7 @@ Public Class frmTmsSync
             Exit Sub
         End If
 
-        If BgwIndUpl.IsBusy Then
+        If BgwIndUpl.IsBusy OrElse bgwUFile.IsBusy Then
             MessageBox.Show("Please wait..." & vbCrLf & "Record Uploading in progress.")
             Exit Sub
         End If
@@ -1060,7 +1067,7 @@ Public Class frmTmsSync
             Exit Sub
         End If
 
-        If BgwIndUpl.IsBusy Then
+        If BgwIndUpl.IsBusy OrElse bgwUFile.IsBusy Then
             MessageBox.Show("Please wait..." & vbCrLf & "Record Uploading in progress.")
             Exit Sub
         End If
@@ -1077,7 +1084,7 @@ Public Class frmTmsSync
             Exit Sub
         End If
 
-        If BgwIndUpl.IsBusy Then
+        If BgwIndUpl.IsBusy OrElse bgwUFile.IsBusy Then
             MessageBox.Show("Please wait..." & vbCrLf & "Record Uploading in progress.")
             Exit Sub
         End If
@@ -1094,7 +1101,7 @@ Public Class frmTmsSync
             Exit Sub
         End If
 
-        If BgwIndUpl.IsBusy Then
+        If BgwIndUpl.IsBusy OrElse bgwUFile.IsBusy Then
             MessageBox.Show("Please wait..." & vbCrLf & "Record Uploading in progress.")
             Exit Sub
         End If
@@ -1111,7 +1118,7 @@ Public Class frmTmsSync
             Exit Sub
         End If
 
-        If BgwIndUpl.IsBusy Then
+        If BgwIndUpl.IsBusy OrElse bgwUFile.IsBusy Then
             MessageBox.Show("Please wait..." & vbCrLf & "Record Uploading in progress.")
             Exit Sub
         End If
@@ -1128,7 +1135,7 @@ Public Class frmTmsSync
             Exit Sub
         End If
 
-        If BgwIndUpl.IsBusy Then
+        If BgwIndUpl.IsBusy OrElse bgwUFile.IsBusy Then
             MessageBox.Show("Please wait..." & vbCrLf & "Record Uploading in progress.")
             Exit Sub
         End If
