@@ -24,11 +24,11 @@ Public Class frmSMS
     End Sub
 
     Private Sub Form2_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' The "/" here gives a Double that is rounded into Left. Width includes the window border,
-        ' so the panel is centred on the outer frame. For example, Width 252 and a panel of 192
+        ' The "/" here gives a Double that is rounded into Left. ClientSize excludes the window border,
+        ' so the panel is centred in the client area. For example, ClientSize.Width 252 and a panel of 192
         ' give Left 30.
-        Panel1.Left = (Me.Width - Panel1.Width) / 2
-        Panel1.Top = (Me.Height - Panel1.Height) / 2
+        Panel1.Left = (Me.ClientSize.Width - Panel1.Width) / 2
+        Panel1.Top = (Me.ClientSize.Height - Panel1.Height) / 2
 
     End Sub
 
