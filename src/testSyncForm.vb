@@ -98,6 +98,7 @@ Public Class testSyncForm
         ' Rows come in as Added, so the Update below issues only INSERTs through the command
         ' builder.
         sdaSec.Fill(DtMaster)
+        ssqlconnectionstring.Close()
 
         cnOLEDB.Open()
         Dim objOLEDBcmd As New OleDbCommand()
@@ -119,7 +120,7 @@ Public Class testSyncForm
                 MessageBox.Show(ex.Message)
             End Try
         End Using
-        common.con.Close()
+        cnOLEDB.Close()
         Try
 
 
@@ -144,6 +145,7 @@ Public Class testSyncForm
         Dim schemaTable As DataTable
         Dim dt1 As New DataTable
         Dim Da As Object
+        Dim backupFailed As Boolean = False
         ' All four restrictions are Nothing, so every table the provider reports is included.
         schemaTable = common.con.GetSchema("Tables", Restrictions)
         Dim strQry As String = ""
@@ -167,11 +169,16 @@ Public Class testSyncForm
                 dt1.TableName = schemaTable.Rows(mj)("TABLE_NAME").ToString
                 objAppMgt.dmCreateDbFileforUpload(dt1, "pmsCloud.db", strQry, True, False)
             Catch ex As Exception
-
+                IO.File.AppendAllText(Application.StartupPath + "\cloudDriveErr.txt", "ERROR " & schemaTable.Rows(mj)("TABLE_NAME").ToString & ":-" & ex.Message & vbNewLine)
+                backupFailed = True
             End Try
         Next
         IO.File.AppendAllText(Application.StartupPath + "\cloudDriveErr.txt", "Completed TIME:-" & Format(Now, "hh:mm:ss") & vbNewLine)
-        MessageBox.Show("Database BackUp Created Successfully.")
+        If backupFailed Then
+            MessageBox.Show("Database BackUp Created with errors. See cloudDriveErr.txt.")
+        Else
+            MessageBox.Show("Database BackUp Created Successfully.")
+        End If
         Return schemaTable
     End Function
     ''' <summary>
@@ -200,7 +207,7 @@ Public Class testSyncForm
                 dt1.TableName = schemaTable.Rows(mj)("TABLE_NAME").ToString
                 objAppMgt.dmCreateDbFileforUpload(dt1, "pmsCloud.db", strQry, True, False)
             Catch ex As Exception
-
+                IO.File.AppendAllText(Application.StartupPath + "\cloudDriveErr.txt", "ERROR " & schemaTable.Rows(mj)("TABLE_NAME").ToString & ":-" & ex.Message & vbNewLine)
             End Try
         Next
         IO.File.AppendAllText(Application.StartupPath + "\cloudDriveErr.txt", "Completed TIME:-" & Format(Now, "hh:mm:ss") & vbNewLine)
@@ -308,6 +315,7 @@ Public Class testSyncForm
             End Try
             
         Next
+        cnOLEDB.Close()
     End Function
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
