@@ -23,7 +23,9 @@ Public Class testform
         If dt.Rows.Count > 0 Then
             ' The upload folder must already exist, and an existing file is overwritten.
             ds.WriteXml(Application.StartupPath & "\upload\" & tblMainName & ".xml")
+            Return Application.StartupPath & "\upload\" & tblMainName & ".xml"
         End If
+        Return ""
     End Function
 
 
