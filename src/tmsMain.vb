@@ -42,9 +42,9 @@ Public Class tmsMain
     End Sub
 
     Private Sub Form2_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Centres the button panel within the form's outer size, not its client area.
-        Me.Panel1.Left = (Me.Width - Panel1.Width) / 2
-        Me.Panel1.Top = (Me.Height - Panel1.Height) / 2
+        ' Centres the button panel within the form's client area.
+        Me.Panel1.Left = (Me.ClientSize.Width - Panel1.Width) / 2
+        Me.Panel1.Top = (Me.ClientSize.Height - Panel1.Height) / 2
     End Sub
 
     Private Sub Form2_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
@@ -85,12 +85,14 @@ Public Class tmsMain
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         ' End stops the process at once after Application.Exit, cutting off any upload still
         ' running on the worker.
+        ni1.Visible = False
         Application.Exit()
         End
     End Sub
 
     Private Sub tmsMain_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing the main form ends the whole process, including a background run in progress.
+        ni1.Visible = False
         Application.Exit()
         End
     End Sub
@@ -523,11 +525,13 @@ Public Class tmsMain
                     ' The local last number comes from clsSync for this branch and day, with the
                     ' date given as MM/dd/yyyy. The server call below takes the date as
                     ' yyyy/MM/dd.
-                    lastNo = obj.dmGetLastRecord_WND("chalan", "cno", "cdate", Format(dtIn, "MM/dd/yyyy"), dt.Rows(i).Item("branchno"), "", True)
+                    lastNo = obj.dmGetLastRecord_WND(tableName, pkFld, dtFld, Format(dtIn, "MM/dd/yyyy"), dt.Rows(i).Item("branchno"), "", blnChalan)
                     Try
                         lastNoWeb = wsFOR_One.dmGetLastUploadedRecord(tableName, pkFld, dtFld, Format(dtIn, "yyyy/MM/dd"), dt.Rows(i).Item("branchno"), licno, blnChalan)
                     Catch ex As Exception
                         MessageBox.Show(ex.Message)
+                        base = base - 1
+                        Continue Do
                     End Try
                     base = base - 1
                     ' "0" from either side means no record for that day and branch. A day with no
