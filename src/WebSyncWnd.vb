@@ -222,7 +222,7 @@ Public Class WebSyncWnd
         If commodityList = "" Then
             estlt = "select pno1,ImgProductPath from product where ImgProductPath <> ''"
         Else
-
+            estlt = "select pno1,ImgProductPath from product where ImgProductPath <> '' and pno1 not in(" & commodityList & ")"
         End If
         If cstmCodeList <> "" Then
             estlt = "select pno1,ImgProductPath from product where ImgProductPath <> '' and " & cstmCodeList & ""
