@@ -338,9 +338,9 @@ Partial Public Class frmNewOrderAPp
                 End If
             Else
                 If dmReturnCode.Trim <> "" Then
-                    dmReturnCode = dmReturnCode & ",'" & GD.Rows(i).Cells(1).Value & "'"
+                    dmReturnCode = dmReturnCode & ",'" & Convert.ToString(GD.Rows(i).Cells(1).Value).Replace("'", "''") & "'"
                 Else
-                    dmReturnCode = "'" & GD.Rows(i).Cells(1).Value & "'"
+                    dmReturnCode = "'" & Convert.ToString(GD.Rows(i).Cells(1).Value).Replace("'", "''") & "'"
                 End If
             End If
         Next
