@@ -421,8 +421,8 @@ nexti:
 
         Dim curr As String = sno1
         Dim CASHDISPER As Double = 0
-        BillDate1 = Format(Now, "dd/MM/yyyy")
-        sddate = Format(Now, "dd/MM/yyyy")
+        BillDate1 = Now.Date
+        sddate = Now.Date
         ' Excel files carry no header data, so the invoice number is the serial and the invoice
         ' date is today.
         If excelFile = True Then
@@ -459,7 +459,7 @@ nexti:
                 BillDate1 = Format(BillDate1, "dd/MM/yyyy")
                 sddate = BillDate1
             Else
-                BillDate1 = Format(Now, "dd/MM/yyyy")
+                BillDate1 = Now.Date
             End If
 
             Dim vTotal As String = BillDt.Rows(0)("Total")

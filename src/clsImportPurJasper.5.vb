@@ -138,7 +138,7 @@ Partial Public Class clsImportPurJasper
                             drtemp("pname") = UCase(strSplitText(Val(pnamecol1)))
                         ElseIf pnamedetail.Length = 2 Then
                             drtemp("pname") = UCase(strSplitText(Val(pnamecol1)) & "-" & strSplitText(Val(pnamecol2)))
-                        ElseIf pnamedetail.Length = 3 Then
+                        ElseIf pnamedetail.Length >= 3 Then
                             drtemp("pname") = UCase(strSplitText(Val(pnamecol1)) & "-" & strSplitText(Val(pnamecol2)) & "-" & strSplitText(Val(pnamecol3)))
                         End If
 
@@ -317,7 +317,7 @@ Partial Public Class clsImportPurJasper
                             drtemp("pname") = UCase(strSplitText(Val(pnamecol1)))
                         ElseIf pnamedetail.Length = 2 Then
                             drtemp("pname") = UCase(strSplitText(Val(pnamecol1)) & "-" & strSplitText(Val(pnamecol2)))
-                        ElseIf pnamedetail.Length = 3 Then
+                        ElseIf pnamedetail.Length >= 3 Then
                             drtemp("pname") = UCase(strSplitText(Val(pnamecol1)) & "-" & strSplitText(Val(pnamecol2)) & "-" & strSplitText(Val(pnamecol3)))
                         End If
 
