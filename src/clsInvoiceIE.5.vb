@@ -370,7 +370,7 @@ Partial Public Class clsInvoiceIE
                     ByVal P_netrate As Object, ByVal P_Qty As Object, ByVal P_Scheme As Object, ByVal P_Dis As Object, _
                     ByVal P_ExpDate As Nullable(Of Date), ByVal Gconnection As ADODB.Connection, Optional ByRef P_Instrate As Object = 0, _
                     Optional ByRef P_Traderate As Object = 0, Optional ByRef P_Srate As Object = 0)
-        On Error Resume Next
+        On Error GoTo 0
         Dim Stockrecordcount As Object
         Dim ADORs5 As ADODB.Recordset
         Dim QTY As Object
