@@ -56,6 +56,19 @@ Public Class PmsToPmsTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceExportKeepsEqualLinesAndReturnsAtTheirRate()
+        SampleDb.OpenMain()
+        Dim d = Folder("INVOICE FILE EXPORT")
+        dmFormExec("insert into saledetail (invno,pno1,batchno,quantity,freequantity,taxper,tax,rate,orgrate,mrp,amount,netrate,netamount,productpos) values ('S2',3,'CZ2403',5,0,'GST 5%',11.25,45,45,55,225,47.25,236.25,3)")
+        dmFormExec("insert into salesreturndetail (creditno,pno1,batchno,quantity,rate1,amount,status,taxtype,mrp) values ('S2',3,'CZ2403',2,40,80,'B','GST 5%',55)")
+        Dim inv As New clsInvoiceIE
+        inv.dm_CreateInvoiceFile("S2", "XML")
+        Dim dt = inv.dmPrepareInvoiceDataFromFile(Directory.GetFiles(d).Single())
+        ' Two equal sale lines both stay, and the returned line keeps its rate of 40.
+        Assert.Equal("10:52,2:40,5:45,5:45", String.Join(",", dt.Rows.Cast(Of DataRow).Select(Function(r) r("Quantity") & ":" & r("Rate"))))
+    End Sub
+
+    <Fact>
     Public Sub PurchaseOrderFileImportsBackAsASaleOrder()
         SampleDb.OpenMain()
         Dim d = Folder("ORDER FILE EXPORT")

@@ -57,6 +57,15 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Public Sub PendingDatesReadTheAskedTableForEveryBranch()
+        common.RunQuery("insert into branch values (2,'NS','AUTO','NASIK')", common.con)
+        common.RunQuery("insert into delivery (deliveryno,ENTRYDATE,branchno) values ('NS-D1',#" & Format(Now, "MM/dd/yyyy") & "#,2)", common.con)
+        Using f As New frmTmsSync
+            Assert.Contains(Format(Now, "MM/dd/yyyy") & "|NSNS-D1", f.dmGetLastUploadedNo_WEB("delivery", "deliveryno", "ENTRYDATE"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SmsTransactionMenuOpensTheEntryUploadWindow()
         Using m As New tmsMain With {.IsMdiContainer = True}
             m.ToolStripMenuItem3.PerformClick()
