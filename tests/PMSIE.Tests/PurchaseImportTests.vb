@@ -59,6 +59,21 @@ Public Class PurchaseImportTests
     End Sub
 
     <Fact>
+    Public Sub SettingWithFourNameColumnsJoinsTheFirstThree()
+        SampleDb.OpenMain()
+        Setting("N4", "CSVFILE", "prdNamePos", "'2,3,4,5'")
+        Dim csv = Path.GetTempFileName()
+        File.WriteAllText(csv, "T,PARACIP,500,TAB,X" & vbCrLf & "T,AMOXY,250,CAP,Y" & vbCrLf)
+        ' A timer closes any error box, so a failing row shows in the names rather than hanging.
+        Dim t As New Windows.Forms.Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub() Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(x) x.Modal).ToList().ForEach(Sub(x) x.Close())
+        t.Start()
+        Dim dt = Preview("N4", csv, False)
+        t.Stop()
+        Assert.Equal("PARACIP-500-TAB|AMOXY-250-CAP", String.Join("|", dt.Rows.Cast(Of DataRow).Take(2).Select(Function(r) r("pname"))))
+    End Sub
+
+    <Fact>
     Public Sub ProductNamesMatchByMappingNameOrMostWords()
         SampleDb.OpenMain()
         Assert.Equal("PARACIP 500 TAB|PMS|1", Imp.dmGetMostMatchedProductName("PARACIP-500 TABS"))
