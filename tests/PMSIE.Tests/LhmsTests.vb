@@ -18,7 +18,7 @@ Public Class LhmsTests
         End Using
     End Sub
 
-    ' Issue 11: frmNewOrderAPp's District label and hidden F3 flag reach their handlers.
+    ' frmNewOrderAPp's District label and hidden F3 flag reach their handlers.
     <Fact>
     Public Sub NewOrderAppDistrictAndF3FlagAreJoined()
         SampleDb.OpenMain()

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Windows.Forms
 
-' Jobs 2-4: app orders into sales (frmOrderApp), invoice files into purchases (frmInvoiceImport),
+' App orders into sales (frmOrderApp), invoice files into purchases (frmInvoiceImport),
 ' order files into orders (bulk import); then the rules they rest on.
 Public Class OrdersAndInvoicesTests
     Private Shared Function NewFolder() As String
@@ -64,7 +64,7 @@ Public Class OrdersAndInvoicesTests
         Return inv
     End Function
 
-    ' Job 2: two app orders of two parties, saved and converted in frmOrderApp.
+    ' Two app orders of two parties, saved and converted in frmOrderApp.
     <Fact>
     Public Sub AppOrdersOfTwoPartiesBecomeTwoSalesWithTaxDiscountAndStock()
         OpenMain()
@@ -89,7 +89,7 @@ Public Class OrdersAndInvoicesTests
         Assert.True(File.Exists(Path.Combine(dl, "processed", "o2.xml")))
     End Sub
 
-    ' Job 3: an invoice file of two purchase lines and a return, imported in frmInvoiceImport.
+    ' An invoice file of two purchase lines and a return, imported in frmInvoiceImport.
     <Fact>
     Public Sub InvoiceFileBecomesPurchaseWithReturnAndStock()
         OpenMain()
@@ -113,7 +113,7 @@ Public Class OrdersAndInvoicesTests
         Assert.True(IO.File.Exists(Path.Combine(Path.GetDirectoryName(file), "Processed", "INV_MS2701.txt")))
     End Sub
 
-    ' Job 4: two order files imported in bulk.
+    ' Two order files imported in bulk.
     <Fact>
     Public Sub TwoOrderFilesBecomeTwoOrdersWithTheirLines()
         OpenMain()

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Mono.Data.Sqlite
 
-' Issue 10: the NEWPMSTOPMS windows, through the forms and classes they call.
+' The NEWPMSTOPMS windows, through the forms and classes they call.
 Public Class PmsToPmsTests
     ' Runs act while a timer answers (OK / Yes) each message box it opens.
     Private Shared Sub Answering(ByVal act As Action)

@@ -1,6 +1,6 @@
 Imports System.IO
 
-' Issue 7: the PI purchase import, through clsImportPurJasper as FrmPurchaseImport joins it.
+' The PI purchase import, through clsImportPurJasper as FrmPurchaseImport joins it.
 Public Class PurchaseImportTests
     Private Shared ReadOnly Imp As New clsImportPurJasper
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Mono.Data.Sqlite
 
-' Issue 8: the web-sync windows of the TMS, SMS and HMS start-ups, against the stand-in server started here.
+' The web-sync windows of the TMS, SMS and HMS start-ups, against the stand-in server started here.
 Public Class SyncTests
     Implements IDisposable
     Private ReadOnly srv As Process, store As String = Path.Combine(Path.GetTempPath(), "pmsie-tests", Guid.NewGuid().ToString("N"))
