@@ -31,7 +31,7 @@ Partial Module Sk_ModSelection
                     ' whole range, so the fixed header row keeps its look.
                     P_Tgt.Row = 1 : P_Tgt.Col = 0 : P_Tgt.RowSel = P_Tgt.Rows - 1 : P_Tgt.ColSel = 0
                     P_Tgt.CellPicture = P_Frm.Image2.Image
-                    P_Tgt.CellPictureAlignment = 4
+                    P_Tgt.CellPictureAlignment = MSHierarchicalFlexGridLib.AlignmentSettings.flexAlignCenterCenter
                     P_Tgt.CellBackColor = Color.Red
                     P_Tgt.Row = 1 : P_Tgt.Col = 1 : P_Tgt.RowSel = P_Tgt.Rows - 1 : P_Tgt.ColSel = 1
                     P_Tgt.Text = 1
@@ -41,7 +41,7 @@ Partial Module Sk_ModSelection
                 Else
                     P_Tgt.Row = 1 : P_Tgt.Col = 0 : P_Tgt.RowSel = P_Tgt.Rows - 1 : P_Tgt.ColSel = 0
                     P_Tgt.CellPicture = P_Frm.Image1.Image
-                    P_Tgt.CellPictureAlignment = 4
+                    P_Tgt.CellPictureAlignment = MSHierarchicalFlexGridLib.AlignmentSettings.flexAlignCenterCenter
                     P_Tgt.CellBackColor = P_Tgt.BackColorFixed
 
                     P_Tgt.Row = 1 : P_Tgt.Col = 1 : P_Tgt.RowSel = P_Tgt.Rows - 1 : P_Tgt.ColSel = 1
@@ -89,7 +89,7 @@ Partial Module Sk_ModSelection
 
         If LTrim(RTrim(tx)) <> "" Then
             Tgt.CellBackColor = ColorTranslator.FromOle(&H80000005)
-            Tgt.Sort = 1
+            Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
             Tgt.Refresh()
             Dim RW, CL, LC, LC1 As Int16, A, B, C As String
 
@@ -113,7 +113,7 @@ Partial Module Sk_ModSelection
             Tgt.CellBackColor = ColorTranslator.FromOle(&H80000005)
             Tgt.Sort = 0
             Tgt.Refresh()
-            Tgt.Sort = 1
+            Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
             Tgt.Refresh()
             Tgt.TopRow = 1
             Tgt.Row = 1
@@ -155,7 +155,7 @@ Partial Module Sk_ModSelection
                         Tgt.Col = Tgt.Cols - 1
                         ' A Tag of 0 picks one sort order and any other value picks the other.
                         If Val(P_Lbl2.Tag) = 0 Then
-                            Tgt.Sort = 1
+                            Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
                         Else
                             Tgt.Sort = 2
                         End If
@@ -165,7 +165,7 @@ Partial Module Sk_ModSelection
                         Tgt.Col = P_Col
                     Else
                         If IsNumeric(LTrim(RTrim(Tgt.Text))) = True Then
-                            Tgt.Sort = 1
+                            Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
                             Tgt.Refresh()
                         Else
                             Tgt.Sort = 5
@@ -174,7 +174,7 @@ Partial Module Sk_ModSelection
                     End If
                 Else
                     If IsNumeric(LTrim(RTrim(Tgt.Text))) = True Then
-                        Tgt.Sort = 1
+                        Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
                         Tgt.Refresh()
                     Else
                         Tgt.Sort = 5
@@ -221,7 +221,7 @@ Partial Module Sk_ModSelection
             If Val(Tgt.ColData(P_Col)) = 0 Then
                 Tgt.Sort = 0
                 Tgt.Refresh()
-                Tgt.Sort = 1
+                Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
                 Tgt.Refresh()
                 Tgt.ColData(P_Col) = 10
             End If

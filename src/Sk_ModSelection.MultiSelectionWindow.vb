@@ -272,7 +272,7 @@ Partial Module Sk_ModSelection
         pp.MSHFlexGrid1.RowSel = pp.MSHFlexGrid1.Rows - 1
         pp.MSHFlexGrid1.ColSel = 0
         pp.MSHFlexGrid1.CellPicture = pp.Image1.Image
-        pp.MSHFlexGrid1.CellPictureAlignment = 4
+        pp.MSHFlexGrid1.CellPictureAlignment = MSHierarchicalFlexGridLib.AlignmentSettings.flexAlignCenterCenter
         pp.MSHFlexGrid1.CellBackColor = pp.MSHFlexGrid1.BackColorFixed
         pp.MSHFlexGrid1.Row = 1
         pp.MSHFlexGrid1.Col = 1
@@ -445,7 +445,7 @@ Partial Module Sk_ModSelection
         pp.MSHFlexGrid1.RowSel = pp.MSHFlexGrid1.Rows - 1
         pp.MSHFlexGrid1.ColSel = 0
         pp.MSHFlexGrid1.CellPicture = pp.Image1.Image
-        pp.MSHFlexGrid1.CellPictureAlignment = 4
+        pp.MSHFlexGrid1.CellPictureAlignment = MSHierarchicalFlexGridLib.AlignmentSettings.flexAlignCenterCenter
         pp.MSHFlexGrid1.CellBackColor = pp.MSHFlexGrid1.BackColorFixed
         pp.MSHFlexGrid1.Row = 1
         pp.MSHFlexGrid1.Col = 1

@@ -163,7 +163,7 @@ Partial Module Sk_ModSelection
             cnt1 = 0
             cnt2 = 0
             ' Sorts ascending so rows that share a prefix sit together.
-            P_Tgt.Sort = 1
+            P_Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
             P_Tgt.Refresh()
             I2 = P_Tgt.Rows
             CurI = P_Tgt.Col
@@ -220,7 +220,7 @@ Partial Module Sk_ModSelection
             P_Tgt.CellBackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
             P_Tgt.Sort = 0
             P_Tgt.Refresh()
-            P_Tgt.Sort = 1
+            P_Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
             P_Tgt.Refresh()
             P_Tgt.TopRow = 1
             P_Tgt.Row = 1
@@ -239,7 +239,7 @@ Partial Module Sk_ModSelection
         If LTrim(RTrim(p_LblStmt)) <> "" Then
             P_Tgt.CellBackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
             cnt1 = 0
-            P_Tgt.Sort = 1
+            P_Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
             P_Tgt.Refresh()
             I2 = P_Tgt.Rows
             CurI = P_Tgt.Col
@@ -290,7 +290,7 @@ Partial Module Sk_ModSelection
             P_Tgt.CellBackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
             P_Tgt.Sort = 0
             P_Tgt.Refresh()
-            P_Tgt.Sort = 1
+            P_Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
             P_Tgt.Refresh()
             P_Tgt.TopRow = 1
             P_Tgt.Row = 1

@@ -256,7 +256,7 @@ Partial Module Sk_ModSelection
                     P_Tgt.ColSel = 0
 
                     P_Tgt.CellPicture = P_IMG.Image
-                    P_Tgt.CellPictureAlignment = 4
+                    P_Tgt.CellPictureAlignment = MSHierarchicalFlexGridLib.AlignmentSettings.flexAlignCenterCenter
                     P_Tgt.CellBackColor = P_Tgt.BackColorFixed
 
                     P_Tgt.Row = 1

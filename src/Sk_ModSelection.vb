@@ -48,7 +48,7 @@ Partial Module Sk_ModSelection
             ' Clears the highlight on the old cell with the system window colour before the
             ' selection moves, so only one green cell stays marked.
             If jkNobgColor = 0 Then Tgt.CellBackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-            If NoSort = 0 Then Tgt.Sort = 1
+            If NoSort = 0 Then Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
             Tgt.Refresh()
             z = Tgt.Rows
             sght = Tgt.Col
@@ -75,7 +75,7 @@ Partial Module Sk_ModSelection
             If jkNobgColor = 0 Then Tgt.CellBackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
             Tgt.Sort = 0
             Tgt.Refresh()
-            If NoSort = 0 Then Tgt.Sort = 1
+            If NoSort = 0 Then Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
             Tgt.Refresh()
             Tgt.TopRow = 1
             Tgt.Row = 1
@@ -323,7 +323,7 @@ SHWO:
         Xfrm.MSHFlexGrid1.Row = 1
         Xfrm.MSHFlexGrid1.Col = 0
 
-        Xfrm.MSHFlexGrid1.Sort = 1
+        Xfrm.MSHFlexGrid1.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
 
         Xfrm.MSHFlexGrid1.Row = 1
         Xfrm.MSHFlexGrid1.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
