@@ -321,7 +321,6 @@ Partial Module Sk_ModSelection
     ''' </summary>
     Public Function Sk_ProdStockCurQtyForSelWndUnv2(ByRef P_Frm As Object, ByRef P_No As Object, ByRef P_Pk1 As Object, ByRef P_Pk2 As Object, ByRef P_Lbl1 As Windows.Forms.Label, ByRef P_Lbl2 As Windows.Forms.Label, ByRef P_Qtype As Integer)
         On Error Resume Next
-        Dim lc1 = P_Frm
         Dim lcCurQty As String, lcNoOfBatch
         Dim S, B As Double
         Dim ST1, ST2 As String
@@ -385,6 +384,5 @@ Partial Module Sk_ModSelection
             P_Lbl1.Text = "Cur Qty: " & lcCurQty
             P_Lbl2.Text = "No. of Batch In Stock: " & Val(lcNoOfBatch)
         End If
-        lc1 = Nothing
     End Function
 End Module

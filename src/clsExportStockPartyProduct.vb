@@ -622,8 +622,7 @@ Public Class clsExportStockPartyProduct
             End If
             fStr = fStr & "_" & oCode
         End If
-        oName = fStr
-        Return oName
+        Return fStr
     End Function
     Private Shared Function SqlQuote(ByVal value As Object) As String
         If value Is Nothing OrElse IsDBNull(value) Then

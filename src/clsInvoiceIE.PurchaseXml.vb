@@ -338,7 +338,6 @@ Partial Public Class clsInvoiceIE
 
         Dim ADORs3 As ADODB.Recordset
         ADORs3 = New ADODB.Recordset
-        Dim TaxVal As Double = 0
         Dim replacetaxName As String = ""
 
         ADORs3.Open("Select TaxName from TaxNameMapping Where PartnerTAX = '" & Replace(taxname.ToString.Trim, "'", "''") & "' and PartnerCode=" & Val(partnerCode) & "", G_Con, _
@@ -349,8 +348,7 @@ Partial Public Class clsInvoiceIE
         End If
 
 
-        TaxVal = SK_ModGlobal.TaxCal(Rate, Mrp, QTY, FreeQty, Dist, replacetaxName, 0, 0, 0, 0, 0, 0)
-        Return TaxVal
+        Return SK_ModGlobal.TaxCal(Rate, Mrp, QTY, FreeQty, Dist, replacetaxName, 0, 0, 0, 0, 0, 0)
     End Function
 
     Function DM_GetLocalTaxName(ByVal Gconnection As Object, Optional ByRef taxname As Object = "", Optional ByVal partnerCode As Object = 0) As String

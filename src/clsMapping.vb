@@ -173,8 +173,7 @@ Public Class clsMapping
         Dim _r As DataRow = _dt.Select("TaxName='" & Replace(TaxNameTT, "'", "''") & "'")(0)
         _tname = _iv.dmValidateTaxName(_dt.Rows(0)("CompName"), TaxNameTT)
         If _tname.Trim <> "" Then Exit Sub
-        Dim dlgt As New DialogResult
-        dlgt = MessageBox.Show("Tax Not Mapped,Please map.")
+        MessageBox.Show("Tax Not Mapped,Please map.")
         Dim _frm As New frmVATMAP
         _frm.txtTaxName.Text = TaxNameTT
         _frm.lblMrpInclusive.Text = IIf(_r("MRPInclusiveTax") = False, "NO", "YES")

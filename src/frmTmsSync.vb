@@ -991,11 +991,7 @@ Public Class frmTmsSync
     ''' stays inside the SQL literal.
     ''' </summary>
     Private Function dmReturnSyncSetting(Paratype As String) As DataTable
-        Dim qry As String = ""
-        Dim dt As New DataTable
-        qry = "select * from parameter2 where FieldName1= '" & Paratype.Trim.Replace("'", "''") & "'"
-        dt = as_TableDataListInDataTable(qry, con)
-        Return dt
+        Return as_TableDataListInDataTable("select * from parameter2 where FieldName1= '" & Paratype.Trim.Replace("'", "''") & "'", con)
     End Function
 
     Private Sub GroupBox1_Enter(sender As Object, e As EventArgs) Handles GroupBox1.Enter
