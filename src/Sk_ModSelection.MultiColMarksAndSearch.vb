@@ -129,9 +129,9 @@ Partial Module Sk_ModSelection
         Dim RW, CL, LC, LC1 As Integer, A, B, C As String, trow, tcol As Integer, tstr As String, PSortVal As Double
 
 
-        Dim llCtrl As String = P_Lbl.Text
+        Dim searchText As String = P_Lbl.Text
 
-        If llCtrl <> "" Then
+        If searchText <> "" Then
             RW = Tgt.Rows
             CL = Tgt.Col
             If Val(Tgt.ColData(P_Col)) = 0 Then
@@ -204,9 +204,9 @@ Partial Module Sk_ModSelection
                 trow = Tgt.Row
             End If
             For LC = trow To RW - 1
-                LC1 = Len(Trim(llCtrl))
+                LC1 = Len(Trim(searchText))
                 A = Tgt.TextMatrix(LC, CL)
-                B = Trim(llCtrl)
+                B = Trim(searchText)
                 C = Left(A, LC1)
                 If UCase(B) = UCase(C) Then
                     Tgt.TopRow = LC
@@ -237,9 +237,9 @@ Partial Module Sk_ModSelection
     Public Function SK_ResetgridtextMultiColWnd_ListGrid(ByRef Tgt As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByRef P_Lbl As Windows.Forms.Label, ByRef P_Col As Object, ByRef P_Lbl2 As System.Windows.Forms.Label)
         On Error Resume Next
         Dim RW, CL, LC, LC1 As Integer, A, B, C As String, trow, tcol As Integer, tstr, PSortStr As String
-        Dim llCtrl As String = P_Lbl.Text
+        Dim searchText As String = P_Lbl.Text
 
-        If llCtrl <> "" Then
+        If searchText <> "" Then
             RW = Tgt.Rows
             CL = Tgt.Col
             If Val(Tgt.ColData(P_Col)) = 0 Then
@@ -289,9 +289,9 @@ Partial Module Sk_ModSelection
                 trow = Tgt.Row
             End If
             For LC = trow To RW - 1
-                LC1 = Len(Trim(llCtrl))
+                LC1 = Len(Trim(searchText))
                 A = Tgt.TextMatrix(LC, CL)
-                B = Trim(llCtrl)
+                B = Trim(searchText)
                 C = Left(A, LC1)
                 If UCase(B) = UCase(C) Then
                     Tgt.TopRow = LC

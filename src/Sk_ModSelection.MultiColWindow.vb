@@ -36,7 +36,7 @@ Partial Module Sk_ModSelection
         '**** Local grid variable*******************************
         Dim Arr_Header, Arr_ColWidth, Arr_ColAlignment As Object
         Dim Counter
-        Dim varTop, varLeft, Vartotal, varTotalm
+        Dim varTop, varLeft, varBottom, varRight
         '**********************************
         Dim Tagsplit As Object
         Dim temp1 As Object, temp2 As Object, temp3 As Object
@@ -116,8 +116,8 @@ Partial Module Sk_ModSelection
         '
         varTop = wCoords.Top
         varLeft = wCoords.Left_Renamed
-        Vartotal = wCoords.bottom
-        varTotalm = wCoords.Right
+        varBottom = wCoords.bottom
+        varRight = wCoords.Right
         '
 
         '
@@ -128,11 +128,11 @@ Partial Module Sk_ModSelection
 
         '--- Left Coord
         If varChkLeft > Screen.PrimaryScreen.Bounds.Width Then
-            varLeft = varTotalm - SK_FrmMulticolSelection.Width
+            varLeft = varRight - SK_FrmMulticolSelection.Width
         End If
         '--- Top Coord
         If varChkHeight > Screen.PrimaryScreen.Bounds.Height Then
-            varTop = Vartotal - SK_FrmMulticolSelection.Height
+            varTop = varBottom - SK_FrmMulticolSelection.Height
         End If
         SK_FrmMulticolSelection.Top = varTop
         SK_FrmMulticolSelection.Left = varLeft

@@ -15,13 +15,13 @@ Partial Module Sk_ModSelection
         ' On Error Resume Next skips any failing grid or conversion call without notice. For
         ' example, a bad index into pp leaves cr at 0, which the check further down turns into 1.
         On Error Resume Next
-        Dim text3, cadena, cadona2 As String
+        Dim text3, searchText, cellText As String
         Dim ctr, a, b, cr As Integer
         Dim pp() As String
         Dim tt() As String
         Dim FROMVAL As String
         Dim TOVAL As String
-        Dim stType, stPrvWord, stStartGroup, stEndGroup As String
+        Dim stType, stPrvWord, stGroupLetters, stGroupRows As String
 
         Dim i As Integer
         Dim ROWPOS As Integer
@@ -65,22 +65,22 @@ Partial Module Sk_ModSelection
 
                     stType = Microsoft.VisualBasic.Left(Tgt.get_TextMatrix(ROWPOS, cNo), 1)
                     If stType <> stPrvWord Then
-                        If stStartGroup = "" Then
-                            stStartGroup = stType
+                        If stGroupLetters = "" Then
+                            stGroupLetters = stType
                         Else
-                            stStartGroup = stStartGroup & "[::]" & stType
+                            stGroupLetters = stGroupLetters & "[::]" & stType
                         End If
 
-                        If stEndGroup = "" Then
-                            stEndGroup = ROWPOS
+                        If stGroupRows = "" Then
+                            stGroupRows = ROWPOS
                         Else
-                            stEndGroup = stEndGroup & "[::]" & ROWPOS
+                            stGroupRows = stGroupRows & "[::]" & ROWPOS
                         End If
                     End If
                     stPrvWord = Microsoft.VisualBasic.Left(Tgt.get_TextMatrix(ROWPOS, cNo), 1)
                 Next ROWPOS
-                P_Lbl2.Text = stStartGroup
-                P_Lbl2.Tag = stEndGroup
+                P_Lbl2.Text = stGroupLetters
+                P_Lbl2.Tag = stGroupRows
 
                 If P_Col < 13 Then
                     Tgt.set_ColData(P_Col, 10)
@@ -119,9 +119,9 @@ Partial Module Sk_ModSelection
             ' If no row matches, the selection does not move.
             For ctr = cr To R - 1
                 b = Microsoft.VisualBasic.Len(Trim(SearchString))
-                cadona2 = Tgt.get_TextMatrix(ctr, cNo)
-                cadena = Trim(text3)
-                If (UCase(cadena) = UCase(Microsoft.VisualBasic.Left(cadona2, b))) Then
+                cellText = Tgt.get_TextMatrix(ctr, cNo)
+                searchText = Trim(text3)
+                If (UCase(searchText) = UCase(Microsoft.VisualBasic.Left(cellText, b))) Then
                     Tgt.TopRow = ctr
                     Tgt.Row = ctr
                     Tgt.Col = cNo

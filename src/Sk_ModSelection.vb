@@ -38,11 +38,11 @@ Partial Module Sk_ModSelection
         On Error Resume Next
 
         Dim S As String
-        Dim aColumn As Object
+        Dim searchText As Object
         Dim Col As Object
         Dim y As Object
         Dim z As Object
-        Dim sght As Object
+        Dim searchCol As Object
         Dim J As Object
         If tx <> "" Then
             ' Clears the highlight on the old cell with the system window colour before the
@@ -51,19 +51,19 @@ Partial Module Sk_ModSelection
             If NoSort = 0 Then Tgt.Sort = MSHierarchicalFlexGridLib.SortSettings.flexSortGenericAscending
             Tgt.Refresh()
             z = Tgt.Rows
-            sght = Tgt.Col
+            searchCol = Tgt.Col
             ' Starts at 1 because row 0 is the fixed title row.
             For J = 1 To z - 1
                 y = Len(Trim(tx))
-                S = Tgt.get_TextMatrix(J, sght)
-                aColumn = Trim(tx)
+                S = Tgt.get_TextMatrix(J, searchCol)
+                searchText = Trim(tx)
                 Col = Left(S, y)
 
                 ' Prefix test, e.g. typing "AB" matches "ABBOTT" but not "CAB".
-                If UCase(aColumn) = UCase(Col) Then
+                If UCase(searchText) = UCase(Col) Then
                     Tgt.TopRow = J
                     Tgt.Row = J
-                    Tgt.Col = sght
+                    Tgt.Col = searchCol
                     If jkNobgColor = 0 Then Tgt.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFF00&)
                     ' Stops at the first match, which the sort just before puts at the top of the
                     ' alphabetical order.
