@@ -115,14 +115,14 @@ Public Class ImsPatch
         End If
 
 
-        Dim db2, invdate2 As Object
-        Dim mmy2 As Object
+        Dim db2, stfFileName As Object
+        Dim pdfFileName As Object
         Dim sunit As Object
         Dim folderPath As Object
         Dim finalPath As Object
         Dim dbfFile As Object
-        Dim tmpFile As Object
-        Dim zipFilePath As Object
+        Dim ctfFileName As Object
+        Dim mtfFileName As Object
 
 
 
@@ -194,11 +194,10 @@ Public Class ImsPatch
 
         ' Each name is a letter, the code and today's ddMMyy. For example, code AB1 on 7 March
         ' 2024 gives pAB1070324. A second run on the same day overwrites the same files.
-        ' zipFilePath holds the mtf file name.
-        mmy2 = "p" + Code & Format(Now, "ddMMyy")
-        invdate2 = "s" + Code & Format(Now, "ddMMyy")
-        tmpFile = "c" + Code & Format(Now, "ddMMyy")
-        zipFilePath = "m" + Code & Format(Now, "ddMMyy")
+        pdfFileName = "p" + Code & Format(Now, "ddMMyy")
+        stfFileName = "s" + Code & Format(Now, "ddMMyy")
+        ctfFileName = "c" + Code & Format(Now, "ddMMyy")
+        mtfFileName = "m" + Code & Format(Now, "ddMMyy")
 
         Dim conString As String
         conString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sunit & ";Extended Properties=dBase IV"
@@ -464,19 +463,19 @@ Public Class ImsPatch
             saleRs.MoveFirst()
         End If
 
-        Dim partyName As String = ""
+        Dim prodName As String = ""
         Dim pack1 As String = ""
         Dim pack2 As String = ""
-        Dim partycode As String = ""
+        Dim compName As String = ""
 
         Dim rate As Double = 0
         Dim rs3 As New Recordset
         Do While saleRs.EOF = False
-            partyName = ""
+            prodName = ""
             pack1 = ""
             pack2 = ""
             c = 0
-            partycode = ""
+            compName = ""
             curinvdate = ""
             tax = ""
             batchexp = ""
@@ -500,18 +499,17 @@ Public Class ImsPatch
             sqlstr = "select a.pname as ProdName, a.pack1, a.pack2, b.pname as partyname, b.pcode  from product as a left join party as b on a.company=b.pcode where a.pno1=" & saleRs.Fields("pNO1").Value & ""
             rs3.Open(sqlstr, G_Con, CursorTypeEnum.adOpenStatic)
             If rs3.RecordCount > 0 Then
-                ' partyName holds the product name (PROD_NAME) and partycode holds the company
-                ' name (COMP_NAME). This matches the mtf column order.
-                partyName = rs3.Fields("ProdName").Value
+                ' prodName is PROD_NAME and compName is COMP_NAME, in the mtf column order.
+                prodName = rs3.Fields("ProdName").Value
                 pack1 = LTrim(Str(rs3.Fields("pack1").Value))
                 pack2 = LTrim(Str(rs3.Fields("pack2").Value))
-                partycode = rs3.Fields("partyname").Value.ToString
+                compName = rs3.Fields("partyname").Value.ToString
                 c = CInt(rs3.Fields("pcode").Value)
             Else
-                partyName = ""
+                prodName = ""
                 pack1 = ""
                 pack2 = ""
-                partycode = ""
+                compName = ""
                 c = 0
             End If
 
@@ -564,7 +562,7 @@ Public Class ImsPatch
 
 
             ' Pack size here uses an upper-case X, unlike the product file.
-            mtfdirinv = mtfdirinv & vbCrLf & Code & "|" & saleRs.Fields("invno").Value & "|" & curinvdate & "|" & LTrim(Str(saleRs.Fields("pNO1").Value)) & "|" & partyName & "|" & (pack1 & "X" & pack2) & "|" & partycode & "|" & c & "|" & saleRs.Fields("batchno").Value & "|" & batchexp & "|" & rate & "|" & saleRs.Fields("rate").Value & "|" & saleRs.Fields("mrp").Value & "|" & frmexc & "|" & toexc & "|" & tax
+            mtfdirinv = mtfdirinv & vbCrLf & Code & "|" & saleRs.Fields("invno").Value & "|" & curinvdate & "|" & LTrim(Str(saleRs.Fields("pNO1").Value)) & "|" & prodName & "|" & (pack1 & "X" & pack2) & "|" & compName & "|" & c & "|" & saleRs.Fields("batchno").Value & "|" & batchexp & "|" & rate & "|" & saleRs.Fields("rate").Value & "|" & saleRs.Fields("mrp").Value & "|" & frmexc & "|" & toexc & "|" & tax
             rs3.Close()
             saleRs.MoveNext()
         Loop
@@ -582,18 +580,18 @@ Public Class ImsPatch
         End If
 
         ' Passing False overwrites any existing file of the same name.
-        My.Computer.FileSystem.WriteAllText(finalPath & "\" & tmpFile & ".txt", ctfdirinv, False)
-        My.Computer.FileSystem.WriteAllText(finalPath & "\" & mmy2 & ".txt", pdfdirinv, False)
-        My.Computer.FileSystem.WriteAllText(finalPath & "\" & invdate2 & ".txt", stfdirinv, False)
-        My.Computer.FileSystem.WriteAllText(finalPath & "\" & zipFilePath & ".txt", mtfdirinv, False)
+        My.Computer.FileSystem.WriteAllText(finalPath & "\" & ctfFileName & ".txt", ctfdirinv, False)
+        My.Computer.FileSystem.WriteAllText(finalPath & "\" & pdfFileName & ".txt", pdfdirinv, False)
+        My.Computer.FileSystem.WriteAllText(finalPath & "\" & stfFileName & ".txt", stfdirinv, False)
+        My.Computer.FileSystem.WriteAllText(finalPath & "\" & mtfFileName & ".txt", mtfdirinv, False)
 
         ' The base name is the code, a two-digit month and the last digit of cdt1's year. For
         ' example, code AB1 with April 2023 gives AB1043.
         dbfFile = finalPath + "\" + Code + (LTrim(Format(Month(cdt1), "00"))) + Mid(LTrim(Str(Year(cdt1))), 4, 1)
 
-        mmy2 = "p" + Code + (LTrim(Format(Month(cdt1), "00"))) + Mid(LTrim(Str(Year(cdt1))), 4, 1)
-        invdate2 = "s" + Code + (LTrim(Format(Month(cdt1), "00"))) + Mid(LTrim(Str(Year(cdt1))), 4, 1)
-        tmpFile = "c" + Code + (LTrim(Format(Month(cdt1), "00"))) + Mid(LTrim(Str(Year(cdt1))), 4, 1)
+        pdfFileName = "p" + Code + (LTrim(Format(Month(cdt1), "00"))) + Mid(LTrim(Str(Year(cdt1))), 4, 1)
+        stfFileName = "s" + Code + (LTrim(Format(Month(cdt1), "00"))) + Mid(LTrim(Str(Year(cdt1))), 4, 1)
+        ctfFileName = "c" + Code + (LTrim(Format(Month(cdt1), "00"))) + Mid(LTrim(Str(Year(cdt1))), 4, 1)
 
         wfso = WArea + "\pkzip " + dbfFile + "  " + WArea + "\?" + LTrim(Code) + LTrim(Format(Month(cdt1), "00")) + Mid(LTrim(Str(Year(cdt1))), 4, 1) + ".dbf"
         rtrn = 1
