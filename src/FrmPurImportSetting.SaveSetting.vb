@@ -344,7 +344,7 @@ Partial Public Class FrmPurImportSetting
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
-        Dim vSupallerDelete As String
+        Dim vSettingDelete As String
         If Trim(txtsettingnme.Text) <> "" Then
             Dim Result1 As New System.Windows.Forms.DialogResult
             Result1 = MessageBox.Show("Are You Sure To Delete?", "PMS", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -353,9 +353,9 @@ Partial Public Class FrmPurImportSetting
 
             ' The name is concatenated into the SQL, so single quotes are doubled. For example,
             ' A'B becomes 'A''B'.
-            vSupallerDelete = ("delete from  PurImportSetting where sname = '" & txtsettingnme.Text.Replace("'", "''") & "'")
+            vSettingDelete = ("delete from  PurImportSetting where sname = '" & txtsettingnme.Text.Replace("'", "''") & "'")
             Err.Clear()
-            common.RunQuery(vSupallerDelete, conUr)
+            common.RunQuery(vSettingDelete, conUr)
             If Err.Number <> 0 Then
                 MessageBox.Show(Err.Description, "PMS", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub

@@ -1087,9 +1087,9 @@ rrr:
                     schproval = Val(schproval) / Sch * Val(P_Qty)
                     schproval = Format(Val(schproval), "########0.0")
                 Else
-                    Dim ademo As Double = Val(P_Qty) / Val(Sch)
-                    ademo = Fix(Val(ademo))
-                    schproval = Val(schproval) * Val(ademo)
+                    Dim schemeLots As Double = Val(P_Qty) / Val(Sch)
+                    schemeLots = Fix(Val(schemeLots))
+                    schproval = Val(schproval) * Val(schemeLots)
                 End If
                 If P_Rtype = 1 Then
                     returnString = Val(Sch) & "+" & Val(schproval)
@@ -1128,9 +1128,9 @@ rrr:
                         schproval = Val(schproval) / Sch * Val(P_Qty)
                         schproval = Format(Val(schproval), "########0.0")
                     Else
-                        Dim ademo As Double = Val(P_Qty) / Val(Sch)
-                        ademo = Fix(Val(ademo))
-                        schproval = Val(schproval) * Val(ademo)
+                        Dim schemeLots As Double = Val(P_Qty) / Val(Sch)
+                        schemeLots = Fix(Val(schemeLots))
+                        schproval = Val(schproval) * Val(schemeLots)
                     End If
                     If P_Rtype = 1 Then
                         returnString = Val(Sch) & "+" & Val(schproval)
@@ -1171,9 +1171,9 @@ rrr:
                     schproval = Val(schproval) / Sch * Val(P_Qty)
                     schproval = Format(Val(schproval), "########0.0")
                 Else
-                    Dim ademo As Double = Val(P_Qty) / Val(Sch)
-                    ademo = Fix(Val(ademo))
-                    schproval = Val(schproval) * Val(ademo)
+                    Dim schemeLots As Double = Val(P_Qty) / Val(Sch)
+                    schemeLots = Fix(Val(schemeLots))
+                    schproval = Val(schproval) * Val(schemeLots)
                 End If
                 If P_Rtype = 1 Then
                     returnString = Val(Sch) & "+" & Val(schproval)
