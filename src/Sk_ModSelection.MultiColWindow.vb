@@ -72,7 +72,7 @@ Partial Module Sk_ModSelection
         GetWindowRect(P_Nbox.FindForm.Handle.ToInt32, value)
         '
         Sk_MultiColSelection.Label14.Text = value.Top * TwipsPerPixelX()
-        Sk_MultiColSelection.Label15.Text = value.Left_Renamed * TwipsPerPixelX()
+        Sk_MultiColSelection.Label15.Text = value.Left * TwipsPerPixelX()
 
         ' If P_Fbox has no name, Check3 stays cleared. The form uses it to know whether an
         ' alternate focus box exists.
@@ -115,7 +115,7 @@ Partial Module Sk_ModSelection
         GetWindowRect(P_Nbox.Handle.ToInt32, wCoords)
         '
         varTop = wCoords.Top
-        varLeft = wCoords.Left_Renamed
+        varLeft = wCoords.Left
         varBottom = wCoords.bottom
         varRight = wCoords.Right
         '

@@ -41,7 +41,7 @@ Partial Module Sk_ModSelection
 
 
             .Label14.Text = W_Rect.Top * TwipsPerPixelX
-            .Label15.Text = W_Rect.Left_Renamed * TwipsPerPixelX
+            .Label15.Text = W_Rect.Left * TwipsPerPixelX
 
             Tmp_Fbox = P_Fbox.Name
 
@@ -72,7 +72,7 @@ Partial Module Sk_ModSelection
 
 
             Num_Top = WI_Rect.Top * TwipsPerPixelY
-            Num_Left = WI_Rect.Left_Renamed * TwipsPerPixelX
+            Num_Left = WI_Rect.Left * TwipsPerPixelX
             Num_Bottom = WI_Rect.bottom * TwipsPerPixelY
             Num_Right = WI_Rect.Right * TwipsPerPixelX
 

@@ -3,11 +3,10 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Module Sk_ModSelection
 
     <System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential)> Public Structure RECT
-        Dim Left_Renamed As Integer
+        Dim Left As Integer
         Dim Top As Integer
         Dim Right As Integer
         Dim bottom As Integer
-        Dim Left As Integer
     End Structure
 
     Function SK_MultiStrvalidateForOthers(ByRef ValueToValidate As String, ByRef P_Intfield As Object, ByRef P_Strfield As Object, ByRef P_Tbl As Object, ByRef ConS As ADODB.Connection) As String

@@ -232,7 +232,7 @@ Partial Module Sk_ModSelection
         GetWindowRect(P_Nbox.Handle.ToInt32, p)
 
         T = VB6.TwipsPerPixelY() * p.Top
-        L = VB6.TwipsPerPixelX() * p.Left_Renamed
+        L = VB6.TwipsPerPixelX() * p.Left
         bottmwidth = VB6.TwipsPerPixelX() * p.bottom
         rightwidth = VB6.TwipsPerPixelX() * p.Right
         ' If the pop-up would run past the screen's right or bottom edge, it is aligned to the
@@ -410,7 +410,7 @@ Partial Module Sk_ModSelection
         GetWindowRect(ParentControl.Handle.ToInt32, p)
 
         T = VB6.TwipsPerPixelY() * p.Top
-        L = VB6.TwipsPerPixelX() * p.Left_Renamed
+        L = VB6.TwipsPerPixelX() * p.Left
         bottmwidth = VB6.TwipsPerPixelX() * p.bottom
         rightwidth = VB6.TwipsPerPixelX() * p.Right
         W = SK_FrmMultiSelection.Width + L

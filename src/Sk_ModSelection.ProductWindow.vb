@@ -37,7 +37,7 @@ Partial Module Sk_ModSelection
             ' aligned to the box's right or bottom edge instead.
             GetWindowRect(P_Nbox.Handle.ToInt32, Pos)
             T = Pos.Top
-            L = Pos.Left_Renamed
+            L = Pos.Left
             RB = Pos.bottom
             RR = Pos.Right
             W = .Width + L

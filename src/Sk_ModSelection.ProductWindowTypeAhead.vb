@@ -306,7 +306,7 @@ Partial Module Sk_ModSelection
         ' form size.
         GetWindowRect(P_Nbox.Handle.ToInt32, Boundbox)
         Low = Boundbox.Top * VB6.TwipsPerPixelY
-        LefttT = Boundbox.Left_Renamed * VB6.TwipsPerPixelX
+        LefttT = Boundbox.Left * VB6.TwipsPerPixelX
         High = Boundbox.bottom * VB6.TwipsPerPixelY
         RightT = Boundbox.Right * VB6.TwipsPerPixelX
         TOPPP = VB6.PixelsToTwipsX(SK_FrmSelection.Width) + LefttT

@@ -204,7 +204,7 @@ Partial Module Sk_ModSelection
             ' screen, 1300 > 1024, so left becomes right - 400.
             GetWindowRect(asProductTextBox.Handle.ToInt32, RectData)
             slTopPos = RectData.Top * VB6.TwipsPerPixelY
-            slLeftPos = RectData.Left_Renamed * VB6.TwipsPerPixelX
+            slLeftPos = RectData.Left * VB6.TwipsPerPixelX
             slBottomPos = RectData.bottom * VB6.TwipsPerPixelY
             slRightPos = RectData.Right * VB6.TwipsPerPixelX
             mlXValue = VB6.PixelsToTwipsX(asProductForm.Width) + slLeftPos

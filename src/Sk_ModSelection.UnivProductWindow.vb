@@ -265,7 +265,7 @@ Partial Module Sk_ModSelection
             GetWindowRect(P_Nbox.Handle.ToInt32(), RCT)
 
             RwHt = RCT.Top * VB6.TwipsPerPixelY
-            LftPs = RCT.Left_Renamed * VB6.TwipsPerPixelX
+            LftPs = RCT.Left * VB6.TwipsPerPixelX
             BtmPs = RCT.bottom * VB6.TwipsPerPixelY
             RgtPs = RCT.Right * VB6.TwipsPerPixelX
             TotwdPix = VB6.PixelsToTwipsX(P_Frm.Width) + LftPs

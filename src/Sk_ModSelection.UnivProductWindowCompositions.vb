@@ -236,7 +236,7 @@ Partial Module Sk_ModSelection
                 Call GetWindowRect(P_Nbox.Handle.ToInt32, Posrect)
 
                 R_Inst = (Posrect.Top * TwipsPerPixelY)
-                C_Inst = (Posrect.Left_Renamed * TwipsPerPixelX)
+                C_Inst = (Posrect.Left * TwipsPerPixelX)
                 L_Inst = (Posrect.bottom * TwipsPerPixelY)
                 B_Inst = (Posrect.Right * TwipsPerPixelX)
 

@@ -31,7 +31,7 @@ Partial Module Sk_ModSelection
 
         GetWindowRect(P_Nbox.Handle.ToInt32, Rct)
         XTop = Rct.Top * VB6.TwipsPerPixelY
-        XLeft = Rct.Left_Renamed * VB6.TwipsPerPixelX
+        XLeft = Rct.Left * VB6.TwipsPerPixelX
         XBottom = Rct.bottom * VB6.TwipsPerPixelY
         XRight = Rct.Right * VB6.TwipsPerPixelX
         CurLeftValWidth = VB6.PixelsToTwipsX(P_Frm.Width) + XLeft

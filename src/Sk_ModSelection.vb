@@ -181,7 +181,7 @@ SHWO:
         GetWindowRect(P_Nbox.Handle.ToInt32(), RV)
 
         Topy = RV.Top * VB6.TwipsPerPixelY
-        Lefty = RV.Left_Renamed * VB6.TwipsPerPixelX
+        Lefty = RV.Left * VB6.TwipsPerPixelX
         Bottomy = RV.bottom * VB6.TwipsPerPixelY
         Rightx = RV.Right * VB6.TwipsPerPixelX
 
@@ -282,7 +282,7 @@ SHWO:
         GetWindowRect(P_Nbox.Handle.ToInt32(), R)
 
         Topy = R.Top * VB6.TwipsPerPixelY
-        Lefty = R.Left_Renamed * VB6.TwipsPerPixelX
+        Lefty = R.Left * VB6.TwipsPerPixelX
         Bottomy = R.bottom * VB6.TwipsPerPixelY
         Rightx = R.Right * VB6.TwipsPerPixelX
 
@@ -369,7 +369,7 @@ SHWO:
         GetWindowRect(P_Nbox.Handle.ToInt32(), R)
 
         Topy = R.Top * VB6.TwipsPerPixelY
-        Lefty = R.Left_Renamed * VB6.TwipsPerPixelX
+        Lefty = R.Left * VB6.TwipsPerPixelX
         Bottomy = R.bottom * VB6.TwipsPerPixelY
         Rightx = R.Right * VB6.TwipsPerPixelX
 
