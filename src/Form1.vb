@@ -287,7 +287,6 @@ Public Class Form1
     ''' this licence.
     ''' </summary>
     Private Sub UploadEntity(ByVal table As String, ByVal key As String, Optional detail As String = "")
-        Dim dealerCode
         Dim fp As String = Path.Combine(Application.StartupPath, "upload")
         obj.dmCreateCsvFileToUpload_WEB(table, "", key, fp, "", "", False, False)
         obj.dmUploaCSVFILEToWeb(Path.Combine(fp, $"{table}.csv"), table, detail, key)

@@ -192,11 +192,7 @@ Public Class frmOrderApp
                     cmd.Parameters.AddWithValue("@amount", DGdetail.Rows(j).Cells(4).Value)
                     cmd.Parameters.AddWithValue("@batchno", Convert.ToString(DGdetail.Rows(j).Cells(6).Value))
                     cmd.Parameters.AddWithValue("@taxper", If(saletax, ""))
-                    Try
-                        cmd.ExecuteNonQuery()
-                    Catch ex As Exception
-                        Throw
-                    End Try
+                    cmd.ExecuteNonQuery()
                 Next
                 ' Only newly inserted orders go into strOrdNo, e.g. "12,13". Updated orders are
                 ' not converted to sale and are not cleared from xxx.
@@ -237,14 +233,10 @@ Public Class frmOrderApp
                     cmd.Parameters.AddWithValue("@gross", DG.Rows(i).Cells("Column6").Value)
                     cmd.Parameters.AddWithValue("@salespersonno", DG.Rows(i).Cells("Column9").Value)
                 End If
-                Try
-                    cmd.ExecuteNonQuery()
-                    ' Set by any successful order write, but the message lists only new order
-                    ' numbers.
-                    isDone = True
-                Catch ex As Exception
-                    Throw
-                End Try
+                cmd.ExecuteNonQuery()
+                ' Set by any successful order write, but the message lists only new order
+                ' numbers.
+                isDone = True
                 '==================================================================
                 If IO.File.Exists(strFilePath & "\PMS-IE\App\Download\processed\" & DG.Rows(i).Cells("fl").Value) Then IO.File.Delete(strFilePath & "\PMS-IE\App\Download\processed\" & DG.Rows(i).Cells("fl").Value)
                 If IO.File.Exists(strFilePath & "\PMS-IE\App\Download\" & DG.Rows(i).Cells("fl").Value) Then IO.File.Move(strFilePath & "\PMS-IE\App\Download\" & DG.Rows(i).Cells("fl").Value, strFilePath & "\PMS-IE\App\Download\processed\" & DG.Rows(i).Cells("fl").Value)
