@@ -259,7 +259,7 @@ Partial Public Class clsInvoiceIE
                                 rsinn.Fields("expdate").Value = Nothing
                                 expd = Nothing
                             End If
-                            pno = mapping.dm_GetPno1(prolcode, row.Item("SupplierProductCode"), False)
+                            pno = If(_SELF, row.Item("SupplierProductCode"), mapping.dm_GetPno1(prolcode, row.Item("SupplierProductCode"), False))
                             ' A return line whose supplier code has no local product discards its
                             ' pending row. It then deletes every detail and return line already
                             ' written for this bill and leaves before the totals and the success
@@ -332,7 +332,7 @@ Partial Public Class clsInvoiceIE
                             End If
 
 
-                            pno = mapping.dm_GetPno1(prolcode, row.Item("SupplierProductCode"), False)
+                            pno = If(_SELF, row.Item("SupplierProductCode"), mapping.dm_GetPno1(prolcode, row.Item("SupplierProductCode"), False))
                             If pno = 0 Then
                                 If rsinn.State = 1 Then
                                     rsinn.CancelUpdate()
@@ -435,11 +435,11 @@ Partial Public Class clsInvoiceIE
             ' Multi-unit quantities are committed only after the header is saved, under the bill's
             ' serial number.
             MultiuntUC.dmAcceptMultiUnit(dmultiunittable, snosave.ToString, 0, TransType.enmTransType.PurchaseInvoiceEntry, 2, True)
+            MsgBox("Records Imported Successfully.")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
 
-        MsgBox("Records Imported Successfully.")
         frmImport = Nothing
 
     End Sub

@@ -102,7 +102,7 @@ Module dm_ExportRecord
                         If Not IsDBNull(dt_CSV.Rows(rowCount).Item("BuyerProductName")) Then
                             BuyerProductName = dt_CSV.Rows(rowCount).Item("BuyerProductName")
                         Else
-                            BuyerProductName = "AMIZE FORTE 25/10 MG TABLET 10"
+                            BuyerProductName = ""
                         End If
                         If Not IsDBNull(dt_CSV.Rows(rowCount).Item("BuyerProductCode")) Then
                             BuyerProductCode = CStr(dt_CSV.Rows(rowCount).Item("BuyerProductCode"))
@@ -292,7 +292,7 @@ Module dm_ExportRecord
                         If Not IsDBNull(dt_CSV.Rows(rowCount).Item("BuyerProductName")) Then
                             BuyerProductName = dt_CSV.Rows(rowCount).Item("BuyerProductName")
                         Else
-                            BuyerProductName = "AMIZE FORTE 25/10 MG TABLET 10"
+                            BuyerProductName = ""
                         End If
                         If Not IsDBNull(dt_CSV.Rows(rowCount).Item("BuyerProductCode")) Then
                             BuyerProductCode = CStr(dt_CSV.Rows(rowCount).Item("BuyerProductCode"))

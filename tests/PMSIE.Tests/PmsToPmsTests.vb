@@ -134,4 +134,27 @@ Public Class PmsToPmsTests
             Assert.Equal("", Rows("select pno1 from PMSIE_PRDMAP where partnerPno1=77"))
         End Using
     End Sub
+
+    ' A product without a name goes out with a blank name, not another product's.
+    <Fact>
+    Public Sub PurchaseOrderLineOfAProductWithoutANameHasABlankName()
+        SampleDb.OpenMain()
+        Dim d = Folder("ORDER FILE EXPORT")
+        dmFormExec("update product set pname=null where pno1=2")
+        DM_OrdersFromUserWindowsToCSV(1, "CSV")
+        Assert.Equal("1:PARACIP 500 TAB,2:", String.Join(",", File.ReadAllLines(Directory.GetFiles(d).Single()).Select(Function(l) l.Split("|"c)(5) & ":" & l.Split("|"c)(6))))
+    End Sub
+
+    ' With the codes taken as given, a returned line comes back under its own product.
+    <Fact>
+    Public Sub SaleInvoiceReturnImportsBackUnderItsOwnProduct()
+        SampleDb.OpenMain()
+        Dim d = Folder("INVOICE FILE EXPORT")
+        dmFormExec("insert into salesreturndetail (creditno,pno1,batchno,quantity,rate1,amount,status,taxtype,mrp) values ('S2',3,'CZ2403',2,40,80,'B','GST 5%',55)")
+        Dim inv As New clsInvoiceIE
+        inv.dm_CreateInvoiceFile("S2", "XML")
+        Dim dt = inv.dmPrepareInvoiceDataFromFile(Directory.GetFiles(d).Single())
+        Answering(Sub() inv.DM_AcceptInvoicePur(New frmInvoiceImport().dmPreparePurchaseTable(dt), dt, "", True))
+        Assert.Equal("3:2", Rows("select pno1,quantity from purreturndetail where creditno in (select sno from purchase where invno='S2')"))
+    End Sub
 End Class
