@@ -237,7 +237,7 @@ Public Class asClsConvertOrderToSale
                                 asPrdRsAmt = Val(asPrdRsAmt) + Val(asQty)
 
                                 If AutoSchedule = 2 Then
-                                    asPrdFree = Sk_PartyProductScheme(asCon, AsCC, pno1, asQty, Now.Date)
+                                    asPrdFree = Sk_PartyProductScheme(asCon, tblorderno.Rows(zz).Item("pcode"), pno1, asQty, Now.Date)
                                 Else
                                     asPrdFree = ds.Rows(y).Item("Scheme")
                                 End If

@@ -164,8 +164,15 @@ Public Class clsAppMoney
                 Dim calNo() As String
                 callno = Split(Trim(DGR.Cells("Column13").Value), ",")
                 If callno.Length > 0 Then
+                    ' The receipt is shared out in list order: each invoice takes what is still
+                    ' due on it, up to what is left of the receipt.
+                    Dim leftAmount As Double = rAmount
                     For K As Integer = 0 To callno.Count - 1
-                        AdjustMoney(mno, callno(K), rAmount)
+                        cmd = New OleDbCommand("select amount - paid from sale where invno = ?", common.con)
+                        cmd.Parameters.AddWithValue("@invno", callno(K))
+                        Dim dueAmount As Double = Math.Max(0, Math.Min(leftAmount, Val(cmd.ExecuteScalar() & "")))
+                        If dueAmount > 0 Then AdjustMoney(mno, callno(K), dueAmount)
+                        leftAmount = leftAmount - dueAmount
                     Next
                 End If
                 If Not Trim(vsno) = """" Then

@@ -185,4 +185,29 @@ Public Class OrdersAndInvoicesTests
         ClosingBoxes(Sub() dt = New clsInvoiceIE().dmPrepareInvoiceDataFromFile(file))
         Assert.Null(dt)
     End Sub
+
+    ' With schemes taken from the party's own list (AutoSchemeSaleFrom 2), the ordering party's scheme applies.
+    <Fact>
+    Public Sub ConversionFindsTheOrderingPartysScheme()
+        OpenMain()
+        common.RunQuery("update parameter set AutoSchemeSaleFrom=2", common.con)
+        common.RunQuery("insert into scheme (Pcode,Pnoon,Scheme1,Scheme2,pnofrom) values (101,1,10,1,1)", common.con)
+        ConvertOrder(101, {{1, 20, 10.5}})
+        Assert.Equal("11|9", Rows("select quantity,freequantity from saledetail where invno='S4'"))
+    End Sub
+
+    ' A receipt naming two invoices pays each what is due on it, not the whole amount twice.
+    <Fact>
+    Public Sub MoneyReceiptIsSharedOutOverItsInvoices()
+        OpenMain()
+        common.RunQuery("update sale set amount=300, paid=100 where invno='S1'", common.con)
+        common.RunQuery("update sale set amount=500, paid=0 where invno='S2'", common.con)
+        Dim g As New DataGridView
+        For i = 1 To 14
+            g.Columns.Add("Column" & i, "")
+        Next
+        g.Rows.Add(True, "", #12/15/2026#, 400, "CASH", "", "", "", "", "", 101, 0, "S1,S2", "none.xml")
+        ClosingBoxes(Sub() Call New clsAppMoney().dmSaveMoney(g))
+        Assert.Equal("S1|300;S2|200", Rows("select invno,paid from sale where invno in ('S1','S2') order by invno"))
+    End Sub
 End Class
