@@ -279,6 +279,10 @@ Public Class WebSyncWnd
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
+        If bgwStk.IsBusy = True Then
+            MessageBox.Show("Please wait,In Progress.")
+            Return
+        End If
         lblwait.Visible = True
         Me.Cursor = Cursors.WaitCursor
         StkEvent = "U"

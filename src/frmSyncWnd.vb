@@ -319,12 +319,12 @@ Public Class frmSyncWnd
                 If pth = "" Then
                     pth = Application.StartupPath & "\upload"
                 End If
-                ' Each type has its own Try, so a failure in one type is swallowed and the
-                ' remaining types still run.
+                ' Each type has its own Try, so a failure in one type is kept in e.Result for the
+                ' completion message and the remaining types still run.
                 Try
                     obj.dmCreateCsvFileToUpload_WEB("sale", "saledetail", "invno", pth, "", "", False, False)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -337,7 +337,7 @@ Public Class frmSyncWnd
                 Try
                     obj.dmCreateCsvFileToUpload_WEB("chalan", "chalandetail", "cno", pth, "", "", False, False)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -350,7 +350,7 @@ Public Class frmSyncWnd
                 Try
                     obj.dmCreateCsvFileToUpload_WEB("delivery", "deliverydetail", "deliveryno", pth, "", "", False, False)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -363,7 +363,7 @@ Public Class frmSyncWnd
                 Try
                     obj.dmCreateCsvFileToUpload_WEB("gatepass", "gatepassdetail", "sno", pth, "", "", False, False)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -376,7 +376,7 @@ Public Class frmSyncWnd
                 Try
                     obj.dmCreateCsvFileToUpload_WEB("load", "loaddetail", "sno", pth, "", "", False, False)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -390,7 +390,7 @@ Public Class frmSyncWnd
                     ' Pod is passed no detail table name.
                     obj.dmCreateCsvFileToUpload_WEB("pod", "", "sno", pth, "", "", False, False)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
             End If
         Catch ex As Exception
@@ -400,10 +400,14 @@ Public Class frmSyncWnd
 
     ''' <summary>
     ''' This runs whenever the worker ends. Per-type errors are caught inside DoWork and never reach
-    ''' e.Error.
+    ''' e.Error; the last one comes in e.Result and is shown instead of the success message.
     ''' </summary>
     Private Sub bgwCFile_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwCFile.RunWorkerCompleted
-        MessageBox.Show("File created successfully.")
+        If e.Result IsNot Nothing Then
+            MessageBox.Show(e.Result.ToString)
+        Else
+            MessageBox.Show("File created successfully.")
+        End If
 
 
     End Sub
@@ -467,7 +471,7 @@ Public Class frmSyncWnd
                     obj.dmUploaCSVFILEToWeb(pth & "\bill.csv", "sale", "saledetail", "invno")
                     obj1.dmPrepareDataFromCsvToExecuteOnWEB("invno", "sale", "saledetail", common.licno)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -482,7 +486,7 @@ Public Class frmSyncWnd
                     obj.dmUploaCSVFILEToWeb(pth & "\chalan.csv", "chalan", "chalandetail", "cno")
                     obj1.dmPrepareDataFromCsvToExecuteOnWEB("cno", "chalan", "chalandetail", common.licno)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -497,7 +501,7 @@ Public Class frmSyncWnd
                     obj.dmUploaCSVFILEToWeb(pth & "\delivery.csv", "delivery", "deliverydetail", "deliveryno")
                     obj1.dmPrepareDataFromCsvToExecuteOnWEB("deliveryno", "delivery", "deliverydetail", common.licno)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -512,7 +516,7 @@ Public Class frmSyncWnd
                     obj.dmUploaCSVFILEToWeb(pth & "\gatepass.csv", "gatepass", "gatepassdetail", "sno")
                     obj1.dmPrepareDataFromCsvToExecuteOnWEB("sno", "gatepass", "gatepassdetail", common.licno)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -529,7 +533,7 @@ Public Class frmSyncWnd
                     obj.dmUploaCSVFILEToWeb(pth & "\load.csv", "[load]", "loaddetail", "sno")
                     obj1.dmPrepareDataFromCsvToExecuteOnWEB("sno", "[load]", "loaddetail", common.licno)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -544,7 +548,7 @@ Public Class frmSyncWnd
                     obj.dmUploaCSVFILEToWeb(pth & "\pod.csv", "pod", "", "sno")
                     obj1.dmPrepareDataFromCsvToExecuteOnWEB("sno", "pod", "", common.licno)
                 Catch ex As Exception
-
+                    e.Result = ex.Message
                 End Try
 
             End If
@@ -554,7 +558,11 @@ Public Class frmSyncWnd
     End Sub
 
     Private Sub bgwUFile_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwUFile.RunWorkerCompleted
-        MessageBox.Show("Uploaded successfully.")
+        If e.Result IsNot Nothing Then
+            MessageBox.Show(e.Result.ToString)
+        Else
+            MessageBox.Show("Uploaded successfully.")
+        End If
     End Sub
 
     ''' <summary>

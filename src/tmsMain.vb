@@ -163,8 +163,8 @@ Public Class tmsMain
             ni1.ShowBalloonTip(2000, "TMS Auto Sync", "Auto Sync Start.....", ToolTipIcon.Info)
         End If
         X1 = X1 + 1
-        ' The timer stays off while a run is being started and is turned back on only when
-        ' RunWorkerAsync was called.
+        ' The timer stays off while a run is being started and is turned back on afterwards,
+        ' also when the previous run is still busy, so a later tick tries again.
         Timer1.Enabled = False
 
         ' RunWorkerAsync throws InvalidOperationException if the worker is still running, so a
@@ -172,8 +172,8 @@ Public Class tmsMain
         If bgwUFile.IsBusy <> True Then
             ' Start the asynchronous operation.
             Me.bgwUFile.RunWorkerAsync()
-            Timer1.Enabled = True
         End If
+        Timer1.Enabled = True
     End Sub
 
     Private Sub MenuHMS_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MenuHMS.ItemClicked

@@ -89,4 +89,31 @@ Public Class SyncTests
         End Using
         Assert.Equal("1", common.GetValue("count(*)", "sale", "invno", "'S1'"))
     End Sub
+
+    <Fact>
+    Public Sub SyncWindowHandsOnAFailedUpload()
+        common.exeType = "HMS"
+        common.WSURL = "http://127.0.0.1:1/pms/pmswebservice/tmswebsync.asmx"
+        Dim result As Object = Nothing
+        Using f As New frmSyncWnd
+            f.Show()
+            f.chkUpBill.Checked = True
+            AddHandler f.bgwUFile.RunWorkerCompleted, Sub(s, ev) result = ev.Result
+            Answering(Sub() f.btnUpload.PerformClick(), f.bgwUFile)
+        End Using
+        Assert.NotNull(result)
+    End Sub
+
+    ' A tick that finds the last upload still running leaves the timer on for the next tick.
+    <Fact>
+    Public Sub HmsTimerStaysOnWhileAnUploadIsStillRunning()
+        Using m As New tmsMain, hold As New Threading.ManualResetEvent(False)
+            AddHandler m.bgwUFile.DoWork, Sub() hold.WaitOne()
+            m.bgwUFile.RunWorkerAsync()
+            GetType(tmsMain).GetField("X1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(m, 1)
+            GetType(tmsMain).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {m, EventArgs.Empty})
+            Assert.True(m.Timer1.Enabled)
+            hold.Set()
+        End Using
+    End Sub
 End Class
