@@ -526,7 +526,8 @@ nexti:
         Stock10 = New OleDbCommand(Query3, common.con)
         Stock10.Parameters.AddWithValue("@sno", "purchase" & sno1)
         Stock10.ExecuteNonQuery()
-        res = True
+        ' An error still pending here, such as a failed header insert, reports NOT OK.
+        res = (Err.Number = 0)
 
         ' Callers read index 0 for the status, index 1 for the serial and index 2 for the invoice
         ' number.

@@ -83,8 +83,8 @@ Partial Public Class clsImportPurJasper
 
 
     ''' <summary>
-    ''' Always returns the name passed in, never the new gno, whether the group existed or was just
-    ''' inserted.
+    ''' Returns the name passed in, never the new gno, whether the group existed or was just
+    ''' inserted; an empty name when the insert failed.
     ''' </summary>
     Public Function dmSaveAndGetGroupCode(ByVal groupName As String) As String
         Dim strSql As String = ""
@@ -110,7 +110,7 @@ Partial Public Class clsImportPurJasper
             strSql = "insert into [group] (gno,groupname) values (" & (firmNoCode) & ",?)"
             cmdTemp = New OleDbCommand(strSql, common.con)
             cmdTemp.Parameters.AddWithValue("@groupname", groupName)
-            ' A failure in the insert or the delete is swallowed, and the name is still returned.
+            ' A failure in the insert or the delete is shown, and no name is returned for it.
             Try
                 cmdTemp.ExecuteNonQuery()
                 ' Runs only after the insert succeeds. An exception in the insert skips it.
@@ -118,7 +118,8 @@ Partial Public Class clsImportPurJasper
                 cmdTemp = New OleDbCommand(strSql, common.con)
                 cmdTemp.ExecuteNonQuery()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
+                Return ""
             End Try
             Return groupName
         End If

@@ -393,10 +393,9 @@ Public Class frmMrpConfig
         dt = as_TableDataListInDataTable(sql, con)
         If dt.Rows.Count > 0 Then
             Dim fieldValue3 As String = dt.Rows(0)("FIELDVALUE3").ToString
-            ' Spaces are stripped before splitting, so a stored "EXCEL FILE" loads back as
-            ' "EXCELFILE". Index 0 is the file type, and each later index maps to the box in the
-            ' save order.
-            Dim column() As String = Split(fieldValue3.Trim.Replace(" ", ""), ":")
+            ' Index 0 is the file type, kept as stored (e.g. "EXCEL FILE"), and each later index
+            ' maps to the box in the save order.
+            Dim column() As String = Split(fieldValue3.Trim, ":")
             Dim i As Integer
 
             For i = 0 To column.Length
@@ -496,7 +495,7 @@ Public Class frmMrpConfig
             ' below then fills the boxes again from this result.
             txtPlan.Text = dt.Rows(0)("FieldName1").ToString
             Dim fieldValue3 As String = dt.Rows(0)("FIELDVALUE3").ToString
-            Dim column() As String = Split(fieldValue3.Trim.Replace(" ", ""), ":")
+            Dim column() As String = Split(fieldValue3.Trim, ":")
             Dim i As Integer
 
             For i = 0 To column.Length

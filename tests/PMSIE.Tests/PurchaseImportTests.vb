@@ -90,4 +90,15 @@ Public Class PurchaseImportTests
         f.Button1.PerformClick()
         Assert.Equal("33.5|33.5", dmFormTable("select p.mrp, s.mrp from product p, stock s where p.pno1=4 and s.pno1=4 and s.batchno='.'").Rows(0).ItemArray.Select(Function(v) CDbl(v).ToString()).Aggregate(Function(a, b) a & "|" & b))
     End Sub
+
+    ' A stored MRP plan loads back with its file type as saved, space included.
+    <Fact>
+    Public Sub MrpPlanLoadsItsFileTypeAsSaved()
+        SampleDb.OpenMain()
+        dmFormExec("insert into parameter2 (FieldName1,FieldValue1,FiledValue2,FIELDVALUE3) values ('PLAN A',1,'MRPRATEUPDATE','EXCEL FILE:1:2:3:4::::')")
+        Using f As New frmMrpConfig
+            f.txtPlan.Text = "PLAN A"
+            Assert.Equal("EXCEL FILE|2", f.ComboFiletype.Text & "|" & f.txtPno.Text)
+        End Using
+    End Sub
 End Class
