@@ -9,15 +9,15 @@ Imports System.Math
 Partial Module Sk_ModSelection
 
     ''' <summary>
-    ''' Filters products on the column the user is on, fills the grid, then copies row 1's packs,
-    ''' rates and taxes into the entry fields and shows its stock. On Error Resume Next lets a
-    ''' failing step pass silently.
+    ''' Filters products on the column the user is on in the open product picker, fills its grid,
+    ''' then copies row 1's packs, rates and taxes into the entry fields and shows its stock. On
+    ''' Error Resume Next lets a failing step pass silently.
     ''' </summary>
     Public Function Sk_ResetSelectionWindow(ByRef P_Txt)
         On Error Resume Next
         Dim K As String, L As String, N As Integer, SQ As String, i As Integer, P_Col As Integer
         Dim SnapRset As ADODB.Recordset = New ADODB.Recordset
-        Dim SelWnd As Object
+        Dim SelWnd As Object = Application.OpenForms("SK_FrmProdSelection")
         With SelWnd
             ' Saved so the current column can be put back after the header setup below.
             P_Col = .MSHFlexGrid1.Col

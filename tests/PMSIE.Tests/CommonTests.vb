@@ -29,4 +29,17 @@ Public Class CommonTests
         SampleDb.OpenMain()
         Assert.Equal(1176.0, common.ReturnBalance(101, New Date(2026, 12, 15), common.con))
     End Sub
+
+    ' Typing in the open product picker filters its grid on the column the user is on.
+    <Fact>
+    Public Sub ProductPickerFiltersOnTheCurrentColumn()
+        SampleDb.OpenMain()
+        Using f As New SK_FrmProdSelection
+            f.Show()
+            f.MSHFlexGrid1.Cols = 13
+            f.MSHFlexGrid1.Col = 1
+            Sk_ModSelection.Sk_ResetSelectionWindow("CET")
+            Assert.Equal("CETZINE SYRUP 60ML", f.MSHFlexGrid1.get_TextMatrix(1, 1))
+        End Using
+    End Sub
 End Class
