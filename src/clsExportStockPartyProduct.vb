@@ -1093,7 +1093,7 @@ Public Class clsExportStockPartyProduct
             Dim arrLine() As String
             Dim isExisthd As Boolean = False
             '****************creating connection*****************
-            conStr = "Provider=SQLOLEDB;Data Source=SERVER\MSSQL8;initial catalog=<database>;User ID=sqluser; password=<password>"
+            conStr = My.Settings.OrderInConnection
 
             '*************opening connection********************
             If lstr.Count = 0 Then

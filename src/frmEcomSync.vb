@@ -782,7 +782,7 @@ Public Class frmEcomSync
         Dim ADOConn As New System.Data.OleDb.OleDbConnection
         Dim ADOCmd As OleDb.OleDbCommand
         Dim rowa As Long
-        ADOConn.ConnectionString = "Provider=SQLOLEDB.1;Data Source=SERVER\MSSQL8;User ID=sqluser;password=<password>;Initial Catalog=fmcg5_test_db"
+        ADOConn.ConnectionString = My.Settings.EcomClosingBalanceConnection
         ADOConn.Open()
         Dim sql As String
         Dim dat As New DataTable

@@ -274,7 +274,7 @@ Public Class testSyncForm
         Dim cmdOLE As OleDb.OleDbCommand
         Dim dtbl As New DataTable
         Dim Da As New OleDb.OleDbDataAdapter
-        cnOLEDB.ConnectionString = "Provider=SQLOLEDB.1;Data Source=SERVER\MSSQL8;User ID=sqluser;password=<password>;Initial Catalog=fmcg5_test_sample"
+        cnOLEDB.ConnectionString = My.Settings.TestSyncClosingBalanceConnection
         cnOLEDB.Open()
         Dim i As Int64
         For ij As Integer = 0 To dt.Rows.Count - 1
