@@ -394,13 +394,13 @@ Public Class frmSyncWnd
                 End Try
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message)
+            e.Result = ex.Message
         End Try
     End Sub
 
     ''' <summary>
-    ''' This runs whenever the worker ends. Per-type errors are caught inside DoWork and never reach
-    ''' e.Error; the last one comes in e.Result and is shown instead of the success message.
+    ''' This runs whenever the worker ends. Errors are caught inside DoWork and never reach e.Error;
+    ''' the last one comes in e.Result and is shown instead of the success message.
     ''' </summary>
     Private Sub bgwCFile_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwCFile.RunWorkerCompleted
         If e.Result IsNot Nothing Then
@@ -442,12 +442,16 @@ Public Class frmSyncWnd
                 obj.dmDownloadCsvFileToWnd("pod", "", "sno", Filemem)
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message)
+            e.Result = ex.Message
         End Try
     End Sub
 
     Private Sub bgwDFile_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwDFile.RunWorkerCompleted
-        MessageBox.Show("Donwloaded successfully.")
+        If e.Result IsNot Nothing Then
+            MessageBox.Show(e.Result.ToString)
+        Else
+            MessageBox.Show("Donwloaded successfully.")
+        End If
     End Sub
 
     Private Sub bgwUFile_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwUFile.DoWork
@@ -553,7 +557,7 @@ Public Class frmSyncWnd
 
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message)
+            e.Result = ex.Message
         End Try
     End Sub
 
