@@ -243,7 +243,11 @@ Public Class asClsConvertOrderToSale
                                 End If
                                 If LTrim(RTrim(asPrdFree)) <> "" Then
                                     If AutoSchedule = 2 Then
-                                        asPrdAmt = Val(asPrdFree) / (Val(asQty) + Val(asPrdFree)) * 100
+                                        ' The ordered quantity includes the free goods: the free
+                                        ' share of it is cut from the billed quantity, as for a
+                                        ' stock scheme below. 20 ordered on 10+1 (2 free) bill 19
+                                        ' and give 1 free.
+                                        asPrdAmt = Val(asPrdFree) / (Val(asQty) + Val(asPrdFree)) * Val(asQty)
                                         asPrdAmt = Fix(Val(asPrdAmt))
                                         asQty = Val(asQty) - Val(asPrdAmt)
                                     Else

@@ -186,14 +186,15 @@ Public Class OrdersAndInvoicesTests
         Assert.Null(dt)
     End Sub
 
-    ' With schemes taken from the party's own list (AutoSchemeSaleFrom 2), the ordering party's scheme applies.
+    ' With schemes taken from the party's own list (AutoSchemeSaleFrom 2), the ordering party's scheme
+    ' applies and its free goods come out of the ordered quantity.
     <Fact>
     Public Sub ConversionFindsTheOrderingPartysScheme()
         OpenMain()
         common.RunQuery("update parameter set AutoSchemeSaleFrom=2", common.con)
         common.RunQuery("insert into scheme (Pcode,Pnoon,Scheme1,Scheme2,pnofrom) values (101,1,10,1,1)", common.con)
         ConvertOrder(101, {{1, 20, 10.5}})
-        Assert.Equal("11|9", Rows("select quantity,freequantity from saledetail where invno='S4'"))
+        Assert.Equal("19|1", Rows("select quantity,freequantity from saledetail where invno='S4'"))
     End Sub
 
     ' A receipt naming two invoices pays each what is due on it, not the whole amount twice.
