@@ -517,7 +517,9 @@ nexti:
 
         End If
 
-
+        ' Errors skipped on the lines above leave the status alone; a failed header insert, or
+        ' the cleanup below, reports NOT OK.
+        Err.Clear()
         Stock10.ExecuteNonQuery()
 
 
@@ -526,7 +528,6 @@ nexti:
         Stock10 = New OleDbCommand(Query3, common.con)
         Stock10.Parameters.AddWithValue("@sno", "purchase" & sno1)
         Stock10.ExecuteNonQuery()
-        ' An error still pending here, such as a failed header insert, reports NOT OK.
         res = (Err.Number = 0)
 
         ' Callers read index 0 for the status, index 1 for the serial and index 2 for the invoice
