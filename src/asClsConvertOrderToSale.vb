@@ -118,21 +118,21 @@ Public Class asClsConvertOrderToSale
                     Dim batchArgs As Object() = New Object() {}
                     If batch.Trim <> "" Then
                         If zerostock = 0 Then
-                            asQuery = "Select * From Stock Where Pno1 = (" & Val(pno1) & ") And batchno=? And ExpDate > #" & Format(Now.Date, "MM/dd/yyyy") & "# Or Pno1 = (" & Val(pno1) & ") And ExpDate is Null"
-                            batchArgs = New Object() {batch}
+                            asQuery = "Select * From Stock Where Pno1 = (" & Val(pno1) & ") And batchno=? And ExpDate > #" & Format(Now.Date, "MM/dd/yyyy") & "# Or Pno1 = (" & Val(pno1) & ") And batchno=? And ExpDate is Null"
+                            batchArgs = New Object() {batch, batch}
                         Else
                             If cashcrd = 1 Then
                                 If tblparam.Rows(0).Item("negativebilling") = False Then
-                                    asQuery = "Select * From Stock Where Pno1 = (" & Val(pno1) & ") And batchno=? And Quantity > (0) And ExpDate > #" & Format(Now.Date, "MM/dd/yyyy") & "# Or Pno1 = (" & Val(pno1) & ") And Quantity > (0) And ExpDate is Null"
-                                    batchArgs = New Object() {batch}
+                                    asQuery = "Select * From Stock Where Pno1 = (" & Val(pno1) & ") And batchno=? And Quantity > (0) And ExpDate > #" & Format(Now.Date, "MM/dd/yyyy") & "# Or Pno1 = (" & Val(pno1) & ") And batchno=? And Quantity > (0) And ExpDate is Null"
+                                    batchArgs = New Object() {batch, batch}
                                 Else
                                     asQuery = "Select * From Stock Where (Pno1 = (" & Val(pno1) & ") And batchno=?  And ExpDate > #" & Format(Now.Date, "MM/dd/yyyy") & "#) Or (Pno1 = (" & Val(pno1) & ") and batchno=?  And ExpDate is Null)"
                                     batchArgs = New Object() {batch, batch}
                                 End If
                             Else
                                 If tblparam.Rows(0).Item("negativebilling") = False Then
-                                    asQuery = "Select * From Stock Where Pno1 = (" & Val(pno1) & ") And batchno=? And Quantity >= (" & Val(sts) & ") And ExpDate > #" & Format(Now.Date, "MM/dd/yyyy") & "# Or Pno1 = (" & Val(pno1) & ") And Quantity >= (" & Val(sts) & ") And ExpDate Is Null"
-                                    batchArgs = New Object() {batch}
+                                    asQuery = "Select * From Stock Where Pno1 = (" & Val(pno1) & ") And batchno=? And Quantity >= (" & Val(sts) & ") And ExpDate > #" & Format(Now.Date, "MM/dd/yyyy") & "# Or Pno1 = (" & Val(pno1) & ") And batchno=? And Quantity >= (" & Val(sts) & ") And ExpDate Is Null"
+                                    batchArgs = New Object() {batch, batch}
                                 Else
                                     asQuery = "Select * From Stock Where (Pno1 = (" & Val(pno1) & ") And batchno=? And ExpDate > #" & Format(entdate, "MM/dd/yyyy") & "#) Or (Pno1 = (" & Val(pno1) & ") and batchno=? And ExpDate Is Null)"
                                     batchArgs = New Object() {batch, batch}
@@ -243,10 +243,9 @@ Public Class asClsConvertOrderToSale
                                 End If
                                 If LTrim(RTrim(asPrdFree)) <> "" Then
                                     If AutoSchedule = 2 Then
-                                        ' The ordered quantity includes the free goods: the free
-                                        ' share of it is cut from the billed quantity, as for a
-                                        ' stock scheme below. 20 ordered on 10+1 (2 free) bill 19
-                                        ' and give 1 free.
+                                        ' The ordered quantity includes the free goods: their
+                                        ' share of free + billed, in whole units, is cut from it.
+                                        ' 20 ordered on 10+1 (2 free) bill 19 and give 1 free.
                                         asPrdAmt = Val(asPrdFree) / (Val(asQty) + Val(asPrdFree)) * Val(asQty)
                                         asPrdAmt = Fix(Val(asPrdAmt))
                                         asQty = Val(asQty) - Val(asPrdAmt)

@@ -168,7 +168,7 @@ Public Class clsAppMoney
                     ' due on it, up to what is left of the receipt.
                     Dim leftAmount As Double = rAmount
                     For K As Integer = 0 To callno.Count - 1
-                        cmd = New OleDbCommand("select amount - paid from sale where invno = ?", common.con)
+                        cmd = New OleDbCommand("select gross - paid from sale where invno = ?", common.con)
                         cmd.Parameters.AddWithValue("@invno", callno(K))
                         Dim dueAmount As Double = Math.Max(0, Math.Min(leftAmount, Val(cmd.ExecuteScalar() & "")))
                         If dueAmount > 0 Then AdjustMoney(mno, callno(K), dueAmount)

@@ -93,8 +93,15 @@ Partial Public Class clsInvoiceIE
                 End If
 
                 ' On re-import, the old detail and return lines are removed first, so the lines
-                ' below replace them instead of being added twice.
+                ' below replace them instead of being added twice. Their stock is taken back
+                ' before: purchased goods out, goods returned with status F in again.
                 If RecCount > 0 Then
+                    For Each oldLine As DataRow In dmFormTable("Select pno1, batchno, qtybilled + qtyfree From Purchasedetail Where sno = ?", CStr(snosave)).Rows
+                        JK_SubtracttoStock(oldLine(0), oldLine(1), 0, 0, 0, oldLine(2), "", 0, Nothing, G_Con)
+                    Next
+                    For Each oldLine As DataRow In dmFormTable("Select pno1, batchno, quantity + quantityfree From PurReturnDetail Where creditno = ? And status = 'F'", CStr(snosave)).Rows
+                        JK_AddtoStock(oldLine(0), oldLine(1), 0, 0, 0, oldLine(2), "", 0, Nothing, G_Con)
+                    Next
                     rsinn.Open("Delete * From Purchasedetail Where sno = '" & snosave & "'", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
                     rsinn.Open("Delete * FROM PurReturnDetail Where creditno ='" & snosave & "'", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockUnspecified)
                 End If
@@ -216,6 +223,8 @@ Partial Public Class clsInvoiceIE
                         expd = Nothing
                     Else
                         PurExpReason = row.Item("Reason")
+                        ' Return lines take their tax name as purchase lines do.
+                        taxtp = If(_SELF, row.Item("TaxName"), DM_GetLocalTaxName(G_Con, row.Item("TaxName"), prolcode))
                         ' Maps the supplier's reason code to the local return status, with D
                         ' becoming P. Only status F takes stock out, and only P is valued on the
                         ' deductible difference.
@@ -239,7 +248,7 @@ Partial Public Class clsInvoiceIE
                             ' the billed rate. Deductible 150 over quantity 10 at rate 12 gives
                             ' DED1 15.00 and an amount of (15 - 12) * 10 = 30.00.
                             DED1 = Format(Val(Val(row.Item("DeductableBeforeDiscount")) / Val(row.Item("Quantity"))), "########0.00")
-                            Taxp = DM_GetProdTax(row.Item("VAT"), row.Item("MRPInclusiveTax"), Val(DED1 - TR), row.Item("MRP"), row.Item("Quantity"), row.Item("FreeQuantity"), row.Item("Discount"), G_Con, taxtp, prolcode)
+                            Taxp = DM_GetProdTax(row.Item("VAT"), row.Item("MRPInclusiveTax"), Val(DED1 - TR), row.Item("MRP"), row.Item("Quantity"), row.Item("FreeQuantity"), row.Item("Discount"), G_Con, row.Item("TaxName"), prolcode)
                             Taxp = Format(Val(Taxp), "########0.00")
                             rsinn.Open("SELECT * FROM PurReturnDetail", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockPessimistic)
                             rsinn.AddNew()
@@ -310,7 +319,7 @@ Partial Public Class clsInvoiceIE
                         Else
 
 
-                            Taxp = DM_GetProdTax(row.Item("VAT"), row.Item("MRPInclusiveTax"), row.Item("Rate"), row.Item("MRP"), row.Item("Quantity"), row.Item("FreeQuantity"), row.Item("Discount"), G_Con, taxtp, 0)
+                            Taxp = DM_GetProdTax(row.Item("VAT"), row.Item("MRPInclusiveTax"), row.Item("Rate"), row.Item("MRP"), row.Item("Quantity"), row.Item("FreeQuantity"), row.Item("Discount"), G_Con, row.Item("TaxName"), prolcode)
                             Taxp = Format(Val(Taxp), "########0.00")
 
                             rsinn.Open("SELECT * FROM PurReturnDetail", G_Con, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockPessimistic)

@@ -89,26 +89,29 @@ Public Class OrdersAndInvoicesTests
         Assert.True(File.Exists(Path.Combine(dl, "processed", "o2.xml")))
     End Sub
 
-    ' An invoice file of two purchase lines and a return, imported in frmInvoiceImport.
+    ' An invoice file of two purchase lines and a return, imported in frmInvoiceImport; the same
+    ' bill imported again replaces its lines, and the stock counts them once.
     <Fact>
     Public Sub InvoiceFileBecomesPurchaseWithReturnAndStock()
         OpenMain()
         Dim file = Path.Combine(NewFolder(), "INV_MS2701.txt")
         Dim head = "MS/2701|20/12/2026|CH2701|20/12/2026|DPD|"
         Dim tail = "|0|0||0|0|0|0|False||12|0|0|6|6|0|"
-        IO.File.WriteAllText(file, head & "|1||9001|PARACIP-500 TABS|10X10|12.5|PC2701|31/12/2028|100|10|8.5|850" & tail & "10|1|19/01/2027||ALPHA LABS LTD|1764.00|201|MEDISUP DISTRIBUTORS|GST12" & vbCrLf &
-            head & "|2||9002|AMOXY-250 CAPS|1X10|60|AM2701|31/03/2028|20|0|42|840" & tail & "0|0|19/01/2027||BETA REMEDIES|1764.00|201|MEDISUP DISTRIBUTORS|GST12" & vbCrLf &
-            head & "S|3||9002|AMOXY-250 CAPS|1X10|60|AM2402|31/03/2028|5|0|42|210" & tail & "0|0|19/01/2027||BETA REMEDIES|1764.00|201|MEDISUP DISTRIBUTORS|GST12" & vbCrLf)
-        Using f As New frmInvoiceImport
-            f.Show()
-            f.lblPath.Text = file
-            f.Button1_Click(Nothing, EventArgs.Empty)
-            f.DGV(0, 0).Value = True
-            ClosingBoxes(AddressOf f.Button2.PerformClick)
-        End Using
+        For Each pass In {1, 2}
+            IO.File.WriteAllText(file, head & "|1||9001|PARACIP-500 TABS|10X10|12.5|PC2701|31/12/2028|100|10|8.5|850" & tail & "10|1|19/01/2027||ALPHA LABS LTD|1764.00|201|MEDISUP DISTRIBUTORS|GST12" & vbCrLf &
+                head & "|2||9002|AMOXY-250 CAPS|1X10|60|AM2701|31/03/2028|20|0|42|840" & tail & "0|0|19/01/2027||BETA REMEDIES|1764.00|201|MEDISUP DISTRIBUTORS|GST12" & vbCrLf &
+                head & "S|3||9002|AMOXY-250 CAPS|1X10|60|AM2402|31/03/2028|5|0|42|210" & tail & "0|0|19/01/2027||BETA REMEDIES|1764.00|201|MEDISUP DISTRIBUTORS|GST12" & vbCrLf)
+            Using f As New frmInvoiceImport
+                f.Show()
+                f.lblPath.Text = file
+                f.Button1_Click(Nothing, EventArgs.Empty)
+                f.DGV(0, 0).Value = True
+                ClosingBoxes(AddressOf f.Button2.PerformClick)
+            End Using
+        Next
         Assert.Equal("MS/2701|201|2|1690", Rows("select invno,pcode,noitem,total from purchase where invno='MS/2701'"))
         Assert.Equal("1|PC2701|100|10|102|10+1;2|AM2701|20|0|100.8|0+0", Rows("select pno1,batchno,qtybilled,qtyfree,tax,scheme from purchasedetail where batchno like '%2701' order by pno1"))
-        Assert.Equal("2|AM2402|5|210", Rows("select pno1,batchno,quantity,amount from PurReturnDetail"))
+        Assert.Equal("2|AM2402|5|210|25.2|P GST 12%", Rows("select pno1,batchno,quantity,amount,taxamount,taxtype from PurReturnDetail"))
         Assert.Equal("110|20|195", Rows("select (select quantity from stock where batchno='PC2701'),(select quantity from stock where batchno='AM2701'),(select quantity from stock where batchno='AM2402')"))
         Assert.True(IO.File.Exists(Path.Combine(Path.GetDirectoryName(file), "Processed", "INV_MS2701.txt")))
     End Sub
@@ -197,12 +200,24 @@ Public Class OrdersAndInvoicesTests
         Assert.Equal("19|1", Rows("select quantity,freequantity from saledetail where invno='S4'"))
     End Sub
 
+    ' An order line naming a batch is billed from that batch, not from one without an expiry date.
+    <Fact>
+    Public Sub ConversionTakesANamedBatchOnly()
+        OpenMain()
+        common.RunQuery("insert into stock (pno1,batchno,quantity) values (1,'NX',50)", common.con)
+        common.RunQuery("insert into stock (pno1,batchno,quantity,expdate) values (1,'PC2412',40,#12/31/2028#)", common.con)
+        common.RunQuery("insert into orderin (sno,[date],pcode,salespersonno,apporderno) values (9,#12/15/2026#,101,301,'T9')", common.con)
+        common.RunQuery("insert into orderindetail (sno,pno1,quantity,free,rate,batchno) values (9,1,10,0,10.5,'PC2412')", common.con)
+        ClosingBoxes(Sub() Call New asClsConvertOrderToSale().asConvertOrderToSale("9", common.con, "SALE"))
+        Assert.Equal("PC2412|10", Rows("select batchno,quantity from saledetail where invno='S4'"))
+    End Sub
+
     ' A receipt naming two invoices pays each what is due on it, not the whole amount twice.
     <Fact>
     Public Sub MoneyReceiptIsSharedOutOverItsInvoices()
         OpenMain()
-        common.RunQuery("update sale set amount=300, paid=100 where invno='S1'", common.con)
-        common.RunQuery("update sale set amount=500, paid=0 where invno='S2'", common.con)
+        common.RunQuery("update sale set gross=300, paid=100 where invno='S1'", common.con)
+        common.RunQuery("update sale set gross=500, paid=0 where invno='S2'", common.con)
         Dim g As New DataGridView
         For i = 1 To 14
             g.Columns.Add("Column" & i, "")
