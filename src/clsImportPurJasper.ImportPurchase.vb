@@ -271,12 +271,12 @@ Partial Public Class clsImportPurJasper
                 ExpDate = vDr("ExpDate")
             End If
 
-            ' Per-unit net rate after tax and discount. For example, purRate 12.50, qty 20, tax 30
-            ' and discount 25 give (250 + 30 − 25) / 20 = 12.75. untax is then the line's net
-            ' amount, 255.
+            ' The line's net amount after tax and discount, and its per-unit net rate. For example,
+            ' purRate 12.50, qty 20, tax 30 and discount 25 give untax 250 + 30 − 25 = 255 and a
+            ' rate of 12.75. A line of free goods only (qty 0) gets rate 0.
             taxcal = Me.TaxCal(vDr("purRate"), vDr("MRP"), vDr("qty"), 0, disc, purcode, 0, 0, 0, 0, 0, 0)
-            unrate = (((Val(vDr("purRate")) * Val(vDr("qty"))) + taxcal) - DiscPerAmt) / Val(vDr("qty"))
-            untax = unrate * Val(vDr("qty"))
+            untax = ((Val(vDr("purRate")) * Val(vDr("qty"))) + taxcal) - DiscPerAmt
+            unrate = IIf(Val(vDr("qty")) <> 0, untax / Val(vDr("qty")), 0)
 
 
             ' OLE DB binds ? by position, not by parameter name, so the AddWithValue calls must

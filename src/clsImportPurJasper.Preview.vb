@@ -1226,6 +1226,12 @@ Partial Public Class clsImportPurJasper
                             Next
                         End If
                     Next
+                    ' As in the CSV reader, a blank row stands in for a missing F line, so the
+                    ' importer does not take the last item for the footer.
+                    If r("pno") <> "F" Then
+                        r = PreviewTable.NewRow
+                        PreviewTable.Rows.Add(r)
+                    End If
                     ' This uses the same four-row deduction and header-count assumption as the CSV
                     ' reader.
                     FrmPurchaseImport.lblnoofrecords.Text = PreviewTable.Rows.Count - 4

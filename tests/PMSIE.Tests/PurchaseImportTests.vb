@@ -10,11 +10,11 @@ Public Class PurchaseImportTests
     End Sub
 
     ' Previews a file with the named setting into FrmPurchaseImport's grid, as Button2 does.
-    Private Shared Function Preview(ByVal name As String, ByVal file As String, ByVal excel As Boolean) As DataTable
+    Private Shared Function Preview(ByVal name As String, ByVal file As String, ByVal excel As Boolean, Optional ByVal text As Boolean = False) As DataTable
         Dim forms As Object = GetType(common).Assembly.GetType("PMS_IE.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
         Dim f As FrmPurchaseImport = forms.FrmPurchaseImport
         f.ComboSetting.DataSource = {name}
-        f.dg.DataSource = Imp.dmImporPurchaseFromPreview(file, 201, Not excel, excel)
+        f.dg.DataSource = Imp.dmImporPurchaseFromPreview(file, 201, Not excel And Not text, excel, text)
         f.Show()
         Return f.dg.DataSource
     End Function
@@ -34,6 +34,20 @@ Public Class PurchaseImportTests
         Dim p = dmFormTable("select invno,invdate,noitem,gross,roundedoff from purchase where sno='2'").Rows(0)
         Assert.Equal("INV-7781|15/03/2026|2|431|-0.2", p(0) & "|" & Format(p(1), "dd/MM/yyyy") & "|" & p(2) & "|" & p(3) & "|" & p(4))
         Assert.Equal("1:PB001:11,5:NS001:5", String.Join(",", dmFormTable("select s.pno1,s.batchno,s.quantity from stock s inner join purchasedetail d on d.pno1=s.pno1 and d.batchno=s.batchno where d.sno='2' order by s.pno1").Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray))))
+    End Sub
+
+    ' A text file without an F line keeps its last product, and a line of free goods only adds
+    ' nothing to the gross.
+    <Fact>
+    Public Sub TextFileWithoutFooterImportsEveryLine()
+        SampleDb.OpenMain()
+        Setting("PUR1 TXT", "OTHERFILE", "headPos,invnoPos,invDatePos,barcodePos,prdNamePos,batchPos,expDatePos,qtyPos,freeQtyPos,mrpPos,purRatePos,saleRatePos", "1,3,4,2,'3',4,5,6,7,8,9,10")
+        dmFormExec("insert into product (pno1,pname,PURCHASETAX) values (5,'NEWCOUGH SYRUP 100ML','P GST 12%')")
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllLines(file, IO.File.ReadAllLines(Data("pur1.csv")).Take(2).Concat({"T,8901000000028,AMOXY 250 CAP,AX009,31122027,0,5,60.00,42.00,52.00,12,30041010,0"}).Concat(IO.File.ReadAllLines(Data("pur1.csv")).Skip(2).Take(1)))
+        Preview("PUR1 TXT", file, False, True)
+        Assert.Equal("OK|2|INV-7781", String.Join("|", Imp.dmImporPurchaseFrom_JasperFile(file, 201, True).ToArray()))
+        Assert.Equal("3|431", String.Join("|", dmFormTable("select noitem,gross from purchase where sno='2'").Rows(0).ItemArray))
     End Sub
 
     <Fact>
