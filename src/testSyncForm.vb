@@ -320,8 +320,8 @@ Public Class testSyncForm
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim objsync As New clsSync
-        ' Uploads the file at the application's startup path, pmsCloud.db.
-        objsync.dmUploaCSVFILEToWeb(Application.StartupPath & "\pmsCloud.db", "cl", "cld", "c1")
+        ' Uploads pmsCloud.db from the upload folder where the backup writes it.
+        objsync.dmUploaCSVFILEToWeb(Application.StartupPath & "\PMS-IE\App\upload\pmsCloud.db", "cl", "cld", "c1")
         MessageBox.Show("BackUp Uploaded Succesfully.")
     End Sub
 End Class
