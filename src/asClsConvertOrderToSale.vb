@@ -243,9 +243,10 @@ Public Class asClsConvertOrderToSale
                                 End If
                                 If LTrim(RTrim(asPrdFree)) <> "" Then
                                     If AutoSchedule = 2 Then
-                                        ' The ordered quantity includes the free goods: their
-                                        ' share of free + billed, in whole units, is cut from it.
-                                        ' 20 ordered on 10+1 (2 free) bill 19 and give 1 free.
+                                        ' The ordered quantity includes the free goods. Their
+                                        ' share of it, free / (ordered + free) in whole units, is
+                                        ' given free: 20 ordered on 10+1 (2 free) bill 19 and
+                                        ' give 1 free.
                                         asPrdAmt = Val(asPrdFree) / (Val(asQty) + Val(asPrdFree)) * Val(asQty)
                                         asPrdAmt = Fix(Val(asPrdAmt))
                                         asQty = Val(asQty) - Val(asPrdAmt)

@@ -94,7 +94,7 @@ Partial Public Class clsInvoiceIE
 
                 ' On re-import, the old detail and return lines are removed first, so the lines
                 ' below replace them instead of being added twice. Their stock is taken back
-                ' before: purchased goods out, goods returned with status F in again.
+                ' first: purchased goods go out, and goods returned with status F come back in.
                 If RecCount > 0 Then
                     For Each oldLine As DataRow In dmFormTable("Select pno1, batchno, qtybilled + qtyfree From Purchasedetail Where sno = ?", CStr(snosave)).Rows
                         JK_SubtracttoStock(oldLine(0), oldLine(1), 0, 0, 0, oldLine(2), "", 0, Nothing, G_Con)
