@@ -236,11 +236,11 @@ Partial Public Class clsImportPurJasper
 
             Dim TypeBatch As String = ValueArrayList(3).ToString
             ' Percent discount. DiscPer takes priority. Otherwise the Discount amount is turned
-            ' into a percent of TotalAmt, e.g. 25 on 250 gives 10.
-            If vDr("DiscPer") <> 0 Then
+            ' into a percent of TotalAmt, e.g. 25 on 250 gives 10. A blank cell counts as 0.
+            If Val(vDr("DiscPer") & "") <> 0 Then
                 disc = vDr("DiscPer")
             Else
-                If vDr("Discount") <> 0 Then
+                If Val(vDr("Discount") & "") <> 0 Then
                     disc = vDr("Discount") * 100 / vDr("TotalAmt")
                 Else
                     disc = Format(0, "0.00")
@@ -249,10 +249,10 @@ Partial Public Class clsImportPurJasper
 
             ' Discount amount, using the same priority. The percent is applied to TotalAmt, e.g.
             ' 250 × 10 / 100 = 25.
-            If vDr("DiscPer") <> 0 Then
+            If Val(vDr("DiscPer") & "") <> 0 Then
                 DiscPerAmt = (vDr("TotalAmt") * vDr("DiscPer")) / 100
             Else
-                If vDr("Discount") <> 0 Then
+                If Val(vDr("Discount") & "") <> 0 Then
                     DiscPerAmt = vDr("Discount")
                 Else
                     DiscPerAmt = Format(0, "0.00")

@@ -50,6 +50,22 @@ Public Class PurchaseImportTests
         Assert.Equal("3|431", String.Join("|", dmFormTable("select noitem,gross from purchase where sno='2'").Rows(0).ItemArray))
     End Sub
 
+    ' A line that ends before its discount column gets no discount, not the line above's.
+    <Fact>
+    Public Sub LineWithoutADiscountCellGetsNoDiscount()
+        SampleDb.OpenMain()
+        Setting("PUR1 DISC", "CSVFILE", "headPos,invnoPos,invDatePos,barcodePos,prdNamePos,batchPos,expDatePos,qtyPos,freeQtyPos,mrpPos,purRatePos,saleRatePos,footerPos,disPerPos", "1,3,4,2,'3',4,5,6,7,8,9,10,3,11")
+        dmFormExec("insert into product (pno1,pname,PURCHASETAX) values (5,'NEWCOUGH SYRUP 100ML','P GST 12%')")
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllLines(file, IO.File.ReadAllLines(Data("pur1.csv")).Select(Function(l) If(l.Contains("NS001"), l.Substring(0, l.IndexOf(",12,")), l)))
+        ' The preview shows a box for each cell past the end of the short line; a timer closes them.
+        Dim t As New Windows.Forms.Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub() Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(x) x.Modal).ToList().ForEach(Sub(x) x.Close())
+        t.Start() : Preview("PUR1 DISC", file, False) : t.Stop()
+        Imp.dmImporPurchaseFrom_JasperFile(file, 201, True)
+        Assert.Equal("1:12:10.2,5:0:0", String.Join(",", dmFormTable("select pno1,discountper,discountamount from purchasedetail where sno='2' order by pno1").Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray))))
+    End Sub
+
     <Fact>
     Public Sub ExcelRowsStartBelowTheHeadingRowNotTheBarcodeColumn()
         SampleDb.OpenMain()
