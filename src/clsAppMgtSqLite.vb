@@ -83,6 +83,8 @@ Public Class clsAppMgtSqLite
 
             Dim msg As String = ""
             msg = alluploadws.dmUploadXMLFileToWeb(flName, UploadImage, common.licno)
+            ' A reply other than OK leaves the file in the upload folder to be sent again.
+            If msg.ToUpper <> "OK" Then Throw New Exception(msg)
             If Not Directory.Exists(Application.StartupPath & "\PMS-IE\App\processed") Then
                 Directory.CreateDirectory(Application.StartupPath & "\PMS-IE\App\processed")
             End If

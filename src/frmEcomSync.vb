@@ -150,6 +150,7 @@ Public Class frmEcomSync
         sts3 = objsync.dmUploaCSVFILEToWeb(path & "\prodlevel3.zip", "prodlevel3", "", "sno")
         sts4 = objsync.dmUploaCSVFILEToWeb(path & "\prodlevel4.zip", "prodlevel4", "", "sno")
         stsLprd = objsync.dmUploaCSVFILEToWeb(path & "\levelproducts.zip", "levelproducts", "", "pno1")
+        e.Result = stsGroup
 
 
         ' Server processing runs only when the upload reported "OK", compared without regard to
@@ -205,6 +206,7 @@ Public Class frmEcomSync
         If path = "" Then path = Application.StartupPath & "\upload"
         objsync.dmCreateCsvFileToUpload_WEB("party", "", "pcode", path, "", "", False, False)
         sts = objsync.dmUploaCSVFILEToWeb(path & "\party.zip", "party", "", "pcode")
+        e.Result = sts
         ' This blocks only the worker thread for 7 s, between the upload and the server-side
         ' processing call.
         Threading.Thread.Sleep(7000)
@@ -234,6 +236,7 @@ Public Class frmEcomSync
             Catch ex As Exception
 
             End Try
+            e.Result = sts
             ' A 5 s pause on the worker thread between the upload and the server-side processing
             ' call.
             Threading.Thread.Sleep(5000)
@@ -475,7 +478,7 @@ Public Class frmEcomSync
 
     Private Sub bgwStk_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwStk.DoWork
         Dim objsync As New clsSync
-        objsync.dmUploadStockWEB()
+        e.Result = objsync.dmUploadStockWEB()
     End Sub
 
 
@@ -485,14 +488,14 @@ Public Class frmEcomSync
         ' Unlike the group and party workers, server processing here runs whatever the upload
         ' returned.
         objsync.dmCreateCsvFileToUpload_WEB("place", "", "placeno", path, PlcnoList, "", False, False)
-        objsync.dmUploaCSVFILEToWeb(path & "\place.zip", "place", "", "placeno")
+        e.Result = objsync.dmUploaCSVFILEToWeb(path & "\place.zip", "place", "", "placeno")
         objWeb.dmPrepareDataFromCsvToExecuteOnWEB("placeno", "place", "", licno)
     End Sub
 
     ''' <summary>
     ''' Builds and uploads every CSV first, then processes them on the server: groups, levels,
-    ''' party, product, then images, place, and stock last. Any exception ends the remaining steps
-    ''' without a message.
+    ''' party, product, then images, place, and stock last. Any exception ends the remaining steps,
+    ''' and its message is shown in place of the success message.
     ''' </summary>
     Private Sub bgwUAll_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwUAll.DoWork
         Try
@@ -551,7 +554,7 @@ Public Class frmEcomSync
             Dim objStk As New clsSync
             objStk.dmUploadStockWEB()
         Catch ex As Exception
-
+            e.Result = ex.Message
         End Try
     End Sub
 
@@ -662,11 +665,18 @@ Public Class frmEcomSync
     End Sub
 
     ''' <summary>
-    ''' Completion handler shared by all workers. It runs on the UI thread, restores the cursor and
-    ''' progress label, and clears the event markers.
+    ''' Completion handler shared by all workers. It runs on the UI thread, shows the worker's
+    ''' error or an upload answer other than OK in place of the success message, restores the
+    ''' cursor and progress label, and clears the event markers.
     ''' </summary>
-    Private Sub dmClearCtrl()
-        MessageBox.Show("Record updated successfully on web server.")
+    Private Sub dmClearCtrl(ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+        ElseIf e.Result IsNot Nothing AndAlso e.Result.ToString.ToUpper <> "OK" Then
+            MessageBox.Show(e.Result.ToString)
+        Else
+            MessageBox.Show("Record updated successfully on web server.")
+        End If
         Me.Cursor = Cursors.Default
         lblPrg.Visible = False
         StkEvent = ""
@@ -677,7 +687,7 @@ Public Class frmEcomSync
         PlaceEvent = ""
     End Sub
     Private Sub bgwGrp_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwGrp.RunWorkerCompleted
-        dmClearCtrl()
+        dmClearCtrl(e)
     End Sub
 
     Private Sub bgwOrd_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwOrd.DoWork
@@ -685,23 +695,23 @@ Public Class frmEcomSync
     End Sub
 
     Private Sub bgwParty_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwParty.RunWorkerCompleted
-        dmClearCtrl()
+        dmClearCtrl(e)
     End Sub
 
     Private Sub bgwPrd_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwPrd.RunWorkerCompleted
-        dmClearCtrl()
+        dmClearCtrl(e)
     End Sub
 
     Private Sub bgwStk_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwStk.RunWorkerCompleted
-        dmClearCtrl()
+        dmClearCtrl(e)
     End Sub
 
     Private Sub bgwUAll_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwUAll.RunWorkerCompleted
-        dmClearCtrl()
+        dmClearCtrl(e)
     End Sub
 
     Private Sub bgwPlace_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwPlace.RunWorkerCompleted
-        dmClearCtrl()
+        dmClearCtrl(e)
     End Sub
 
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
@@ -823,6 +833,6 @@ Public Class frmEcomSync
     End Function
 
     Private Sub bgwCloBalance_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwCloBalance.RunWorkerCompleted
-        dmClearCtrl()
+        dmClearCtrl(e)
     End Sub
 End Class

@@ -211,7 +211,7 @@ Public Class tmsMain
                     For i = 0 To lisOfLastSyncDt.Count - 1
                         SplitedDate = Split(lisOfLastSyncDt(i), "|")
                         If msg.Trim <> "" Then
-                            msg = msg & " and INVDATE=#" & SplitedDate(0) & "#"
+                            msg = msg & " or INVDATE=#" & SplitedDate(0) & "#"
                         Else
                             msg = " INVDATE=#" & SplitedDate(0) & "#"
                         End If
@@ -222,9 +222,9 @@ Public Class tmsMain
                     End If
                 End If
                 ni1.ShowBalloonTip(2000, "TMS Auto Sync", "Creating File for SALE for Uploading...", ToolTipIcon.Info)
-                ' This assignment comes after the back-day loop, so the filter passed on always
-                ' selects only rows dated today, written as a #yyyy/MM/dd# date literal.
-                fltr = " SALE.INVDATE=#" & Format(Now, "yyyy/MM/dd") & "# "
+                ' With no back day to send, the filter selects the rows dated today, written as a
+                ' #yyyy/MM/dd# date literal. Otherwise the rows of every back day are sent.
+                If msg = "" Then fltr = " SALE.INVDATE=#" & Format(Now, "yyyy/MM/dd") & "# "
 
 
                 returnCSV = objSync.dmCreateCsvFileToUpload_WEB("SALE", "SALEDETAIL", "INVNO", filePath, "", fltr, False, False)
@@ -255,9 +255,8 @@ Public Class tmsMain
             Try
                 msg = ""
                 ni1.ShowBalloonTip(2000, "TMS Auto Sync", "Creating File for CHALAN for Uploading...", ToolTipIcon.Info)
-                ' Unlike the other blocks, the today-only filter is set before the back-day list
-                ' is built, so a non-empty list replaces it and chalan rows are picked by the
-                ' back-day dates instead.
+                ' The today-only filter is set before the back-day list is built, so a non-empty
+                ' list replaces it and chalan rows are picked by the back-day dates instead.
                 fltr = " chalan.cdate =#" & Format(Now, "yyyy/MM/dd") & "# "
                 Dim lisOfLastSyncDt As New List(Of String)
                 Dim SplitedDate() As String
@@ -307,7 +306,7 @@ Public Class tmsMain
                     For i = 0 To lisOfLastSyncDt.Count - 1
                         SplitedDate = Split(lisOfLastSyncDt(i), "|")
                         If msg.Trim <> "" Then
-                            msg = msg & " and ENTRYDATE=#" & SplitedDate(0) & "#"
+                            msg = msg & " or ENTRYDATE=#" & SplitedDate(0) & "#"
                         Else
                             msg = " ENTRYDATE=#" & SplitedDate(0) & "#"
                         End If
@@ -318,7 +317,7 @@ Public Class tmsMain
                     End If
                 End If
                 ni1.ShowBalloonTip(2000, "TMS Auto Sync", "Creating File for DELIVERY for Uploading...", ToolTipIcon.Info)
-                fltr = " DELIVERY.ENTRYDATE =#" & Format(Now, "yyyy/MM/dd") & "# "
+                If msg = "" Then fltr = " DELIVERY.ENTRYDATE =#" & Format(Now, "yyyy/MM/dd") & "# "
 
                 returnCSV = objSync.dmCreateCsvFileToUpload_WEB("delivery", "deliverydetail", "deliveryno", filePath, "", fltr, False, False)
                 If returnCSV = "OK" Then
@@ -355,7 +354,7 @@ Public Class tmsMain
                     For i = 0 To lisOfLastSyncDt.Count - 1
                         SplitedDate = Split(lisOfLastSyncDt(i), "|")
                         If msg.Trim <> "" Then
-                            msg = msg & " and SDATE=#" & SplitedDate(0) & "#"
+                            msg = msg & " or SDATE=#" & SplitedDate(0) & "#"
                         Else
                             msg = " SDATE=#" & SplitedDate(0) & "#"
                         End If
@@ -366,7 +365,7 @@ Public Class tmsMain
                     End If
                 End If
                 ni1.ShowBalloonTip(2000, "TMS Auto Sync", "Creating File for GATEPASS for Uploading...", ToolTipIcon.Info)
-                fltr = " GATEPASS.SDATE =#" & Format(Now, "yyyy/MM/dd") & "# "
+                If msg = "" Then fltr = " GATEPASS.SDATE =#" & Format(Now, "yyyy/MM/dd") & "# "
 
 
                 returnCSV = objSync.dmCreateCsvFileToUpload_WEB("gatepass", "gatepassdetail", "sno", filePath, "", fltr, False, False)
@@ -402,7 +401,7 @@ Public Class tmsMain
                     For i = 0 To lisOfLastSyncDt.Count - 1
                         SplitedDate = Split(lisOfLastSyncDt(i), "|")
                         If msg.Trim <> "" Then
-                            msg = msg & " and LDATE=#" & SplitedDate(0) & "#"
+                            msg = msg & " or LDATE=#" & SplitedDate(0) & "#"
                         Else
                             msg = " LDATE=#" & SplitedDate(0) & "#"
                         End If
@@ -413,7 +412,7 @@ Public Class tmsMain
                     End If
                 End If
                 ni1.ShowBalloonTip(2000, "TMS Auto Sync", "Creating File for MENIFEST (LOAD) for Uploading...", ToolTipIcon.Info)
-                fltr = " [LOAD].LDATE =#" & Format(Now, "yyyy/MM/dd") & "# "
+                If msg = "" Then fltr = " [LOAD].LDATE =#" & Format(Now, "yyyy/MM/dd") & "# "
 
                 returnCSV = objSync.dmCreateCsvFileToUpload_WEB("load", "loaddetail", "sno", filePath, "", fltr, False, False)
                 If returnCSV = "OK" Then
@@ -446,7 +445,7 @@ Public Class tmsMain
                     For i = 0 To lisOfLastSyncDt.Count - 1
                         SplitedDate = Split(lisOfLastSyncDt(i), "|")
                         If msg.Trim <> "" Then
-                            msg = msg & " and SDATE=#" & SplitedDate(0) & "#"
+                            msg = msg & " or SDATE=#" & SplitedDate(0) & "#"
                         Else
                             msg = " SDATE=#" & SplitedDate(0) & "#"
                         End If
@@ -457,7 +456,7 @@ Public Class tmsMain
                     End If
                 End If
                 ni1.ShowBalloonTip(2000, "TMS Auto Sync", "Creating File for POD for Uploading...", ToolTipIcon.Info)
-                fltr = " POD.SDATE =#" & Format(Now, "yyyy/MM/dd") & "# "
+                If msg = "" Then fltr = " POD.SDATE =#" & Format(Now, "yyyy/MM/dd") & "# "
 
                 ' POD has no detail table, so an empty string is passed where the other tables
                 ' pass their detail table.

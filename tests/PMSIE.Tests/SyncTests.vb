@@ -104,6 +104,34 @@ Public Class SyncTests
         Assert.NotNull(result)
     End Sub
 
+    ' An e-commerce upload that sends nothing is handed on to the completion, not taken as done.
+    <Fact>
+    Public Sub EcomPlaceUploadHandsOnAnUploadThatSentNothing()
+        common.RunQuery("delete from place", common.con)
+        IO.File.Delete(Path.Combine(Application.StartupPath, "upload", "place.zip"))
+        Dim result As Object = Nothing
+        Using f As New frmEcomSync
+            f.Show()
+            AddHandler f.bgwPlace.RunWorkerCompleted, Sub(s, ev) result = ev.Result
+            Answering(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Label9, {EventArgs.Empty}), f.bgwPlace)
+        End Using
+        Assert.Equal("NO FILE", result)
+    End Sub
+
+    ' Sales of two earlier days that the server lacks both go up on the HMS upload.
+    <Fact>
+    Public Sub HmsUploadSendsEveryBackDayTheServerLacks()
+        common.RunQuery("delete from sale", common.con)
+        common.RunQuery("insert into parameter2 (FieldName1,FieldValue1) values ('AUTOSYNCBACKDAYS','2')", common.con)
+        For Each d In {1, 2}
+            common.RunQuery("insert into sale (invno,invdate) values ('Y" & d & "',#" & Format(Now.AddDays(-d), "MM/dd/yyyy") & "#)", common.con)
+        Next
+        Using m As New tmsMain
+            Answering(Sub() m.bgwUFile.RunWorkerAsync(), m.bgwUFile)
+        End Using
+        Assert.Equal("Y1,Y2", Stored("sale", "invno"))
+    End Sub
+
     ' A tick that finds the last upload still running leaves the timer on for the next tick.
     <Fact>
     Public Sub HmsTimerStaysOnWhileAnUploadIsStillRunning()
