@@ -148,7 +148,7 @@ Public Class clsOrderIE
         End Try
 
     End Function
-    Public Sub DM_Import_Orders(ByVal Mdtable As Data.DataTable, Optional ByVal _SELF As Boolean = False, Optional ByVal isBulk As Boolean = False, Optional ByVal DbFile As String = "")
+    Public Function DM_Import_Orders(ByVal Mdtable As Data.DataTable, Optional ByVal _SELF As Boolean = False, Optional ByVal isBulk As Boolean = False, Optional ByVal DbFile As String = "") As Boolean
         '**********************************************************************************************
         'FUNCTION NAME  : DM_Import_Orders
         'CREATED DATE   : 04 MAY 2013
@@ -225,7 +225,7 @@ Public Class clsOrderIE
                         mPartyCode = NewPCODE
                     End If
                 End If
-                If mPartyCode = 0 Then MsgBox("Create Party First ???", vbInformation) : Exit Sub
+                If mPartyCode = 0 Then MsgBox("Create Party First ???", vbInformation) : Exit Function
                 MObjADO.Open("SELECT * FROM OrderIn where OrderIn.refno = '" & Replace(mId, "'", "''") & "'", G_Con, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockPessimistic)
                 If MObjADO.RecordCount >= 0 Then
                     Dim mRecCount_ME As Integer
@@ -236,7 +236,7 @@ Public Class clsOrderIE
                     Else
                         Dim CHOICE As Object
                         CHOICE = MsgBox("Update OrderNumber = " & mNewOrderNo & " ?" & Chr(13) & "Are You Sure ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-                        If CHOICE = vbNo Then Exit Sub
+                        If CHOICE = vbNo Then Exit Function
                     End If
                     If mRecCount_ME = 0 Then MObjADO.AddNew()
                     If mRecCount_ME = 0 Then
@@ -269,9 +269,9 @@ Public Class clsOrderIE
                             Dim pGUID As New Guid
 
                             If Not _SELF Then
-                                mPno = MobjMap.dm_GetPno1(mPartyCode, mdrOrderdetail("BuyerProductCode"), False)
+                                mPno = MobjMap.dm_GetPno1(mPartyCode, Val(mdrOrderdetail("BuyerProductCode") & ""), False)
                             Else
-                                mPno = mdrOrderdetail("BuyerProductCode")
+                                mPno = Val(mdrOrderdetail("BuyerProductCode") & "")
                             End If
 
                             If mPno = 0 Then
@@ -280,7 +280,7 @@ Public Class clsOrderIE
                                     MObjADO1.Close()
                                 End If
                                 MObjADO1.Open("Delete * From OrderIndetail Where OrderIndetail.sno = " & mNewOrderNo & "", G_Con, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockUnspecified)
-                                Exit Sub
+                                Exit Function
                             End If
 
 
@@ -304,10 +304,6 @@ Public Class clsOrderIE
                             MObjADO1.Update()
                             MObjADO1.Close()
                             done = True
-
-                            If done And frmOrderImport.chkDB.Checked = True Then
-                                mkm_deleteLocalDB(frmOrderImport.TextBox1.Text, mId, mdrOrderdetail("OrderInDetailSNO"))
-                            End If
                         Next
                     End If
 
@@ -325,6 +321,13 @@ Public Class clsOrderIE
                         MObjADO.UpdateBatch(AffectEnum.adAffectCurrent)
                     End If
                     MObjADO.Close()
+                    ' The app database gives up its lines only once the order header is saved.
+                    If done And frmOrderImport.chkDB.Checked = True Then
+                        For Each mdrOrderdetail As DataRow In MrowsFetched1
+                            mkm_deleteLocalDB(frmOrderImport.TextBox1.Text, mId, mdrOrderdetail("OrderInDetailSNO"))
+                        Next
+                    End If
+                    DM_Import_Orders = done
 
                 End If
 
@@ -338,7 +341,7 @@ Public Class clsOrderIE
                 End If
             End If
         End If
-    End Sub
+    End Function
 
     Public Sub JK_GetStockFelds(ByVal P_Pno As Object, ByVal Gconnection As Connection, Optional ByRef Mrp As Double = 0, Optional ByRef Purchaserate As Double = 0, Optional ByRef Netrate As Double = 0, Optional ByRef Salerate As Double = 0, Optional ByRef Scheme As Object = Nothing, Optional ByRef discount As Double = 0, Optional ByRef ExpDate As Object = Nothing)
         On Error Resume Next
@@ -470,8 +473,7 @@ Public Class clsOrderIE
                 dmOpenProductMapWindow(sender, dres1)
             End If
 
-            DM_Import_Orders(dt, True, True, fileStr)
-            validority = True
+            If DM_Import_Orders(dt, True, True, fileStr) Then validority = True
         Next
 
         frm = Nothing

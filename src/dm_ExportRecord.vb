@@ -133,9 +133,9 @@ Module dm_ExportRecord
                         If strData <> "" Then
                             ' Val keeps only a leading number, so a supplier code "12AB" is
                             ' written as 12 and "AB12" as 0.
-                            strData = strData & vbNewLine & OrderNumber & "|" & OrderDate & "|" & Val(SupplierID) & "|" & SupplierCode & "|" & UPC & "|" & BuyerProductCode & "|" & BuyerProductName & "|" & BuyerProductPack & "|" & Quantity & "|" & Val(FreeQuantity) & "|" & Remarks & "|" & "0|" & strCompanyName
+                            strData = strData & vbNewLine & OrderNumber & "|" & Format(OrderDate, "yyyy-MM-dd") & "|" & Val(SupplierID) & "|" & SupplierCode & "|" & UPC & "|" & BuyerProductCode & "|" & BuyerProductName & "|" & BuyerProductPack & "|" & Quantity & "|" & Val(FreeQuantity) & "|" & Remarks & "|" & "0|" & strCompanyName
                         Else
-                            strData = OrderNumber & "|" & OrderDate & "|" & Val(SupplierID) & "|" & SupplierCode & "|" & UPC & "|" & BuyerProductCode & "|" & BuyerProductName & "|" & BuyerProductPack & "|" & Quantity & "|" & Val(FreeQuantity) & "|" & Remarks & "|" & "0|" & strCompanyName
+                            strData = OrderNumber & "|" & Format(OrderDate, "yyyy-MM-dd") & "|" & Val(SupplierID) & "|" & SupplierCode & "|" & UPC & "|" & BuyerProductCode & "|" & BuyerProductName & "|" & BuyerProductPack & "|" & Quantity & "|" & Val(FreeQuantity) & "|" & Remarks & "|" & "0|" & strCompanyName
                         End If
                         ' XML rows are filled by column position 0 to 12. The table from
                         ' dmPrepareOrderDatatableSchema must keep at least 13 columns in the same
@@ -317,9 +317,9 @@ Module dm_ExportRecord
                         If strData <> "" Then
                             ' Same 13 fields in the same order as the comma variant, so readers of
                             ' either file can map columns by position.
-                            strData = strData & vbNewLine & OrderNumber & "|" & OrderDate & "|" & Val(SupplierID) & "|" & SupplierCode & "|" & UPC & "|" & BuyerProductCode & "|" & BuyerProductName & "|" & BuyerProductPack & "|" & Quantity & "|" & Val(FreeQuantity) & "|" & Remarks & "|0|" & strCompanyName
+                            strData = strData & vbNewLine & OrderNumber & "|" & Format(OrderDate, "yyyy-MM-dd") & "|" & Val(SupplierID) & "|" & SupplierCode & "|" & UPC & "|" & BuyerProductCode & "|" & BuyerProductName & "|" & BuyerProductPack & "|" & Quantity & "|" & Val(FreeQuantity) & "|" & Remarks & "|0|" & strCompanyName
                         Else
-                            strData = OrderNumber & "|" & OrderDate & "|" & Val(SupplierID) & "|" & SupplierCode & "|" & UPC & "|" & BuyerProductCode & "|" & BuyerProductName & "|" & BuyerProductPack & "|" & Quantity & "|" & Val(FreeQuantity) & "|" & Remarks & "|0|" & strCompanyName
+                            strData = OrderNumber & "|" & Format(OrderDate, "yyyy-MM-dd") & "|" & Val(SupplierID) & "|" & SupplierCode & "|" & UPC & "|" & BuyerProductCode & "|" & BuyerProductName & "|" & BuyerProductPack & "|" & Quantity & "|" & Val(FreeQuantity) & "|" & Remarks & "|0|" & strCompanyName
                         End If
                         If ExportType = "XML" Then
                             dr1 = dt_objSalesOrder.NewRow

@@ -224,9 +224,10 @@ Public Class dm_ModCsvWindowSelection
         If _Self = False Then
             For i = 0 To dt.Rows.Count - 1
                 ' Relies on the column order built by dmPrepareOrderDatatableFromFile: 12 is the
-                ' sender id and 6 the product name.
-                partnerSenderId = dt.Rows(i).Item(12)
-                prdcode = dt.Rows(i).Item("BuyerProductCode")
+                ' sender id and 6 the product name. A blank cell gives "" or 0, never the last
+                ' row's value.
+                partnerSenderId = dt.Rows(i).Item(12) & ""
+                prdcode = Val(dt.Rows(i).Item("BuyerProductCode") & "")
 
                 If _IE.dmVerifyPartner(partnerSenderId) = False Then
                     MessageBox.Show("File sender not found,Please Map.")
@@ -310,8 +311,8 @@ Public Class dm_ModCsvWindowSelection
 
                 If _Self = False Then
                     For j = 0 To dt.Rows.Count - 1
-                        partnerSenderId = dt.Rows(j).Item(12)
-                        prdcode = dt.Rows(j).Item("BuyerProductCode")
+                        partnerSenderId = dt.Rows(j).Item(12) & ""
+                        prdcode = Val(dt.Rows(j).Item("BuyerProductCode") & "")
 
                         ' An unknown sender here does not end the loop. The partner window opens
                         ' modally and checking goes on.
@@ -341,13 +342,14 @@ Public Class dm_ModCsvWindowSelection
 
 
                 Err.Clear()
+                Dim imported As Boolean = False
                 If _Self = True Then
-                    _ordData.DM_Import_Orders(dt, True, True, "")
+                    imported = _ordData.DM_Import_Orders(dt, True, True, "")
                 Else
-                    _ordData.DM_Import_Orders(dt, False, True, "")
+                    imported = _ordData.DM_Import_Orders(dt, False, True, "")
                 End If
 
-                If Err.Number <> 0 Then
+                If Err.Number <> 0 Or Not imported Then
                     importFailed = True
                     Continue For
                 End If

@@ -129,6 +129,29 @@ Public Class OrdersAndInvoicesTests
         Assert.True(File.Exists(Path.Combine(dir, "Processed", "ORD_5002.txt")))
     End Sub
 
+    ' An order line without a product code is listed for mapping, not checked as the line above.
+    <Fact>
+    Public Sub OrderLineWithoutAProductCodeIsListedForMapping()
+        OpenMain()
+        Dim file = Path.Combine(NewFolder(), "ORD_5003.xml"), listed = ""
+        IO.File.WriteAllText(file, "<DocumentElement><Order><OrderNumber>5003</OrderNumber><BuyerProductCode>9001</BuyerProductCode><BuyerProductName>PARACIP-500 TABS</BuyerProductName><Quantity>50</Quantity><CompName>MEDISUP DISTRIBUTORS</CompName></Order>" &
+            "<Order><OrderNumber>5003</OrderNumber><BuyerProductName>AMOXY-250 CAPS</BuyerProductName><Quantity>20</Quantity><CompName>MEDISUP DISTRIBUTORS</CompName></Order></DocumentElement>")
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   If TypeOf f Is frmPrdMapping Then listed = String.Join(",", CType(f, frmPrdMapping).dgvPrd.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells(0).Value & ""))
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Call New dm_ModCsvWindowSelection().dmSaveBulkSaleOrder_BULK(file, False)
+        t.Stop()
+        Assert.Equal("AMOXY-250 CAPS", listed)
+        ' Left unmapped, the order is not imported: no line is kept and the file stays to be tried again.
+        Assert.Equal("", Rows("select sno from orderindetail where sno>2"))
+        Assert.True(IO.File.Exists(file))
+    End Sub
+
     ' Discount falls from the party-product rule to the company rule to the default rule.
     <Fact>
     Public Sub ConversionTakesDiscountFromTheMostParticularRule()

@@ -4,16 +4,18 @@ Imports Mono.Data.Sqlite
 
 ' The NEWPMSTOPMS windows, through the forms and classes they call.
 Public Class PmsToPmsTests
-    ' Runs act while a timer answers (OK / Yes) each message box it opens.
-    Private Shared Sub Answering(ByVal act As Action)
-        Dim t As New Timer With {.Interval = 300}
+    ' Runs act while a timer answers (OK / Yes) each message box it opens; returns how many it answered.
+    Private Shared Function Answering(ByVal act As Action) As Integer
+        Dim t As New Timer With {.Interval = 300}, seen As New HashSet(Of Form)
         AddHandler t.Tick, Sub()
                                For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                   seen.Add(f)
                                    If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close()
                                Next
                            End Sub
         t.Start() : act() : t.Stop()
-    End Sub
+        Return seen.Count
+    End Function
 
     ' Points a PMSIE_FILESETTING folder at a fresh directory.
     Private Shared Function Folder(ByVal setting As String) As String
@@ -73,16 +75,19 @@ Public Class PmsToPmsTests
         SampleDb.OpenMain()
         Dim d = Folder("ORDER FILE EXPORT")
         Assert.Equal(1, DM_OrdersFromUserWindowsToCSV(1, "CSV"))
+        ' The order date is written as yyyy-MM-dd, in the pipe variant too.
+        Assert.Matches("^1\|\d{4}-\d\d-\d\d\|", File.ReadAllText(Directory.GetFiles(d).Single()))
+        DM_OrdersFromUserWindowsToCSV_G191020(1, "CSV")
+        Assert.Matches("^1\|\d{4}-\d\d-\d\d\|", File.ReadAllText(Directory.GetFiles(d).Single()))
         Dim ord As New clsOrderIE, dt As DataTable = Nothing
         Answering(Sub() dt = ord.dmPrepareOrderDatatableFromFile(Directory.GetFiles(d).Single()))
         ord.DM_Import_Orders(dt, True, True)
         Assert.Equal("1:200:20,2:50:0", Rows("select d.pno1,d.quantity,d.free from OrderIndetail d inner join OrderIn o on d.sno=o.sno where o.refno='1' and o.pcode=201 order by d.pno1"))
     End Sub
 
-    <Fact>
-    Public Sub AppDbOrderIsImportedThroughSelectOrderAndLeavesTheDb()
-        SampleDb.OpenMain()
-        Dim db = Path.Combine(Folder("ORDER FILE IMPORT"), "app.db")
+    ' Makes an order app database with order 501 of party 101 and the given detail rows, and
+    ' imports it through the Sale Order window's own instances; returns how many boxes it showed.
+    Private Shared Function AppDbImport(ByVal db As String, ByVal details As String) As Integer
         Using c As New SqliteConnection("Data Source=" & db)
             c.Open()
             Using cmd = c.CreateCommand()
@@ -90,7 +95,7 @@ Public Class PmsToPmsTests
                     "create table party(pcode,pname,newCreated); insert into party values(101,'CITY MEDICAL STORES',0);" &
                     "create table product(pno1,pname); insert into product values(1,'PARACIP 500 TAB');" &
                     "create table orderin(serialno integer,[date] datetime,pcode,gross,noofitem,salespersonno); insert into orderin values(501,'2026-12-15',101,315,1,301);" &
-                    "create table orderindetail(serialno integer,snodetail integer,pno_one,quantity,free); insert into orderindetail values(501,1,1,30,2)"
+                    "create table orderindetail(serialno integer,snodetail integer,pno_one,quantity,free); insert into orderindetail values" & details
                 cmd.ExecuteNonQuery()
             End Using
         End Using
@@ -101,11 +106,31 @@ Public Class PmsToPmsTests
         f.lblFileStr.Text = db
         f.Show()
         f.DataGridView1.Rows(0).Cells(0).Value = True
-        Answering(Sub() f.Button1.PerformClick())
+        Return Answering(Sub() f.Button1.PerformClick())
+    End Function
+
+    <Fact>
+    Public Sub AppDbOrderIsImportedThroughSelectOrderAndLeavesTheDb()
+        SampleDb.OpenMain()
+        Dim db = Path.Combine(Folder("ORDER FILE IMPORT"), "app.db")
+        AppDbImport(db, "(501,1,1,30,2)")
         Assert.Equal("101:301:1:30:2", Rows("select o.pcode,o.salespersonno,d.pno1,d.quantity,d.free from OrderIndetail d inner join OrderIn o on d.sno=o.sno where o.refno='501'"))
         Using c As New SqliteConnection("Data Source=" & db)
             c.Open()
             Assert.Equal(0L, New SqliteCommand("select count(*) from orderin", c).ExecuteScalar())
+        End Using
+    End Sub
+
+    ' An order that stops at an unknown product keeps all its lines in the app database, and no
+    ' box tells of success.
+    <Fact>
+    Public Sub AppDbOrderThatStopsAtAnUnknownProductStaysInTheDb()
+        SampleDb.OpenMain()
+        Dim db = Path.Combine(Folder("ORDER FILE IMPORT"), "app.db")
+        Assert.Equal(0, AppDbImport(db, "(501,1,1,30,2),(501,2,0,5,0)"))
+        Using c As New SqliteConnection("Data Source=" & db)
+            c.Open()
+            Assert.Equal(2L, New SqliteCommand("select count(*) from orderindetail", c).ExecuteScalar())
         End Using
     End Sub
 
